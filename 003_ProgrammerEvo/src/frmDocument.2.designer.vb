@@ -1,0 +1,70 @@
+Partial Class frmDocument
+#Region "Codice generato da Progettazione Windows Form "
+    Inherits System.Windows.Forms.Form
+    
+    Public WithEvents _txtRitAtt_0 As System.Windows.Forms.TextBox
+    Public WithEvents _lblRitAtt_2 As System.Windows.Forms.Label
+    Public WithEvents _lblRitAtt_1 As System.Windows.Forms.Label
+    Public WithEvents _lblRitAtt_0 As System.Windows.Forms.Label
+    Public WithEvents _fraUscita_9 As System.Windows.Forms.GroupBox
+    Public WithEvents cmdAzzeraEventi As System.Windows.Forms.Button
+    Public WithEvents _chkEscluso_5 As System.Windows.Forms.CheckBox
+    Public WithEvents _trvwEvUscita_0 As System.Windows.Forms.TreeView
+    Public WithEvents _trvwEvUscita_1 As System.Windows.Forms.TreeView
+    Public WithEvents fraEventi As System.Windows.Forms.GroupBox
+    Public WithEvents _cmdAggiorna_5 As System.Windows.Forms.Button
+    Public WithEvents chkIgnoraPartSet As System.Windows.Forms.CheckBox
+    Public WithEvents chkUscitaManuale As System.Windows.Forms.CheckBox
+    Public WithEvents cmbAreeUScita As System.Windows.Forms.ComboBox
+    Public WithEvents _cmbHms_1 As System.Windows.Forms.ComboBox
+    Public WithEvents _UpDownUscita_1 As System.Windows.Forms.NumericUpDown
+    Public WithEvents _fraUscita_4 As System.Windows.Forms.GroupBox
+    Public WithEvents _cmbHms_0 As System.Windows.Forms.ComboBox
+    Public WithEvents _UpDownUscita_0 As System.Windows.Forms.NumericUpDown
+    Public WithEvents _fraUscita_3 As System.Windows.Forms.GroupBox
+    Public WithEvents _optSicurezzaUscita_1 As System.Windows.Forms.RadioButton
+    Public WithEvents _optSicurezzaUscita_0 As System.Windows.Forms.RadioButton
+    Public WithEvents _fraUscita_2 As System.Windows.Forms.GroupBox
+    Public WithEvents _cmdModifica_5 As System.Windows.Forms.Button
+    Public WithEvents _optStatoUscita_3 As System.Windows.Forms.RadioButton
+    Public WithEvents _optStatoUscita_2 As System.Windows.Forms.RadioButton
+    Public WithEvents _optStatoUscita_1 As System.Windows.Forms.RadioButton
+    Public WithEvents _optStatoUscita_0 As System.Windows.Forms.RadioButton
+    Public WithEvents _fraUscita_1 As System.Windows.Forms.GroupBox
+    Public WithEvents _lblUscita_3 As System.Windows.Forms.Label
+    Public WithEvents _fraUscita_0 As System.Windows.Forms.GroupBox
+    Public WithEvents _txtUscita_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtUscita_0 As System.Windows.Forms.TextBox
+    Public WithEvents _lblUscita_4 As System.Windows.Forms.Label
+    Public WithEvents _lblUscita_2 As System.Windows.Forms.Label
+    Public WithEvents _lblUscita_1 As System.Windows.Forms.Label
+    Public WithEvents _lblUscita_0 As System.Windows.Forms.Label
+    Public WithEvents _picDocument_5 As System.Windows.Forms.Panel
+    Public WithEvents _ListPart_1 As System.Windows.Forms.CheckedListBox
+    Public WithEvents _ListPart_0 As System.Windows.Forms.CheckedListBox
+    Public WithEvents _cmbCmdSuperTasto_0 As System.Windows.Forms.ComboBox
+    Public WithEvents _cmbAzioneSuperTasto_0 As System.Windows.Forms.ComboBox
+    Public WithEvents lstSupertasto As System.Windows.Forms.ListBox
+    Public WithEvents _cmbAzioneSuperTasto_1 As System.Windows.Forms.ComboBox
+    Public WithEvents _cmbCmdSuperTasto_1 As System.Windows.Forms.ComboBox
+    Public WithEvents _CheckPar2_8 As System.Windows.Forms.CheckBox
+    Public WithEvents ListUte As System.Windows.Forms.CheckedListBox
+    Public WithEvents _lblAzioneSuperTasto_1 As System.Windows.Forms.Label
+    Public WithEvents _lblAzioneSuperTasto_0 As System.Windows.Forms.Label
+    Public WithEvents _lblAzioneSuperTasto_3 As System.Windows.Forms.Label
+    Public WithEvents _lblAzioneSuperTasto_4 As System.Windows.Forms.Label
+    Public WithEvents _lblAzioneSuperTasto_2 As System.Windows.Forms.Label
+    Public WithEvents fraTastiFunzione As System.Windows.Forms.GroupBox
+    Public WithEvents cmdAzzeraEv As System.Windows.Forms.Button
+    Public WithEvents trvwEvLed As System.Windows.Forms.TreeView
+    Public WithEvents FraEventiLed As System.Windows.Forms.GroupBox
+    Public WithEvents _cmdled_0 As System.Windows.Forms.Button
+    Public WithEvents _cmdled_1 As System.Windows.Forms.Button
+    Public WithEvents _cmdled_4 As System.Windows.Forms.Button
+    Public WithEvents _cmdled_3 As System.Windows.Forms.Button
+    Public WithEvents _cmdled_2 As System.Windows.Forms.Button
+    Public WithEvents fraTastiLed As System.Windows.Forms.GroupBox
+    Public WithEvents _optStatoLed_0 As System.Windows.Forms.RadioButton
+    Public WithEvents _optStatoLed_1 As System.Windows.Forms.RadioButton
+#End Region 
+End Class

@@ -1,0 +1,857 @@
+#Region "Imports"
+
+Imports System.ComponentModel
+
+#End Region ' Imports
+
+Partial Friend Class frmDocument
+    Inherits System.Windows.Forms.Form
+
+    ' NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    ' Può essere modificata in Progettazione Windows Form.  
+	' Non modificarla mediante l'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponentPart12()
+        Me._lblCliente_7.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblCliente_7.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblCliente.SetIndex(Me._lblCliente_7, CType(7, Short))
+        Me._lblCliente_7.Location = New System.Drawing.Point(6, 209)
+        Me._lblCliente_7.Name = "_lblCliente_7"
+        Me._lblCliente_7.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblCliente_7.Size = New System.Drawing.Size(156, 16)
+        Me._lblCliente_7.TabIndex = 21
+        Me._lblCliente_7.Tag = "1118"
+        Me._lblCliente_7.Text = "Data Ultima Modifica : **"
+        Me._lblCliente_7.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblCliente_6.BackColor = System.Drawing.SystemColors.Control
+        Me._lblCliente_6.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblCliente_6.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblCliente_6.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblCliente.SetIndex(Me._lblCliente_6, CType(6, Short))
+        Me._lblCliente_6.Location = New System.Drawing.Point(7, 390)
+        Me._lblCliente_6.Name = "_lblCliente_6"
+        Me._lblCliente_6.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblCliente_6.Size = New System.Drawing.Size(189, 16)
+        Me._lblCliente_6.TabIndex = 20
+        Me._lblCliente_6.Tag = "1117"
+        Me._lblCliente_6.Text = "Revisione FirmWare : **"
+        Me._lblCliente_6.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblCliente_6.Visible = False
+        Me._lblCliente_5.BackColor = System.Drawing.SystemColors.Control
+        Me._lblCliente_5.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblCliente_5.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblCliente_5.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblCliente.SetIndex(Me._lblCliente_5, CType(5, Short))
+        Me._lblCliente_5.Location = New System.Drawing.Point(6, 182)
+        Me._lblCliente_5.Name = "_lblCliente_5"
+        Me._lblCliente_5.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblCliente_5.Size = New System.Drawing.Size(156, 16)
+        Me._lblCliente_5.TabIndex = 19
+        Me._lblCliente_5.Tag = "1116"
+        Me._lblCliente_5.Text = "Telefono Centrale : **"
+        Me._lblCliente_5.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblCliente_3.BackColor = System.Drawing.SystemColors.Control
+        Me._lblCliente_3.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblCliente_3.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblCliente_3.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblCliente.SetIndex(Me._lblCliente_3, CType(3, Short))
+        Me._lblCliente_3.Location = New System.Drawing.Point(11, 156)
+        Me._lblCliente_3.Name = "_lblCliente_3"
+        Me._lblCliente_3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblCliente_3.Size = New System.Drawing.Size(151, 16)
+        Me._lblCliente_3.TabIndex = 18
+        Me._lblCliente_3.Tag = "1114"
+        Me._lblCliente_3.Text = "Telefono Cliente : **"
+        Me._lblCliente_3.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblCliente_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblCliente_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblCliente_2.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblCliente_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblCliente.SetIndex(Me._lblCliente_2, CType(2, Short))
+        Me._lblCliente_2.Location = New System.Drawing.Point(8, 130)
+        Me._lblCliente_2.Name = "_lblCliente_2"
+        Me._lblCliente_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblCliente_2.Size = New System.Drawing.Size(154, 16)
+        Me._lblCliente_2.TabIndex = 17
+        Me._lblCliente_2.Tag = "1113"
+        Me._lblCliente_2.Text = "Città : **"
+        Me._lblCliente_2.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblCliente_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblCliente_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblCliente_1.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblCliente_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblCliente.SetIndex(Me._lblCliente_1, CType(1, Short))
+        Me._lblCliente_1.Location = New System.Drawing.Point(15, 104)
+        Me._lblCliente_1.Name = "_lblCliente_1"
+        Me._lblCliente_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblCliente_1.Size = New System.Drawing.Size(147, 16)
+        Me._lblCliente_1.TabIndex = 16
+        Me._lblCliente_1.Tag = "1112"
+        Me._lblCliente_1.Text = "Indirizzo : **"
+        Me._lblCliente_1.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblCliente_0.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me._lblCliente_0.AutoSize = True
+        Me._lblCliente_0.BackColor = System.Drawing.SystemColors.Control
+        Me._lblCliente_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblCliente_0.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblCliente_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblCliente.SetIndex(Me._lblCliente_0, CType(0, Short))
+        Me._lblCliente_0.Location = New System.Drawing.Point(64, 22)
+        Me._lblCliente_0.Name = "_lblCliente_0"
+        Me._lblCliente_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblCliente_0.Size = New System.Drawing.Size(123, 16)
+        Me._lblCliente_0.TabIndex = 15
+        Me._lblCliente_0.Tag = "1111"
+        Me._lblCliente_0.Text = "Nome Cliente : **"
+        Me._lblCliente_0.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblCliente_4.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me._lblCliente_4.AutoSize = True
+        Me._lblCliente_4.BackColor = System.Drawing.SystemColors.Control
+        Me._lblCliente_4.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblCliente_4.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblCliente_4.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblCliente.SetIndex(Me._lblCliente_4, CType(4, Short))
+        Me._lblCliente_4.Location = New System.Drawing.Point(22, 51)
+        Me._lblCliente_4.Name = "_lblCliente_4"
+        Me._lblCliente_4.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblCliente_4.Size = New System.Drawing.Size(176, 16)
+        Me._lblCliente_4.TabIndex = 14
+        Me._lblCliente_4.Tag = "1115"
+        Me._lblCliente_4.Text = "Descrizione Impianto : **"
+        Me._lblCliente_4.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblConnessione_3.BackColor = System.Drawing.SystemColors.Control
+        Me._lblConnessione_3.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblConnessione_3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblConnessione_3.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblConnessione.SetIndex(Me._lblConnessione_3, CType(3, Short))
+        Me._lblConnessione_3.Location = New System.Drawing.Point(15, 119)
+        Me._lblConnessione_3.Name = "_lblConnessione_3"
+        Me._lblConnessione_3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblConnessione_3.Size = New System.Drawing.Size(147, 13)
+        Me._lblConnessione_3.TabIndex = 487
+        Me._lblConnessione_3.Tag = "1387"
+        Me._lblConnessione_3.Text = "Descrizione **"
+        Me._lblConnessione_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblConnessione_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblConnessione_2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblConnessione_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblConnessione.SetIndex(Me._lblConnessione_2, CType(2, Short))
+        Me._lblConnessione_2.Location = New System.Drawing.Point(15, 93)
+        Me._lblConnessione_2.Name = "_lblConnessione_2"
+        Me._lblConnessione_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblConnessione_2.Size = New System.Drawing.Size(147, 13)
+        Me._lblConnessione_2.TabIndex = 485
+        Me._lblConnessione_2.Tag = "1393"
+        Me._lblConnessione_2.Text = "Descrizione **"
+        Me._lblConnessione_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblConnessione_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblConnessione_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblConnessione_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblConnessione.SetIndex(Me._lblConnessione_1, CType(1, Short))
+        Me._lblConnessione_1.Location = New System.Drawing.Point(15, 66)
+        Me._lblConnessione_1.Name = "_lblConnessione_1"
+        Me._lblConnessione_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblConnessione_1.Size = New System.Drawing.Size(147, 13)
+        Me._lblConnessione_1.TabIndex = 483
+        Me._lblConnessione_1.Tag = "1385"
+        Me._lblConnessione_1.Text = "Descrizione **"
+        Me._lblConnessione_0.AutoSize = True
+        Me._lblConnessione_0.BackColor = System.Drawing.SystemColors.MenuText
+        Me._lblConnessione_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblConnessione_0.Font = New System.Drawing.Font("Arial", 24.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblConnessione_0.ForeColor = System.Drawing.Color.White
+        Me.lblConnessione.SetIndex(Me._lblConnessione_0, CType(0, Short))
+        Me._lblConnessione_0.Location = New System.Drawing.Point(6, 16)
+        Me._lblConnessione_0.Name = "_lblConnessione_0"
+        Me._lblConnessione_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblConnessione_0.Size = New System.Drawing.Size(64, 46)
+        Me._lblConnessione_0.TabIndex = 482
+        Me._lblConnessione_0.Text = "16"
+        Me._lblDialler_3.BackColor = System.Drawing.SystemColors.Control
+        Me._lblDialler_3.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblDialler_3.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblDialler_3.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblDialler.SetIndex(Me._lblDialler_3, CType(3, Short))
+        Me._lblDialler_3.Location = New System.Drawing.Point(10, 92)
+        Me._lblDialler_3.Name = "_lblDialler_3"
+        Me._lblDialler_3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblDialler_3.Size = New System.Drawing.Size(134, 21)
+        Me._lblDialler_3.TabIndex = 342
+        Me._lblDialler_3.Tag = "1419"
+        Me._lblDialler_3.Text = "Label1"
+        Me._lblDialler_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblDialler_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblDialler_2.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblDialler_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblDialler.SetIndex(Me._lblDialler_2, CType(2, Short))
+        Me._lblDialler_2.Location = New System.Drawing.Point(10, 65)
+        Me._lblDialler_2.Name = "_lblDialler_2"
+        Me._lblDialler_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblDialler_2.Size = New System.Drawing.Size(134, 21)
+        Me._lblDialler_2.TabIndex = 340
+        Me._lblDialler_2.Tag = "1417"
+        Me._lblDialler_2.Text = "Label1"
+        Me._lblDialler_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblDialler_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblDialler_1.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblDialler_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblDialler.SetIndex(Me._lblDialler_1, CType(1, Short))
+        Me._lblDialler_1.Location = New System.Drawing.Point(10, 38)
+        Me._lblDialler_1.Name = "_lblDialler_1"
+        Me._lblDialler_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblDialler_1.Size = New System.Drawing.Size(134, 21)
+        Me._lblDialler_1.TabIndex = 338
+        Me._lblDialler_1.Tag = "1416"
+        Me._lblDialler_1.Text = "Label1"
+        Me._lblDialler_0.BackColor = System.Drawing.SystemColors.Control
+        Me._lblDialler_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblDialler_0.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblDialler_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblDialler.SetIndex(Me._lblDialler_0, CType(0, Short))
+        Me._lblDialler_0.Location = New System.Drawing.Point(10, 16)
+        Me._lblDialler_0.Name = "_lblDialler_0"
+        Me._lblDialler_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblDialler_0.Size = New System.Drawing.Size(134, 21)
+        Me._lblDialler_0.TabIndex = 329
+        Me._lblDialler_0.Tag = "1415"
+        Me._lblDialler_0.Text = "Label1"
+        Me._lblDialler_0.Visible = False
+        Me._lblInseritore_0.BackColor = System.Drawing.SystemColors.Control
+        Me._lblInseritore_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblInseritore_0.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblInseritore_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblInseritore.SetIndex(Me._lblInseritore_0, CType(0, Short))
+        Me._lblInseritore_0.Location = New System.Drawing.Point(15, 60)
+        Me._lblInseritore_0.Name = "_lblInseritore_0"
+        Me._lblInseritore_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblInseritore_0.Size = New System.Drawing.Size(147, 16)
+        Me._lblInseritore_0.TabIndex = 179
+        Me._lblInseritore_0.Tag = "1271"
+        Me._lblInseritore_0.Text = "Nome Tastiera : **"
+        Me._lblInseritore_0.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblInseritore_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblInseritore_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblInseritore_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblInseritore_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblInseritore.SetIndex(Me._lblInseritore_1, CType(1, Short))
+        Me._lblInseritore_1.Location = New System.Drawing.Point(15, 87)
+        Me._lblInseritore_1.Name = "_lblInseritore_1"
+        Me._lblInseritore_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblInseritore_1.Size = New System.Drawing.Size(147, 16)
+        Me._lblInseritore_1.TabIndex = 178
+        Me._lblInseritore_1.Tag = "1272"
+        Me._lblInseritore_1.Text = "Descrizione Tastiera : **"
+        Me._lblInseritore_1.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblInseritore_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblInseritore_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblInseritore_2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblInseritore_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblInseritore.SetIndex(Me._lblInseritore_2, CType(2, Short))
+        Me._lblInseritore_2.Location = New System.Drawing.Point(15, 124)
+        Me._lblInseritore_2.Name = "_lblInseritore_2"
+        Me._lblInseritore_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblInseritore_2.Size = New System.Drawing.Size(147, 16)
+        Me._lblInseritore_2.TabIndex = 177
+        Me._lblInseritore_2.Tag = "1228"
+        Me._lblInseritore_2.Text = "Descrizione Tastiera : **"
+        Me._lblInseritore_2.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblLinea_7.AutoSize = True
+        Me._lblLinea_7.BackColor = System.Drawing.SystemColors.Control
+        Me._lblLinea_7.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblLinea_7.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblLinea_7.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblLinea.SetIndex(Me._lblLinea_7, CType(7, Short))
+        Me._lblLinea_7.Location = New System.Drawing.Point(184, 64)
+        Me._lblLinea_7.Name = "_lblLinea_7"
+        Me._lblLinea_7.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblLinea_7.Size = New System.Drawing.Size(72, 16)
+        Me._lblLinea_7.TabIndex = 86
+        Me._lblLinea_7.Tag = "1093"
+        Me._lblLinea_7.Text = "Secondi **"
+        Me._lblLinea_7.Visible = False
+        Me._lblLinea_6.BackColor = System.Drawing.SystemColors.Control
+        Me._lblLinea_6.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblLinea_6.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblLinea_6.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblLinea.SetIndex(Me._lblLinea_6, CType(6, Short))
+        Me._lblLinea_6.Location = New System.Drawing.Point(109, 49)
+        Me._lblLinea_6.Name = "_lblLinea_6"
+        Me._lblLinea_6.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblLinea_6.Size = New System.Drawing.Size(135, 15)
+        Me._lblLinea_6.TabIndex = 85
+        Me._lblLinea_6.Tag = "1222"
+        Me._lblLinea_6.Text = "Tempo di interrogazione **"
+        Me._lblLinea_6.Visible = False
+        Me._lblLinea_5.AutoSize = True
+        Me._lblLinea_5.BackColor = System.Drawing.SystemColors.Control
+        Me._lblLinea_5.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblLinea_5.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblLinea_5.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblLinea.SetIndex(Me._lblLinea_5, CType(5, Short))
+        Me._lblLinea_5.Location = New System.Drawing.Point(189, 28)
+        Me._lblLinea_5.Name = "_lblLinea_5"
+        Me._lblLinea_5.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblLinea_5.Size = New System.Drawing.Size(64, 16)
+        Me._lblLinea_5.TabIndex = 84
+        Me._lblLinea_5.Tag = "1221"
+        Me._lblLinea_5.Text = "Implusi **"
+        Me._lblLinea_5.Visible = False
+        Me._lblLinea_4.AutoSize = True
+        Me._lblLinea_4.BackColor = System.Drawing.SystemColors.Control
+        Me._lblLinea_4.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblLinea_4.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblLinea_4.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblLinea.SetIndex(Me._lblLinea_4, CType(4, Short))
+        Me._lblLinea_4.Location = New System.Drawing.Point(173, 83)
+        Me._lblLinea_4.Name = "_lblLinea_4"
+        Me._lblLinea_4.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblLinea_4.Size = New System.Drawing.Size(83, 16)
+        Me._lblLinea_4.TabIndex = 83
+        Me._lblLinea_4.Tag = "1153"
+        Me._lblLinea_4.Text = "Sensibilit� **"
+        Me._lblLinea_4.Visible = False
+        Me._lblLineeAssociate_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblLineeAssociate_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblLineeAssociate_1.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblLineeAssociate_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblLineeAssociate.SetIndex(Me._lblLineeAssociate_1, CType(1, Short))
+        Me._lblLineeAssociate_1.Location = New System.Drawing.Point(277, 136)
+        Me._lblLineeAssociate_1.Name = "_lblLineeAssociate_1"
+        Me._lblLineeAssociate_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblLineeAssociate_1.Size = New System.Drawing.Size(133, 19)
+        Me._lblLineeAssociate_1.TabIndex = 200
+        Me._lblLineeAssociate_1.Tag = "1268"
+        Me._lblLineeAssociate_1.Text = "Linee Associate **"
+        Me._lblLineeAssociate_0.BackColor = System.Drawing.SystemColors.Control
+        Me._lblLineeAssociate_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblLineeAssociate_0.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblLineeAssociate_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblLineeAssociate.SetIndex(Me._lblLineeAssociate_0, CType(0, Short))
+        Me._lblLineeAssociate_0.Location = New System.Drawing.Point(17, 136)
+        Me._lblLineeAssociate_0.Name = "_lblLineeAssociate_0"
+        Me._lblLineeAssociate_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblLineeAssociate_0.Size = New System.Drawing.Size(134, 19)
+        Me._lblLineeAssociate_0.TabIndex = 199
+        Me._lblLineeAssociate_0.Tag = "1267"
+        Me._lblLineeAssociate_0.Text = "Linee Associate **"
+        Me._lblMPE_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblMPE_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblMPE_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblMPE_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblMPE.SetIndex(Me._lblMPE_1, CType(1, Short))
+        Me._lblMPE_1.Location = New System.Drawing.Point(18, 99)
+        Me._lblMPE_1.Name = "_lblMPE_1"
+        Me._lblMPE_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblMPE_1.Size = New System.Drawing.Size(154, 16)
+        Me._lblMPE_1.TabIndex = 578
+        Me._lblMPE_1.Tag = "1264"
+        Me._lblMPE_1.Text = "Descrizione Modulo : **"
+        Me._lblMPE_1.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblMPE_0.BackColor = System.Drawing.SystemColors.Control
+        Me._lblMPE_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblMPE_0.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblMPE_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblMPE.SetIndex(Me._lblMPE_0, CType(0, Short))
+        Me._lblMPE_0.Location = New System.Drawing.Point(18, 72)
+        Me._lblMPE_0.Name = "_lblMPE_0"
+        Me._lblMPE_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblMPE_0.Size = New System.Drawing.Size(154, 16)
+        Me._lblMPE_0.TabIndex = 577
+        Me._lblMPE_0.Tag = "1772"
+        Me._lblMPE_0.Text = "Nome Modulo : **"
+        Me._lblMPE_0.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblModAscolto_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblModAscolto_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblModAscolto_2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblModAscolto_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblModAscolto.SetIndex(Me._lblModAscolto_2, CType(2, Short))
+        Me._lblModAscolto_2.Location = New System.Drawing.Point(6, 153)
+        Me._lblModAscolto_2.Name = "_lblModAscolto_2"
+        Me._lblModAscolto_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblModAscolto_2.Size = New System.Drawing.Size(126, 16)
+        Me._lblModAscolto_2.TabIndex = 228
+        Me._lblModAscolto_2.Tag = "1315"
+        Me._lblModAscolto_2.Text = "Nome Modulo : ***"
+        Me._lblModAscolto_2.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblModAscolto_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblModAscolto_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblModAscolto_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblModAscolto_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblModAscolto.SetIndex(Me._lblModAscolto_1, CType(1, Short))
+        Me._lblModAscolto_1.Location = New System.Drawing.Point(6, 111)
+        Me._lblModAscolto_1.Name = "_lblModAscolto_1"
+        Me._lblModAscolto_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblModAscolto_1.Size = New System.Drawing.Size(126, 16)
+        Me._lblModAscolto_1.TabIndex = 227
+        Me._lblModAscolto_1.Tag = "1314"
+        Me._lblModAscolto_1.Text = "Nome Modulo : ***"
+        Me._lblModAscolto_1.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblModAscolto_0.BackColor = System.Drawing.SystemColors.Control
+        Me._lblModAscolto_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblModAscolto_0.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblModAscolto_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblModAscolto.SetIndex(Me._lblModAscolto_0, CType(0, Short))
+        Me._lblModAscolto_0.Location = New System.Drawing.Point(9, 86)
+        Me._lblModAscolto_0.Name = "_lblModAscolto_0"
+        Me._lblModAscolto_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblModAscolto_0.Size = New System.Drawing.Size(123, 16)
+        Me._lblModAscolto_0.TabIndex = 226
+        Me._lblModAscolto_0.Tag = "1313"
+        Me._lblModAscolto_0.Text = "Nome Modulo : ***"
+        Me._lblModAscolto_0.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblModulOUT_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblModulOUT_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblModulOUT_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblModulOUT_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblModulOUT.SetIndex(Me._lblModulOUT_1, CType(1, Short))
+        Me._lblModulOUT_1.Location = New System.Drawing.Point(10, 71)
+        Me._lblModulOUT_1.Name = "_lblModulOUT_1"
+        Me._lblModulOUT_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblModulOUT_1.Size = New System.Drawing.Size(137, 20)
+        Me._lblModulOUT_1.TabIndex = 196
+        Me._lblModulOUT_1.Tag = "1264"
+        Me._lblModulOUT_1.Text = "Descrizione **"
+        Me._lblModuloIN_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblModuloIN_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblModuloIN_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblModuloIN_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblModuloIN.SetIndex(Me._lblModuloIN_1, CType(1, Short))
+        Me._lblModuloIN_1.Location = New System.Drawing.Point(10, 82)
+        Me._lblModuloIN_1.Name = "_lblModuloIN_1"
+        Me._lblModuloIN_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblModuloIN_1.Size = New System.Drawing.Size(123, 20)
+        Me._lblModuloIN_1.TabIndex = 65
+        Me._lblModuloIN_1.Tag = "1264"
+        Me._lblModuloIN_1.Text = "Descrizione **"
+        Me._lblModuloIN_0.AutoSize = True
+        Me._lblModuloIN_0.BackColor = System.Drawing.SystemColors.MenuText
+        Me._lblModuloIN_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblModuloIN_0.Font = New System.Drawing.Font("Arial", 24.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblModuloIN_0.ForeColor = System.Drawing.Color.White
+        Me.lblModuloIN.SetIndex(Me._lblModuloIN_0, CType(0, Short))
+        Me._lblModuloIN_0.Location = New System.Drawing.Point(15, 19)
+        Me._lblModuloIN_0.Name = "_lblModuloIN_0"
+        Me._lblModuloIN_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblModuloIN_0.Size = New System.Drawing.Size(64, 46)
+        Me._lblModuloIN_0.TabIndex = 64
+        Me._lblModuloIN_0.Text = "16"
+        Me._lblModuloOUT_0.AutoSize = True
+        Me._lblModuloOUT_0.BackColor = System.Drawing.SystemColors.MenuText
+        Me._lblModuloOUT_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblModuloOUT_0.Font = New System.Drawing.Font("Arial", 24.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblModuloOUT_0.ForeColor = System.Drawing.Color.White
+        Me.lblModuloOUT.SetIndex(Me._lblModuloOUT_0, CType(0, Short))
+        Me._lblModuloOUT_0.Location = New System.Drawing.Point(6, 15)
+        Me._lblModuloOUT_0.Name = "_lblModuloOUT_0"
+        Me._lblModuloOUT_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblModuloOUT_0.Size = New System.Drawing.Size(64, 46)
+        Me._lblModuloOUT_0.TabIndex = 197
+        Me._lblModuloOUT_0.Text = "16"
+        Me._lblPartArea_1.AutoSize = True
+        Me._lblPartArea_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblPartArea_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblPartArea_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblPartArea_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPartArea.SetIndex(Me._lblPartArea_1, CType(1, Short))
+        Me._lblPartArea_1.Location = New System.Drawing.Point(6, 50)
+        Me._lblPartArea_1.Name = "_lblPartArea_1"
+        Me._lblPartArea_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblPartArea_1.Size = New System.Drawing.Size(69, 16)
+        Me._lblPartArea_1.TabIndex = 221
+        Me._lblPartArea_1.Tag = "1337"
+        Me._lblPartArea_1.Text = "Label1 ***"
+        Me._lblPartArea_0.AutoSize = True
+        Me._lblPartArea_0.BackColor = System.Drawing.SystemColors.Control
+        Me._lblPartArea_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblPartArea_0.Font = New System.Drawing.Font("Arial", 24.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblPartArea_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPartArea.SetIndex(Me._lblPartArea_0, CType(0, Short))
+        Me._lblPartArea_0.Location = New System.Drawing.Point(355, 11)
+        Me._lblPartArea_0.Name = "_lblPartArea_0"
+        Me._lblPartArea_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblPartArea_0.Size = New System.Drawing.Size(204, 46)
+        Me._lblPartArea_0.TabIndex = 220
+        Me._lblPartArea_0.Text = "Label1 ***"
+        Me._lblPartizione_3.BackColor = System.Drawing.SystemColors.Control
+        Me._lblPartizione_3.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblPartizione_3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblPartizione_3.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPartizione.SetIndex(Me._lblPartizione_3, CType(3, Short))
+        Me._lblPartizione_3.Location = New System.Drawing.Point(59, 105)
+        Me._lblPartizione_3.Name = "_lblPartizione_3"
+        Me._lblPartizione_3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblPartizione_3.Size = New System.Drawing.Size(147, 16)
+        Me._lblPartizione_3.TabIndex = 46
+        Me._lblPartizione_3.Tag = "1147"
+        Me._lblPartizione_3.Text = "Tipo Partizione : **"
+        Me._lblPartizione_3.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblPartizione_3.Visible = False
+        Me._lblPartizione_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblPartizione_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblPartizione_2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblPartizione_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPartizione.SetIndex(Me._lblPartizione_2, CType(2, Short))
+        Me._lblPartizione_2.Location = New System.Drawing.Point(59, 78)
+        Me._lblPartizione_2.Name = "_lblPartizione_2"
+        Me._lblPartizione_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblPartizione_2.Size = New System.Drawing.Size(147, 16)
+        Me._lblPartizione_2.TabIndex = 45
+        Me._lblPartizione_2.Tag = "1146"
+        Me._lblPartizione_2.Text = "Area : **"
+        Me._lblPartizione_2.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblPartizione_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblPartizione_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblPartizione_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblPartizione_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPartizione.SetIndex(Me._lblPartizione_1, CType(1, Short))
+        Me._lblPartizione_1.Location = New System.Drawing.Point(59, 52)
+        Me._lblPartizione_1.Name = "_lblPartizione_1"
+        Me._lblPartizione_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblPartizione_1.Size = New System.Drawing.Size(147, 16)
+        Me._lblPartizione_1.TabIndex = 44
+        Me._lblPartizione_1.Tag = "1145"
+        Me._lblPartizione_1.Text = "Descriione Partizione : **"
+        Me._lblPartizione_1.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblPartizione_0.BackColor = System.Drawing.SystemColors.Control
+        Me._lblPartizione_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblPartizione_0.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblPartizione_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPartizione.SetIndex(Me._lblPartizione_0, CType(0, Short))
+        Me._lblPartizione_0.Location = New System.Drawing.Point(59, 25)
+        Me._lblPartizione_0.Name = "_lblPartizione_0"
+        Me._lblPartizione_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblPartizione_0.Size = New System.Drawing.Size(147, 16)
+        Me._lblPartizione_0.TabIndex = 43
+        Me._lblPartizione_0.Tag = "1144"
+        Me._lblPartizione_0.Text = "Nome Partizzione : **"
+        Me._lblPartizione_0.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblProgOr_3.BackColor = System.Drawing.SystemColors.Control
+        Me._lblProgOr_3.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblProgOr_3.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblProgOr_3.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblProgOr.SetIndex(Me._lblProgOr_3, CType(3, Short))
+        Me._lblProgOr_3.Location = New System.Drawing.Point(13, 67)
+        Me._lblProgOr_3.Name = "_lblProgOr_3"
+        Me._lblProgOr_3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblProgOr_3.Size = New System.Drawing.Size(307, 13)
+        Me._lblProgOr_3.TabIndex = 256
+        Me._lblProgOr_3.Tag = "1353"
+        Me._lblProgOr_3.Text = "Label1"
+        Me._lblProgOr_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblProgOr_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblProgOr_2.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblProgOr_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblProgOr.SetIndex(Me._lblProgOr_2, CType(2, Short))
+        Me._lblProgOr_2.Location = New System.Drawing.Point(13, 20)
+        Me._lblProgOr_2.Name = "_lblProgOr_2"
+        Me._lblProgOr_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblProgOr_2.Size = New System.Drawing.Size(307, 13)
+        Me._lblProgOr_2.TabIndex = 255
+        Me._lblProgOr_2.Tag = "1352"
+        Me._lblProgOr_2.Text = "Label1"
+        Me._lblProgOr_0.BackColor = System.Drawing.SystemColors.Control
+        Me._lblProgOr_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblProgOr_0.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblProgOr_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblProgOr.SetIndex(Me._lblProgOr_0, CType(0, Short))
+        Me._lblProgOr_0.Location = New System.Drawing.Point(639, 58)
+        Me._lblProgOr_0.Name = "_lblProgOr_0"
+        Me._lblProgOr_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblProgOr_0.Size = New System.Drawing.Size(120, 13)
+        Me._lblProgOr_0.TabIndex = 253
+        Me._lblProgOr_0.Tag = "1349"
+        Me._lblProgOr_0.Text = "Label1"
+        Me._lblTSF_3.BackColor = System.Drawing.SystemColors.Control
+        Me._lblTSF_3.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblTSF_3.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblTSF_3.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblTSF.SetIndex(Me._lblTSF_3, CType(3, Short))
+        Me._lblTSF_3.Location = New System.Drawing.Point(244, 48)
+        Me._lblTSF_3.Name = "_lblTSF_3"
+        Me._lblTSF_3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblTSF_3.Size = New System.Drawing.Size(54, 19)
+        Me._lblTSF_3.TabIndex = 669
+        Me._lblTSF_3.Tag = "1093"
+        Me._lblTSF_3.Text = "Secondi ***"
+        Me._lblTSF_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblTSF_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblTSF_1.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblTSF_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblTSF.SetIndex(Me._lblTSF_1, CType(1, Short))
+        Me._lblTSF_1.Location = New System.Drawing.Point(28, 48)
+        Me._lblTSF_1.Name = "_lblTSF_1"
+        Me._lblTSF_1.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me._lblTSF_1.Size = New System.Drawing.Size(148, 19)
+        Me._lblTSF_1.TabIndex = 666
+        Me._lblTSF_1.Tag = "5083"
+        Me._lblTSF_1.Text = "Tempo di Reset:***"
+        Me._lblTSF_1.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblTSF_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblTSF_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblTSF_2.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblTSF_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblTSF.SetIndex(Me._lblTSF_2, CType(2, Short))
+        Me._lblTSF_2.Location = New System.Drawing.Point(244, 21)
+        Me._lblTSF_2.Name = "_lblTSF_2"
+        Me._lblTSF_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblTSF_2.Size = New System.Drawing.Size(54, 19)
+        Me._lblTSF_2.TabIndex = 664
+        Me._lblTSF_2.Tag = "1093"
+        Me._lblTSF_2.Text = "Secondi ***"
+        Me._lblTSF_0.BackColor = System.Drawing.SystemColors.Control
+        Me._lblTSF_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblTSF_0.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblTSF_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblTSF.SetIndex(Me._lblTSF_0, CType(0, Short))
+        Me._lblTSF_0.Location = New System.Drawing.Point(28, 23)
+        Me._lblTSF_0.Name = "_lblTSF_0"
+        Me._lblTSF_0.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me._lblTSF_0.Size = New System.Drawing.Size(148, 19)
+        Me._lblTSF_0.TabIndex = 662
+        Me._lblTSF_0.Tag = "5082"
+        Me._lblTSF_0.Text = "Tempo di Inibizione:***"
+        Me._lblTSF_0.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblTastiera_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblTastiera_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblTastiera_2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblTastiera_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblTastiera.SetIndex(Me._lblTastiera_2, CType(2, Short))
+        Me._lblTastiera_2.Location = New System.Drawing.Point(7, 146)
+        Me._lblTastiera_2.Name = "_lblTastiera_2"
+        Me._lblTastiera_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblTastiera_2.Size = New System.Drawing.Size(147, 16)
+        Me._lblTastiera_2.TabIndex = 126
+        Me._lblTastiera_2.Tag = "1228"
+        Me._lblTastiera_2.Text = "Descrizione Tastiera : **"
+        Me._lblTastiera_2.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblTastiera_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblTastiera_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblTastiera_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblTastiera_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblTastiera.SetIndex(Me._lblTastiera_1, CType(1, Short))
+        Me._lblTastiera_1.Location = New System.Drawing.Point(7, 109)
+        Me._lblTastiera_1.Name = "_lblTastiera_1"
+        Me._lblTastiera_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblTastiera_1.Size = New System.Drawing.Size(147, 16)
+        Me._lblTastiera_1.TabIndex = 124
+        Me._lblTastiera_1.Tag = "1227"
+        Me._lblTastiera_1.Text = "Descrizione Tastiera : **"
+        Me._lblTastiera_1.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblTastiera_0.BackColor = System.Drawing.SystemColors.Control
+        Me._lblTastiera_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblTastiera_0.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblTastiera_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblTastiera.SetIndex(Me._lblTastiera_0, CType(0, Short))
+        Me._lblTastiera_0.Location = New System.Drawing.Point(7, 82)
+        Me._lblTastiera_0.Name = "_lblTastiera_0"
+        Me._lblTastiera_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblTastiera_0.Size = New System.Drawing.Size(147, 16)
+        Me._lblTastiera_0.TabIndex = 122
+        Me._lblTastiera_0.Tag = "1226"
+        Me._lblTastiera_0.Text = "Nome Tastiera : **"
+        Me._lblTastiera_0.TextAlign = System.Drawing.ContentAlignment.TopRight
+        Me._lblUscita_4.BackColor = System.Drawing.SystemColors.Control
+        Me._lblUscita_4.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblUscita_4.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblUscita_4.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblUscita.SetIndex(Me._lblUscita_4, CType(4, Short))
+        Me._lblUscita_4.Location = New System.Drawing.Point(67, 75)
+        Me._lblUscita_4.Name = "_lblUscita_4"
+        Me._lblUscita_4.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblUscita_4.Size = New System.Drawing.Size(117, 19)
+        Me._lblUscita_4.TabIndex = 118
+        Me._lblUscita_4.Tag = "1174"
+        Me._lblUscita_4.Text = "Aree di appartenenza** :"
+        Me._lblUscita_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblUscita_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblUscita_2.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblUscita_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblUscita.SetIndex(Me._lblUscita_2, CType(2, Short))
+        Me._lblUscita_2.Location = New System.Drawing.Point(67, 48)
+        Me._lblUscita_2.Name = "_lblUscita_2"
+        Me._lblUscita_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblUscita_2.Size = New System.Drawing.Size(114, 13)
+        Me._lblUscita_2.TabIndex = 98
+        Me._lblUscita_2.Tag = "1162"
+        Me._lblUscita_2.Text = "Descrizione Uscita **:"
+        Me._lblUscita_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblUscita_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblUscita_1.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblUscita_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblUscita.SetIndex(Me._lblUscita_1, CType(1, Short))
+        Me._lblUscita_1.Location = New System.Drawing.Point(67, 23)
+        Me._lblUscita_1.Name = "_lblUscita_1"
+        Me._lblUscita_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblUscita_1.Size = New System.Drawing.Size(114, 13)
+        Me._lblUscita_1.TabIndex = 96
+        Me._lblUscita_1.Tag = "1161"
+        Me._lblUscita_1.Text = "Nome Uscita **:"
+        Me._lblUscita_0.AutoSize = True
+        Me._lblUscita_0.BackColor = System.Drawing.Color.Black
+        Me._lblUscita_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblUscita_0.Font = New System.Drawing.Font("Arial", 24.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblUscita_0.ForeColor = System.Drawing.Color.White
+        Me.lblUscita.SetIndex(Me._lblUscita_0, CType(0, Short))
+        Me._lblUscita_0.Location = New System.Drawing.Point(6, 16)
+        Me._lblUscita_0.Name = "_lblUscita_0"
+        Me._lblUscita_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblUscita_0.Size = New System.Drawing.Size(64, 46)
+        Me._lblUscita_0.TabIndex = 95
+        Me._lblUscita_0.Text = "16"
+        Me._lblUtenti_12.AutoSize = True
+        Me._lblUtenti_12.BackColor = System.Drawing.SystemColors.Control
+        Me._lblUtenti_12.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblUtenti_12.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblUtenti_12.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblUtenti.SetIndex(Me._lblUtenti_12, CType(12, Short))
+        Me._lblUtenti_12.Location = New System.Drawing.Point(369, 18)
+        Me._lblUtenti_12.Name = "_lblUtenti_12"
+        Me._lblUtenti_12.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblUtenti_12.Size = New System.Drawing.Size(136, 16)
+        Me._lblUtenti_12.TabIndex = 475
+        Me._lblUtenti_12.Tag = "1295"
+        Me._lblUtenti_12.Text = "Partizioni dell'area **"
+        Me._lblUtenti_11.AutoSize = True
+        Me._lblUtenti_11.BackColor = System.Drawing.SystemColors.Control
+        Me._lblUtenti_11.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblUtenti_11.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblUtenti_11.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblUtenti.SetIndex(Me._lblUtenti_11, CType(11, Short))
+        Me._lblUtenti_11.Location = New System.Drawing.Point(43, 18)
+        Me._lblUtenti_11.Name = "_lblUtenti_11"
+        Me._lblUtenti_11.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblUtenti_11.Size = New System.Drawing.Size(136, 16)
+        Me._lblUtenti_11.TabIndex = 474
+        Me._lblUtenti_11.Tag = "1083"
+        Me._lblUtenti_11.Text = "Partizioni dell'area **"
+        Me._lblUtenti_3.BackColor = System.Drawing.SystemColors.Control
+        Me._lblUtenti_3.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblUtenti_3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblUtenti_3.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblUtenti.SetIndex(Me._lblUtenti_3, CType(3, Short))
+        Me._lblUtenti_3.Location = New System.Drawing.Point(7, 80)
+        Me._lblUtenti_3.Name = "_lblUtenti_3"
+        Me._lblUtenti_3.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblUtenti_3.Size = New System.Drawing.Size(147, 24)
+        Me._lblUtenti_3.TabIndex = 485
+        Me._lblUtenti_3.Tag = "1292"
+        Me._lblUtenti_3.Text = "Descrizione Utente : **"
+        Me._lblUtenti_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblUtenti_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblUtenti_2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblUtenti_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblUtenti.SetIndex(Me._lblUtenti_2, CType(2, Short))
+        Me._lblUtenti_2.Location = New System.Drawing.Point(6, 106)
+        Me._lblUtenti_2.Name = "_lblUtenti_2"
+        Me._lblUtenti_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblUtenti_2.Size = New System.Drawing.Size(194, 22)
+        Me._lblUtenti_2.TabIndex = 483
+        Me._lblUtenti_2.Tag = "1228"
+        Me._lblUtenti_2.Text = "Descrizione Utente : **"
+        Me._lblUtenti_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblUtenti_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblUtenti_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblUtenti_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblUtenti.SetIndex(Me._lblUtenti_1, CType(1, Short))
+        Me._lblUtenti_1.Location = New System.Drawing.Point(6, 49)
+        Me._lblUtenti_1.Name = "_lblUtenti_1"
+        Me._lblUtenti_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblUtenti_1.Size = New System.Drawing.Size(194, 24)
+        Me._lblUtenti_1.TabIndex = 482
+        Me._lblUtenti_1.Tag = "1291"
+        Me._lblUtenti_1.Text = "Nome Utente : **"
+        Me._lblUtenti_0.BackColor = System.Drawing.Color.Black
+        Me._lblUtenti_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblUtenti_0.Font = New System.Drawing.Font("Arial", 13.5!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblUtenti_0.ForeColor = System.Drawing.Color.White
+        Me.lblUtenti.SetIndex(Me._lblUtenti_0, CType(0, Short))
+        Me._lblUtenti_0.Location = New System.Drawing.Point(6, 15)
+        Me._lblUtenti_0.Name = "_lblUtenti_0"
+        Me._lblUtenti_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblUtenti_0.Size = New System.Drawing.Size(394, 24)
+        Me._lblUtenti_0.TabIndex = 480
+        Me._lblUtenti_0.Text = "16"
+        Me._lblUtenti_0.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me._lblcanale_2.BackColor = System.Drawing.SystemColors.Control
+        Me._lblcanale_2.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblcanale_2.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblcanale_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblcanale.SetIndex(Me._lblcanale_2, CType(2, Short))
+        Me._lblcanale_2.Location = New System.Drawing.Point(72, 57)
+        Me._lblcanale_2.Name = "_lblcanale_2"
+        Me._lblcanale_2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblcanale_2.Size = New System.Drawing.Size(92, 18)
+        Me._lblcanale_2.TabIndex = 307
+        Me._lblcanale_2.Tag = "1401"
+        Me._lblcanale_2.Text = "Label1"
+        Me._lblcanale_1.BackColor = System.Drawing.SystemColors.Control
+        Me._lblcanale_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblcanale_1.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblcanale_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblcanale.SetIndex(Me._lblcanale_1, CType(1, Short))
+        Me._lblcanale_1.Location = New System.Drawing.Point(72, 22)
+        Me._lblcanale_1.Name = "_lblcanale_1"
+        Me._lblcanale_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblcanale_1.Size = New System.Drawing.Size(92, 21)
+        Me._lblcanale_1.TabIndex = 305
+        Me._lblcanale_1.Tag = "1400"
+        Me._lblcanale_1.Text = "Label1"
+        Me._lblcanale_0.AutoSize = True
+        Me._lblcanale_0.BackColor = System.Drawing.Color.Black
+        Me._lblcanale_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lblcanale_0.Font = New System.Drawing.Font("Arial", 24.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lblcanale_0.ForeColor = System.Drawing.Color.White
+        Me.lblcanale.SetIndex(Me._lblcanale_0, CType(0, Short))
+        Me._lblcanale_0.Location = New System.Drawing.Point(9, 10)
+        Me._lblcanale_0.Name = "_lblcanale_0"
+        Me._lblcanale_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lblcanale_0.Size = New System.Drawing.Size(64, 46)
+        Me._lblcanale_0.TabIndex = 304
+        Me._lblcanale_0.Text = "16"
+        Me._lstLineeAssociate_1.BackColor = System.Drawing.SystemColors.Window
+        Me._lstLineeAssociate_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lstLineeAssociate_1.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lstLineeAssociate_1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.lstLineeAssociate.SetIndex(Me._lstLineeAssociate_1, CType(1, Short))
+        Me._lstLineeAssociate_1.ItemHeight = 16
+        Me._lstLineeAssociate_1.Location = New System.Drawing.Point(260, 156)
+        Me._lstLineeAssociate_1.Name = "_lstLineeAssociate_1"
+        Me._lstLineeAssociate_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lstLineeAssociate_1.Size = New System.Drawing.Size(184, 228)
+        Me._lstLineeAssociate_1.Sorted = True
+        Me._lstLineeAssociate_1.TabIndex = 202
+        Me._lstLineeAssociate_0.BackColor = System.Drawing.SystemColors.Window
+        Me._lstLineeAssociate_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lstLineeAssociate_0.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lstLineeAssociate_0.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.lstLineeAssociate.SetIndex(Me._lstLineeAssociate_0, CType(0, Short))
+        Me._lstLineeAssociate_0.ItemHeight = 16
+        Me._lstLineeAssociate_0.Location = New System.Drawing.Point(17, 156)
+        Me._lstLineeAssociate_0.Name = "_lstLineeAssociate_0"
+        Me._lstLineeAssociate_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lstLineeAssociate_0.Size = New System.Drawing.Size(189, 228)
+        Me._lstLineeAssociate_0.Sorted = True
+        Me._lstLineeAssociate_0.TabIndex = 201
+        Me._lstUtenteUscita_1.BackColor = System.Drawing.SystemColors.Window
+        Me._lstUtenteUscita_1.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lstUtenteUscita_1.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lstUtenteUscita_1.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.lstUtenteUscita.SetIndex(Me._lstUtenteUscita_1, CType(1, Short))
+        Me._lstUtenteUscita_1.ItemHeight = 16
+        Me._lstUtenteUscita_1.Location = New System.Drawing.Point(347, 38)
+        Me._lstUtenteUscita_1.Name = "_lstUtenteUscita_1"
+        Me._lstUtenteUscita_1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me._lstUtenteUscita_1.Size = New System.Drawing.Size(258, 148)
+        Me._lstUtenteUscita_1.TabIndex = 470
+        Me._lstUtenteUscita_0.BackColor = System.Drawing.SystemColors.Window
+        Me._lstUtenteUscita_0.Cursor = System.Windows.Forms.Cursors.Default
+        Me._lstUtenteUscita_0.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me._lstUtenteUscita_0.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.lstUtenteUscita.SetIndex(Me._lstUtenteUscita_0, CType(0, Short))
+        Me._lstUtenteUscita_0.ItemHeight = 16
+        Me._lstUtenteUscita_0.Location = New System.Drawing.Point(43, 38)
+        Me._lstUtenteUscita_0.Name = "_lstUtenteUscita_0"
+        Me._lstUtenteUscita_0.RightToLeft = System.Windows.Forms.RightToLeft.No
+    End Sub
+
+End Class
