@@ -633,7 +633,7 @@ Public Class CE64Plant
         xDoc = New Xml.XmlDocument
 
         ' Verifica se esiste il file Config.xml file
-        Dim absPath As String = fullpath & "\" & "Config.XML"
+        Dim absPath As String = IO.Path.Combine(fullpath, "Config.XML")
         ' xDoc has already been replaced by an empty document, so this False return still discards
         ' the document loaded before.
         If Not (IO.File.Exists(absPath)) Then Return False

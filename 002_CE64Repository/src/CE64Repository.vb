@@ -32,7 +32,7 @@ Public Class CE64Repository
         '\DocumentModify\CE64Repository\PSPlant_XXX
         Dim plant_folder As String
         'modificato 15/5/14 per utilizzare la cartella %localappdata% che evita problemi di riscrittura cartelle
-        plant_folder = System.Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Programmer Sicurezza\Repository"
+        plant_folder = Path.Combine(System.Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Programmer Sicurezza", "Repository")
 
 
         Return plant_folder
@@ -43,7 +43,7 @@ Public Class CE64Repository
 
         ' One log file per day, named from the date in dd_MM_yyyy form; entries are appended to
         ' it.
-        Using w As StreamWriter = File.AppendText(GetRepositoryFolder() + "\Log__" & DateTime.Now.ToString("dd_MM_yyyy") & ".txt")
+        Using w As StreamWriter = File.AppendText(Path.Combine(GetRepositoryFolder(), "Log__" & DateTime.Now.ToString("dd_MM_yyyy") & ".txt"))
             Log(tracciaMessage, w)
         End Using
 
@@ -73,7 +73,7 @@ Public Class CE64Repository
         folder_name = GetRepositoryFolder()
 
         If Not String.IsNullOrEmpty(folder_name) Then
-            folder_name = folder_name & "\" & sPlantFolderPrefix & plant_key
+            folder_name = Path.Combine(folder_name, sPlantFolderPrefix & plant_key)
 
             If Not Directory.Exists(folder_name) Then
 
@@ -97,7 +97,7 @@ Public Class CE64Repository
                     ' Base name is the first XML file's name without folder or extension, e.g.
                     ' "...\PSPLANT_ABC\Config.XML" gives "Config".
                     base_file_name = config_filenames(0).Replace(".XML", "")
-                    Dim pos_name As Integer = base_file_name.LastIndexOf("\")
+                    Dim pos_name As Integer = base_file_name.LastIndexOf(Path.DirectorySeparatorChar)
                     base_file_name = base_file_name.Substring(pos_name + 1, base_file_name.Length - pos_name - 1)
                     plant_found = True
 
@@ -133,7 +133,7 @@ Public Class CE64Repository
 
                         ' Key is the folder name with the prefix removed, e.g.
                         ' "...\Repository\PSPLANT_ABC" gives "ABC".
-                        Dim key As String = dir.Substring(dir.LastIndexOf("\") + 1).Replace(sPlantFolderPrefix, String.Empty)
+                        Dim key As String = dir.Substring(dir.LastIndexOf(Path.DirectorySeparatorChar) + 1).Replace(sPlantFolderPrefix, String.Empty)
                         Dim actPlant As New CE64Plant(key)
 
                         ' Only plants whose own Load succeeds are listed.
@@ -185,7 +185,7 @@ Public Class CE64Repository
                 If cartella = "" Then 'se cartella=""
                     ' With the default repository each plant saves to its own PSPLANT_<key>
                     ' folder; with an explicit cartella every plant saves into that same folder.
-                    ifolder = ifolder & "\" & sPlantFolderPrefix & listOfPlants.Values(i).Key
+                    ifolder = Path.Combine(ifolder, sPlantFolderPrefix & listOfPlants.Values(i).Key)
                 End If
 
                 'FROM D1.3 PER BUG DI CARTELLA ELIMINATA IN REPOSITORY MANUALMENTE
