@@ -1340,7 +1340,7 @@ Friend Class CArea
     Public Sub Importa(ByRef NomeProFile As String)
         ' Five characters. The buffer length passed below adds one for the terminating null, and
         ' longer values are cut to fit.
-        Dim cVal As New FixedLengthString(5)
+        Dim cVal As New Compatibility.VB6.FixedLengthString(5)
 
         'Numero
         mArea.Numero = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str1067"), 1, NomeProFile)

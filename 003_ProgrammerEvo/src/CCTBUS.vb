@@ -92,7 +92,7 @@ Friend Class CCTBUS
     Public Sub New(ByVal m As CModuloEsterno, ByVal parent As CCentrale)
         MyBase.New(m, parent)
         ' possible solo supporre CTBUS Base
-        Tipo = modCE64.MPEType.CTBUS
+        Tipo = modCE64.MPEType.CT_BUS
         ' When the source module already has this type, the defaults are not built. The channel
         ' and connection collections then stay empty until AddCanale and AddConnessione fill them.
         If m.Tipo <> Tipo Then Class_Initialize_Renamed()
@@ -109,7 +109,7 @@ Friend Class CCTBUS
     Public Sub New(ByVal parent As CCentrale)
         MyBase.New(parent)
         ' possible solo supporre CTBUS Base
-        Tipo = modCE64.MPEType.CTBUS
+        Tipo = modCE64.MPEType.CT_BUS
         Class_Initialize_Renamed()
     End Sub
 
@@ -126,7 +126,7 @@ Friend Class CCTBUS
         MyBase.ToBeSent = False
         ' For any other Tipo both maxima stay 0, so no channels or connections are created.
         Select Case Tipo
-            Case modCE64.MPEType.CTBUS, modCE64.MPEType.CT_BUS_FULL
+            Case modCE64.MPEType.CT_BUS, modCE64.MPEType.CT_BUS_FULL
                 mNMAX_CANALI = 32
                 mNMAX_CONN = 64
             Case modCE64.MPEType.CT_BUS_GSM, modCE64.MPEType.CT_BUS_GSM_ONLY
@@ -175,7 +175,7 @@ Friend Class CCTBUS
                 .Nome = GetLocaleString(IDLingua, "str" & CStr(1346)) & " " & i.ToString("00")
                 ' k is a Byte. An upper bound of 255 would overflow when the loop steps past it.
                 For k = 0 To 254
-                    .Opzioni(k) = 0
+                    .Evento(k) = 0
                 Next k
             End With
             ' Keys are "N01" to "N32" or "N40". StringaEvento looks channels up by these keys.
@@ -319,7 +319,7 @@ Friend Class CCTBUS
         Dim c1 As CCanale
         For Each c1 In mCanali
             Select Case Tipo
-                Case modCE64.MPEType.CTBUS, modCE64.MPEType.CT_BUS_FULL, modCE64.MPEType.CT_BUS_GSM, modCE64.MPEType.CT_BUS_GSM_ONLY
+                Case modCE64.MPEType.CT_BUS, modCE64.MPEType.CT_BUS_FULL, modCE64.MPEType.CT_BUS_GSM, modCE64.MPEType.CT_BUS_GSM_ONLY
                     ' Channels are numbered 1 to mNMAX_CANALI, so for these types every created
                     ' channel becomes present.
                     If c1.Numero <= mNMAX_CANALI Then
@@ -351,7 +351,7 @@ Friend Class CCTBUS
 
         For Each c2 In mConnessioni
             Select Case Tipo
-                Case modCE64.MPEType.CTBUS, modCE64.MPEType.CT_BUS_FULL, modCE64.MPEType.CT_BUS_GSM, modCE64.MPEType.CT_BUS_GSM_ONLY
+                Case modCE64.MPEType.CT_BUS, modCE64.MPEType.CT_BUS_FULL, modCE64.MPEType.CT_BUS_GSM, modCE64.MPEType.CT_BUS_GSM_ONLY
                     c2.Definita = True
                     c2.Area = 1
                 Case Else
@@ -386,7 +386,7 @@ Friend Class CCTBUS
     End Sub
     Public Shared Function isTypeCombinatore(ByVal Tipo As modCE64.MPEType) As Boolean
         Select Case Tipo
-            Case modCE64.MPEType.CTBUS, modCE64.MPEType.CT_BUS_FULL, modCE64.MPEType.CT_BUS_GSM, modCE64.MPEType.CT_BUS_GSM_ONLY
+            Case modCE64.MPEType.CT_BUS, modCE64.MPEType.CT_BUS_FULL, modCE64.MPEType.CT_BUS_GSM, modCE64.MPEType.CT_BUS_GSM_ONLY
                 Return True
             Case Else
                 Return False
@@ -505,7 +505,7 @@ Friend Class CCTBUS
         Dim CC1 As CConnessione = Nothing
         Dim CN1 As CCanale = Nothing
         Select Case Tipo
-            Case modCE64.MPEType.CTBUS, modCE64.MPEType.CT_BUS_FULL, modCE64.MPEType.CT_BUS_GSM_ONLY, modCE64.MPEType.CT_BUS_GSM
+            Case modCE64.MPEType.CT_BUS, modCE64.MPEType.CT_BUS_FULL, modCE64.MPEType.CT_BUS_GSM_ONLY, modCE64.MPEType.CT_BUS_GSM
                 Select Case Evento.Tipo(0)
                     Case EvCTBus.RT_WR_EVENT_CALL_RESULT
                         str1 = str1 & GetLocaleString(IDLingua, "str" & CStr(8089))

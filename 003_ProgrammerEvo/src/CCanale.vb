@@ -236,6 +236,47 @@ Friend Class CCanale
         End Set
     End Property
 
+    ''' <summary>
+    ''' Names the callers use for EventoAssociato: t and Item read it, Evento writes it, Date (slots
+    ''' 1 to 42) and Ore (43 to 84) are the test days and hours read from the panel, CanaliVocali the
+    ''' voice messages. NEventi is slot 0, the number of linked events.
+    ''' </summary>
+    Public ReadOnly Property t(ByVal Indice As Byte) As Short
+        Get
+            Return EventoAssociato(Indice)
+        End Get
+    End Property
+    Public ReadOnly Property Item(ByVal Indice As Byte) As Short
+        Get
+            Return EventoAssociato(Indice)
+        End Get
+    End Property
+    Public ReadOnly Property CanaliVocali(ByVal Indice As Byte) As Short
+        Get
+            Return EventoAssociato(Indice)
+        End Get
+    End Property
+    Public WriteOnly Property Evento(ByVal Indice As Byte) As Short
+        Set(ByVal Value As Short)
+            EventoAssociato(Indice) = Value
+        End Set
+    End Property
+    Public WriteOnly Property [Date](ByVal Indice As Byte) As Short
+        Set(ByVal Value As Short)
+            EventoAssociato(Indice) = Value
+        End Set
+    End Property
+    Public WriteOnly Property Ore(ByVal Indice As Byte) As Short
+        Set(ByVal Value As Short)
+            EventoAssociato(Indice) = Value
+        End Set
+    End Property
+    Public ReadOnly Property NEventi() As Short
+        Get
+            Return mCanale.EventoAssociato(0)
+        End Get
+    End Property
+
     Public Property IntervalloTest() As Byte
         Get
             IntervalloTest = mCanale.IntervalloTest

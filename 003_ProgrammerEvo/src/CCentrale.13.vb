@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class CCentrale
-    Const OLD_FILE_STR As Integer = 16 * 15
 
     ''' <summary>
     ''' Reads ModPro.dat and updates one key of one keypad: its two actions, their area or output
@@ -252,9 +251,9 @@ Partial Friend Class CCentrale
         FileOpen(hNewFile, nomefile, OpenMode.Binary, OpenAccess.Default)
         CodModello = Pelromex.Utils.GetFamigliaCentrale(Me.ModelloCentrale)
 
-        ' Only CE040-family panels are parsed; for any other family the file is just closed. The
+        ' Only DEFENDER-family panels are parsed; for any other family the file is just closed. The
         ' function returns True in every case.
-        If CodModello = Pelromex.Utils.PanelFamily.CE040 Then
+        If CodModello = Pelromex.Utils.PanelFamily.DEFENDER Then
             If Err.Number = 0 Then
                 FileGet(hNewFile, NumRK, 1)
                 FileGet(hNewFile, CodOp, 3)

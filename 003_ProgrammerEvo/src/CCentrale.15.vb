@@ -11,17 +11,8 @@ Partial Friend Class CCentrale
 
     'Centrale
     '''''''''' PROPRIET└ PRIVATE                            ''
-    Private mUtenti As Collection
-    Private mModuliInput As Collection
-    Private mModuliOutput As Collection
-    Private mTastiere As Collection
-    Private mInseritori As Collection
-    Private mModuliAudio As Collection
-    Private NumRK As Short
-    Private CodOp As Byte
     'PROPRIET└ PUBLIC
     '''''''''' PROPRIET└ PUBLIC
-    Public Numero As Short
 
     'Function for validate a new user code
     Public Function VerificaCodice(ByVal CurrUser As CUtente, ByRef NewCode As String) As Short

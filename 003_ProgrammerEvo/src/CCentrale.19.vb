@@ -4,10 +4,6 @@ Option Explicit On
 Partial Friend Class CCentrale
 
 #Region "Declarations"
-    ''' <summary>
-    ''' Used as the upper-nibble mask (bits 4-7) when NUsciteRem is packed into byte 14.
-    ''' </summary>
-    Private Const OLD_FILE_STR As Integer = &HF0 '240
 
 #End Region
 

@@ -83,10 +83,10 @@ Partial Friend Class CCentrale
         modCE64.AggiornaModello(mProgrammer.ModelloCentrale)
         ModelloCentrale = mProgrammer.ModelloCentrale
 
-        ' Only the EVO_192 family is loaded. For any other family, the programmer record, the
+        ' Only the DEFENDER family is loaded. For any other family, the programmer record, the
         ' model and AggiornaModello have already been applied before the file is closed.
         Select Case GetFamigliaCentrale(CType(mProgrammer.ModelloCentrale, PanelModel))
-            Case PanelFamily.EVO_192
+            Case PanelFamily.DEFENDER
                 MaxLen = NMAX_USCITE + NMAX_TASTIERE * NMAX_LED_TASTIERE
             Case Else
                 FileClose(FileNumber)
@@ -146,7 +146,7 @@ Partial Friend Class CCentrale
                     End If
                     fmainform.ADebug("Letta LINEA " & LclLinea.Numero)
                     LclLinea = Nothing
-                Case USCITA
+                Case UserCE64.USCITA
                     LclUscita = New CUscita(Me)
                     posizione = posizione + LclUscita.Carica(FileNumber, posizione)
                     If mUscite.Count < NMAX_USCITE + NMAX_TASTIERE * NMAX_LED_TASTIERE Then
@@ -154,7 +154,7 @@ Partial Friend Class CCentrale
                     End If
                     fmainform.ADebug("Letta USCITA " & LclUscita.Numero)
                     LclUscita = Nothing
-                Case INPUT
+                Case UserCE64.INPUT
                     LclModuloIN = New CModuloInOut(CModuloInOut.INPUT_MODULE_ON_MPE, Me)
                     posizione = posizione + LclModuloIN.Carica(FileNumber, posizione)
                     If mModuliInput.Count < NMAX_MODULI_INPUT + 1 Then
@@ -199,11 +199,11 @@ Partial Friend Class CCentrale
                     End If
                     fmainform.ADebug("Letta AUDIO " & LclModuloAudio.Numero)
                     LclModuloAudio = Nothing
-                Case UTENTE
+                Case UserCE64.UTENTE
                     LclUtente = New CUtente(Me)
                     posizione = posizione + LclUtente.Carica(FileNumber, posizione)
                     Select Case GetFamigliaCentrale(ModelloCentrale)
-                        Case PanelFamily.EVO_192
+                        Case PanelFamily.DEFENDER
                             ' Users are added with no count limit. Numbers 0 to NMAX_UTENTI get
                             ' "XU" plus two digits. NMAX_UTENTI_PROTOCOLLO + 1 gives "XM1",
                             ' because the offset is subtracted. NMAX_UTENTI_PROTOCOLLO + 2 gives
@@ -246,7 +246,7 @@ Partial Friend Class CCentrale
                     LclCanale = New CCanale(Me)
                     posizione = posizione + LclCanale.Carica(FileNumber, posizione)
                     Select Case GetFamigliaCentrale(ModelloCentrale)
-                        Case PanelFamily.EVO_192
+                        Case PanelFamily.DEFENDER
                             ' A channel is kept only if the MPE it names was loaded earlier in the
                             ' file. Otherwise it is read, skipped and dropped.
                             Dim moduloMpe As CModuloEsterno = GetMPE(LclCanale.ModuloEsterno)
@@ -274,11 +274,11 @@ Partial Friend Class CCentrale
                         End If
                     End If
                     LclDialler = Nothing
-                Case NUMERO
+                Case UserCE64.NUMERO
                     LclConnessione = New CConnessione(Me)
                     posizione = posizione + LclConnessione.Carica(FileNumber, posizione)
                     Select Case GetFamigliaCentrale(ModelloCentrale)
-                        Case PanelFamily.EVO_192
+                        Case PanelFamily.DEFENDER
                             ' A connection is attached only to an already loaded MPE that is a
                             ' combinatore. In every other case it is read and discarded.
                             Dim moduloMpe As CModuloEsterno = GetMPE(LclConnessione.ModuloEsterno)
@@ -397,7 +397,7 @@ Partial Friend Class CCentrale
                     fmainform.ADebug("ev " & SubTask & " " & TagNumber)
 
                     Select Case Chr(SubTask)
-                        Case USCITA
+                        Case UserCE64.USCITA
                             'Legge l'uscita relativa all'evento
                             Dim LclUscita As CUscita = (CType(mUscite.Item("U" & TagNumber.ToString("00")), CUscita))
                             If LclUscita IsNot Nothing Then

@@ -62,7 +62,7 @@ Partial Friend Class CCentrale
             ' --------------------------------------------------------------------------------
             Dim strElemento As String = String.Empty
             ' This default stays in force when the file has no MODELLO element. AggiornaModello,
-            ' the Helios limit change and the progress maximum run only when MODELLO is met, so
+            ' the DEFENDER limit change and the progress maximum run only when MODELLO is met, so
             ' MODELLO is expected before the item sections.
             ModelloCentrale = 3
             Try
@@ -93,8 +93,8 @@ Partial Friend Class CCentrale
                             AggiornaModello(ModelloCentrale)
 
                             '' Increase size for America
-                            If GetFamigliaCentrale(CType(ModelloCentrale, PanelModel)) = PanelFamily.Helios Then
-                                ' Helios outputs also cover every keypad LED, so the output limit
+                            If GetFamigliaCentrale(CType(ModelloCentrale, PanelModel)) = PanelFamily.DEFENDER Then
+                                ' DEFENDER outputs also cover every keypad LED, so the output limit
                                 ' grows by keypads × LEDs per keypad (for example 4 keypads × 8
                                 ' LEDs adds 32). This runs before the progress maximum is
                                 ' computed, so that maximum includes the larger output count.
@@ -120,8 +120,8 @@ Partial Friend Class CCentrale
                                     NMAX_CONN + 15 + NMAX_CHIAVI_EL + NMAX_SERIALS
 
                             '' Increase size for America
-                            If GetFamigliaCentrale(CType(ModelloCentrale, PanelModel)) = PanelFamily.Helios Then
-                                ' Helios adds a second NMAX_USCITE term, which is already the
+                            If GetFamigliaCentrale(CType(ModelloCentrale, PanelModel)) = PanelFamily.DEFENDER Then
+                                ' DEFENDER adds a second NMAX_USCITE term, which is already the
                                 ' enlarged value, plus per-MPE channel and connection steps. The
                                 ' base maximum above counts actions once per area (NMAX_AZIONI *
                                 ' NMAX_AREE) because action keys include the area.
@@ -153,7 +153,7 @@ Partial Friend Class CCentrale
                         ' LINEE
                         ' --------------------------------------------------------------------------------
                         Case "LINEE"
-                            For Each xLinea As XmlNode In xCentrale.ChildNodes
+                            For Each xLinea As XmlNode In node.ChildNodes
                                 ' Only siblings that CLinea accepts are loaded. A rejected node is
                                 ' skipped without a progress step.
                                 If CLinea.IsValidNode(xLinea) Then
@@ -173,7 +173,7 @@ Partial Friend Class CCentrale
                         ' USCITE
                         ' --------------------------------------------------------------------------------
                         Case "USCITE"
-                            For Each xUscita As XmlNode In xCentrale.ChildNodes
+                            For Each xUscita As XmlNode In node.ChildNodes
                                 ' Outputs are keyed "U" plus the padded number. A load failure
                                 ' aborts with False.
                                 If CUscita.IsValidNode(xUscita) Then
@@ -193,7 +193,7 @@ Partial Friend Class CCentrale
                         ' TASTIERE
                         ' --------------------------------------------------------------------------------
                         Case "TASTIERE"
-                            For Each xtastiera As XmlNode In xCentrale.ChildNodes
+                            For Each xtastiera As XmlNode In node.ChildNodes
                                 If CTastiera.IsValidNode(xtastiera) Then
                                     LclTastiera = New CTastiera(Me)
                                     If LclTastiera.LoadFromXml(xtastiera) Then
@@ -219,7 +219,7 @@ Partial Friend Class CCentrale
                         ' AREE
                         ' --------------------------------------------------------------------------------
                         Case "AREE"
-                            For Each xAree As XmlNode In xCentrale.ChildNodes
+                            For Each xAree As XmlNode In node.ChildNodes
                                 If CArea.IsValidNode(xAree) Then
                                     LclArea = New CArea(Me)
                                     If LclArea.LoadFromXml(xAree) Then
@@ -239,7 +239,7 @@ Partial Friend Class CCentrale
                         ' PARTIZIONI
                         ' --------------------------------------------------------------------------------
                         Case "PARTIZIONI"
-                            For Each xPartizione As XmlNode In xCentrale.ChildNodes
+                            For Each xPartizione As XmlNode In node.ChildNodes
                                 If CPartizione.IsValidNode(xPartizione) Then
                                     Dim Partizione As New CPartizione(Me)
                                     If Partizione.LoadFromXml(xPartizione) Then
@@ -258,7 +258,7 @@ Partial Friend Class CCentrale
                         ' MODULI DI INPUT
                         ' --------------------------------------------------------------------------------
                         Case "MODULIIN"
-                            For Each xModuloInput As XmlNode In xCentrale.ChildNodes
+                            For Each xModuloInput As XmlNode In node.ChildNodes
                                 LclModuloIN = New CModuloInOut(2, Me)
                                 If LclModuloIN.LoadFromXml(xModuloInput) Then
                                     ' As with keypads, absent modules are kept but not flagged as
@@ -280,7 +280,7 @@ Partial Friend Class CCentrale
                         ' MODULI DI OUTPUT
                         ' --------------------------------------------------------------------------------
                         Case "MODULIOUT"
-                            For Each xModuloOutput As XmlNode In xCentrale.ChildNodes
+                            For Each xModuloOutput As XmlNode In node.ChildNodes
                                 LclModuloOUT = New CModuloInOut(3, Me)
                                 If LclModuloOUT.LoadFromXml(xModuloOutput) Then
                                     If LclModuloOUT.Presente Then
@@ -298,7 +298,7 @@ Partial Friend Class CCentrale
                         ' INSERITORI
                         ' --------------------------------------------------------------------------------
                         Case "INSERITORI"
-                            For Each xInseritore As XmlNode In xCentrale.ChildNodes
+                            For Each xInseritore As XmlNode In node.ChildNodes
                                 If CInseritore.IsValidNode(xInseritore) Then
                                     LclInseritore = New CInseritore(Me)
                                     If LclInseritore.LoadFromXml(xInseritore) Then
@@ -322,7 +322,7 @@ Partial Friend Class CCentrale
                         ' MODULI AUDIO
                         ' --------------------------------------------------------------------------------
                         Case "MODULIAUDIO"
-                            For Each xModuloAudio As XmlNode In xCentrale.ChildNodes
+                            For Each xModuloAudio As XmlNode In node.ChildNodes
                                 If CMicrofono.IsValidNode(xModuloAudio) Then
 
                                     LclModuloAudio = New CMicrofono(Me)
@@ -343,7 +343,7 @@ Partial Friend Class CCentrale
                         ' UTENTI
                         ' --------------------------------------------------------------------------------
                         Case "UTENTI"
-                            For Each xUtente As XmlNode In xCentrale.ChildNodes
+                            For Each xUtente As XmlNode In node.ChildNodes
                                 If CUtente.IsValidNode(xUtente) Then
                                     LclUtente = New CUtente(Me)
                                     If LclUtente.LoadFromXml(xUtente) Then
@@ -365,10 +365,10 @@ Partial Friend Class CCentrale
                         ' --------------------------------------------------------------------------------
                         Case "UTENTIS"
                             Dim n As Integer = 1
-                            For Each xUtente As XmlNode In xCentrale.ChildNodes
+                            For Each xUtente As XmlNode In node.ChildNodes
                                 ' Bug aperto 1233
                                 Select Case GetFamigliaCentrale(CType(ModelloCentrale, PanelModel))
-                                    Case PanelFamily.Helios
+                                    Case PanelFamily.DEFENDER
 
                                         ' Inutile andare oltre la XM02
                                         If Not n > 2 Then
@@ -382,6 +382,7 @@ Partial Friend Class CCentrale
                                                         LclStr = "XTI"
                                                 End Select
                                                 mUtenti.Add(LclUtente, LclStr)
+                                                n += 1
                                             Else
                                                 Return False
                                             End If
@@ -390,7 +391,7 @@ Partial Friend Class CCentrale
                                             LclUtente = Nothing
                                         End If
 
-                                    ' Only Helios panels load special users. Other families read
+                                    ' Only DEFENDER panels load special users. Other families read
                                     ' nothing from this section and add no progress step.
                                     Case Else
                                 End Select
@@ -414,7 +415,7 @@ Partial Friend Class CCentrale
                         ' FESTE
                         ' --------------------------------------------------------------------------------
                         Case "FESTE"
-                            For Each xFesta As XmlNode In xCentrale.ChildNodes
+                            For Each xFesta As XmlNode In node.ChildNodes
                                 If CFeste.IsValidNode(xFesta) Then
                                     LclFesta = New CFeste(Me)
                                     If LclFesta.LoadFromXml(xFesta) Then
@@ -433,7 +434,7 @@ Partial Friend Class CCentrale
                         ' AZIONI
                         ' --------------------------------------------------------------------------------
                         Case "AZIONI"
-                            For Each XmlAzione As XmlNode In xCentrale.ChildNodes
+                            For Each XmlAzione As XmlNode In node.ChildNodes
                                 If CAzione.IsValidNode(XmlAzione) Then
                                     LclAzione = New CAzione(Me)
                                     If LclAzione.LoadFromXml(XmlAzione) Then
@@ -454,7 +455,7 @@ Partial Friend Class CCentrale
                         ' CANALI
                         ' --------------------------------------------------------------------------------
                         Case "CANALI"
-                            For Each xCanale As XmlNode In xCentrale.ChildNodes
+                            For Each xCanale As XmlNode In node.ChildNodes
                                 If CCanale.IsValidNode(xCanale) Then
                                     LclCanale = New CCanale(Me)
                                     If LclCanale.LoadFromXml(xCanale) Then
@@ -473,7 +474,7 @@ Partial Friend Class CCentrale
                         ' DIALLERS
                         ' --------------------------------------------------------------------------------
                         Case "DIALLERS"
-                            Dim xDialler As XmlNode = xCentrale.FirstChild
+                            Dim xDialler As XmlNode = node.FirstChild
                             If xDialler IsNot Nothing Then
                                 If mDialler.LoadFromXml(xDialler) Then
                                     i += 1
@@ -505,7 +506,7 @@ Partial Friend Class CCentrale
                         ' Any failing item returns False at once, and items already added stay in
                         ' their collections.
                         Case "TAGS"
-                            For Each xATag As XmlNode In xCentrale.ChildNodes
+                            For Each xATag As XmlNode In node.ChildNodes
                                 If CTags.IsValidNode(xATag) Then
                                     lclTag = New CTags(Me)
                                     If lclTag.LoadFromXml(xATag) Then
@@ -521,7 +522,7 @@ Partial Friend Class CCentrale
                             Next
 
                         Case "SERIALS"
-                            For Each xATag As XmlNode In xCentrale.ChildNodes
+                            For Each xATag As XmlNode In node.ChildNodes
                                 If CSerials.IsValidNode(xATag) Then
                                     lclserials = New CSerials(Me)
                                     If lclserials.LoadFromXml(xATag) Then
@@ -537,7 +538,7 @@ Partial Friend Class CCentrale
                             Next
 
                         Case "MODULIESTERNI"
-                            For Each xATag As XmlNode In xCentrale.ChildNodes
+                            For Each xATag As XmlNode In node.ChildNodes
                                 If CModuloEsterno.IsValidNode(xATag) Then
                                     LclModuloEsterno = New CModuloEsterno(Me)
                                     If LclModuloEsterno.LoadFromXml(xATag) Then

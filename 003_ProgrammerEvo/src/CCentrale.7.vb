@@ -81,10 +81,10 @@ Partial Friend Class CCentrale
                     .Presente = True
                     .HasBeenRead = True
                 Else
-                    ' Expansion slots get a name only on Millennium. Other families keep whatever
+                    ' Expansion slots get a name only on DEFENDER. Other families keep whatever
                     ' name the constructor set.
                     Select Case GetFamigliaCentrale(ModelloCentrale)
-                        Case PanelFamily.Millennium
+                        Case PanelFamily.DEFENDER
                             .Nome = GetLocaleString(IDLingua, "str8118") & " " & Format(i, "0")
                     End Select
                     .Presente = False
@@ -106,7 +106,7 @@ Partial Friend Class CCentrale
         '*****************************************************************************************
 
         Select Case GetFamigliaCentrale(ModelloCentrale)
-            Case PanelFamily.Millennium
+            Case PanelFamily.DEFENDER
                 ' As with inputs, the last index is the on-board output module. Outputs below
                 ' reference it through ModuloUscite.
                 For i = 0 To NMAX_MODULI_OUTPUT
@@ -231,7 +231,7 @@ Partial Friend Class CCentrale
         '                       Creazione numero max di uscite possibili
         '*****************************************************************************************
         Select Case GetFamigliaCentrale(ModelloCentrale)
-            Case PanelFamily.Millennium
+            Case PanelFamily.DEFENDER
                 For i = 1 To NMAX_USCITE
                     LclUscita = New CUscita(Me)
                     With LclUscita
@@ -431,7 +431,7 @@ Partial Friend Class CCentrale
 
 
         Select Case GetFamigliaCentrale(ModelloCentrale)
-            Case PanelFamily.Millennium
+            Case PanelFamily.DEFENDER
 
                 '*****************************************************************************************
                 '                           Creazione numero max di UTENTI possibili
@@ -508,7 +508,7 @@ Partial Friend Class CCentrale
         '*****************************************************************************************
         Dim k As Short
         Select Case GetFamigliaCentrale(ModelloCentrale)
-            Case PanelFamily.Millennium
+            Case PanelFamily.DEFENDER
                 ' Protocol users use keys "XM1" and "XTI", not the "XUnn" form, so they never
                 ' collide with the ordinary users even though they share mUtenti.
                 For k = 1 To 2
@@ -665,9 +665,9 @@ Partial Friend Class CCentrale
                     .Area = j
                     .Nome = GetLocaleString(IDLingua, "str1343") & " " & i
                     Select Case GetFamigliaCentrale(ModelloCentrale)
-                        ' Only Millennium sets the schedule fields. Other families keep the
+                        ' Only DEFENDER sets the schedule fields. Other families keep the
                         ' constructor's values.
-                        Case PanelFamily.Millennium
+                        Case PanelFamily.DEFENDER
                             .Settimana = 255
                             .AnnoInizio = 2008
                             .AnnoFine = 2060
@@ -734,7 +734,7 @@ Partial Friend Class CCentrale
             lclserials = Nothing
         Next
         Select Case GetFamigliaCentrale(ModelloCentrale)
-            Case PanelFamily.Millennium
+            Case PanelFamily.DEFENDER
 
                 '********************************************************************************************
                 '                                 creazione moduli wireless

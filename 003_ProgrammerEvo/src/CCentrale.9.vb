@@ -120,7 +120,7 @@ Friend Partial Class CCentrale
         'Uscite
         Select Case GetFamigliaCentrale(ModelloCentrale)
 
-            Case PanelFamily.CE64TEVO
+            Case PanelFamily.DEFENDER
 
                 ' The output table is emptied first, so unassigned outputs and absent keypads
                 ' leave no rows from an earlier setup.
@@ -221,7 +221,7 @@ Friend Partial Class CCentrale
         'Elimino tutti i pin sul DB per evitare pin residui da vecchie programmazioni che non devono essere visualizzati
         Select Case GetFamigliaCentrale(ModelloCentrale)
 
-            Case PanelFamily.CE64TEVO
+            Case PanelFamily.DEFENDER
                 ' A primary key on Numero is needed before Rows.Find can look users up by number.
                 rkUtenti.Table.PrimaryKey = New DataColumn() {rkUtenti.Table.Columns("Numero")}
 
@@ -278,7 +278,7 @@ Friend Partial Class CCentrale
 
 
         Select Case GetFamigliaCentrale(ModelloCentrale)
-            Case PanelFamily.CE64TEVO
+            Case PanelFamily.DEFENDER
                 ''CREO MODULI PROGRAMMABILI
                 For Each LclModuloEsterno In mModPro
                     LclModuloEsterno.CreaDBReport()

@@ -40,10 +40,6 @@ Partial Friend Class CCentrale
 	
 	Private mPanel As rkPanelVO
 	
-	Private Structure rkProgrammerVO
-		Dim Riservato As Byte
-	End Structure
-	
 	Private mProgrammer As rkProgrammerVO
 	
 	Private mNomeFile As String

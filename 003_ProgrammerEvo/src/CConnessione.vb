@@ -72,11 +72,11 @@ Friend Class CConnessione
 					If mParentPanel.EditEnabled Then
 						famigliaCentrale = GetFamigliaCentrale(mParentPanel.ModelloCentrale) '06/07/2011 RemoteInterface
 						Select Case famigliaCentrale
-							Case PanelFamily.FM
+							Case PanelFamily.DEFENDER
 								Dim modulo As CModuloEsterno
 								modulo = mParentPanel.GetMPE(mConnessione.ModuloAssociato)
 								If Not modulo Is Nothing Then
-									' CType throws if the module returned for an FM panel is not a
+									' CType throws if the module returned for a DEFENDER panel is not a
 									' CCTBUS.
 									CType(modulo, CCTBUS).TobeSent_Nomi(5) = True
 									modulo.AzzeraCRC(0) '2.1.0 151 centrale
@@ -99,7 +99,7 @@ Friend Class CConnessione
 			' parent throws here.
 			famigliaCentrale = GetFamigliaCentrale(mParentPanel.ModelloCentrale) '06/07/2011 RemoteInterface
 			Select Case famigliaCentrale
-				Case PanelFamily.FM
+				Case PanelFamily.DEFENDER
 					' strSezione, the INI section used by Esporta and Importa, is built only here
 					' and in the setter, so Numero must be read or set before either runs. It
 					' embeds ModuloAssociato, so after a ModuloEsterno change the section name is
@@ -119,7 +119,7 @@ Friend Class CConnessione
 			Dim famigliaCentrale As PanelFamily '06/07/2011 RemoteInterface
 			famigliaCentrale = GetFamigliaCentrale(mParentPanel.ModelloCentrale) '06/07/2011 RemoteInterface
 			Select Case famigliaCentrale
-				Case PanelFamily.FM
+				Case PanelFamily.DEFENDER
 					strSezione = GetLocaleString(IDLingua, "str" & 1345) & " " & VB6.Format(mConnessione.Numero, "00") & "-" & VB6.Format(mConnessione.ModuloAssociato, "0")
 				Case Else
 			End Select
@@ -127,7 +127,7 @@ Friend Class CConnessione
 	End Property
 	
 	''' <summary>
-	''' Clears the CRC of the external module in ModuloAssociato, only on an FM panel with editing
+	''' Clears the CRC of the external module in ModuloAssociato, only on a DEFENDER panel with editing
 	''' enabled.
 	''' </summary>
 	Private Sub AzzeraCRCconn(ByVal Numero As Integer)
@@ -138,7 +138,7 @@ Friend Class CConnessione
 			If mParentPanel.EditEnabled Then
 				famigliaCentrale = GetFamigliaCentrale(mParentPanel.ModelloCentrale)
 				Select Case famigliaCentrale
-					Case PanelFamily.FM
+					Case PanelFamily.DEFENDER
 						modulo = mParentPanel.GetMPE(mConnessione.ModuloAssociato)
 						If Not modulo Is Nothing Then
 							modulo.AzzeraCRC(0)
@@ -183,13 +183,13 @@ Friend Class CConnessione
 		Get
 			' Indice is 1-based: 1 to 4 map to CH_Attivanti(0..3) and 5 to CH_Attivanti5, each
 			' byte holding eight channels. Other indices read 0, and so does every index on a
-			' non-FM panel. Indice 0 makes the Byte subtraction overflow.
+			' non-DEFENDER panel. Indice 0 makes the Byte subtraction overflow.
 			Dim famigliaCentrale As PanelFamily '06/07/2011 RemoteInterface
 			'NOTA: modificata assegnazione indice perchè ora i canali iniziano da 1 (fino a 34)
 			Indice = Indice - 1
 			famigliaCentrale = GetFamigliaCentrale(mParentPanel.ModelloCentrale) '06/07/2011 RemoteInterface
 			Select Case famigliaCentrale
-				Case PanelFamily.FM
+				Case PanelFamily.DEFENDER
 					
 					Select Case Indice
 						Case 0 To 0 + 3
@@ -203,12 +203,12 @@ Friend Class CConnessione
 		Set(ByVal Value As Byte)
 			'NOTA: modificata assegnazione indice perchè ora i canali iniziano da 1 (fino a 34)
 			Indice = Indice - 1
-			' Writes to indices outside 1 to 5, or on a non-FM panel, are dropped without error.
+			' Writes to indices outside 1 to 5, or on a non-DEFENDER panel, are dropped without error.
 			Dim famigliaCentrale As PanelFamily '06/07/2011 RemoteInterface
 			Dim modulo As CModuloEsterno
 			famigliaCentrale = GetFamigliaCentrale(mParentPanel.ModelloCentrale) '06/07/2011 RemoteInterface
 			Select Case famigliaCentrale
-				Case PanelFamily.FM
+				Case PanelFamily.DEFENDER
 					Select Case Indice
 						Case 0 To 0 + 3
 							If mConnessione.CH_Attivanti(Indice) <> Value Then
@@ -239,6 +239,35 @@ Friend Class CConnessione
 	End Property
 	
 	'Dichiaro il numero telefonico della connessione
+	''' <summary>
+	''' Names the callers use for CH_Attivanti, the 1-based mask of the linked channels (bytes 1 to
+	''' 5): Connessioni in the pages, CodiceRapporto when sending, Date when reading, Opzioni when
+	''' clearing.
+	''' </summary>
+	Public Property Connessioni(ByVal Indice As Byte) As Byte
+		Get
+			Return CH_Attivanti(Indice)
+		End Get
+		Set(ByVal Value As Byte)
+			CH_Attivanti(Indice) = Value
+		End Set
+	End Property
+	Public ReadOnly Property CodiceRapporto(ByVal Indice As Byte) As Byte
+		Get
+			Return CH_Attivanti(Indice)
+		End Get
+	End Property
+	Public WriteOnly Property [Date](ByVal Indice As Byte) As Byte
+		Set(ByVal Value As Byte)
+			CH_Attivanti(Indice) = Value
+		End Set
+	End Property
+	Public WriteOnly Property Opzioni(ByVal Indice As Byte) As Byte
+		Set(ByVal Value As Byte)
+			CH_Attivanti(Indice) = Value
+		End Set
+	End Property
+	
 	Public Property NumeroTelefonico() As String
 		Get
 			NumeroTelefonico = Trim(mConnessione.NumeroTel)
@@ -305,14 +334,14 @@ Friend Class CConnessione
 		WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1057), CStr(mConnessione.Definita), NomeProFile)
 		WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1051), CStr(mConnessione.Area), NomeProFile)
 		' UBound is 3, so keys 1 to 4 are written here; key 5, the phone number and the module go
-		' out only for FM panels. Importa reads the same keys.
+		' out only for DEFENDER panels. Importa reads the same keys.
 		For CRkOffset = 0 To UBound(mConnessione.CH_Attivanti)
 			WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1386) & CRkOffset + 1 & ":", CStr(mConnessione.CH_Attivanti(CRkOffset)), NomeProFile)
 		Next 
 		Dim famigliaCentrale As PanelFamily '06/07/2011 RemoteInterface
 		famigliaCentrale = GetFamigliaCentrale(mParentPanel.ModelloCentrale) '06/07/2011 RemoteInterface
 		Select Case famigliaCentrale
-			Case PanelFamily.FM
+			Case PanelFamily.DEFENDER
 				WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1386) & 5 & ":", CStr(mConnessione.CH_Attivanti5), NomeProFile)
 				WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1387), Trim(mConnessione.NumeroTel), NomeProFile)
 				WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1768) & ":", Trim(CStr(mConnessione.ModuloAssociato)), NomeProFile)
@@ -337,7 +366,7 @@ Friend Class CConnessione
 		Dim famigliaCentrale As PanelFamily '06/07/2011 RemoteInterface
 		famigliaCentrale = GetFamigliaCentrale(mParentPanel.ModelloCentrale) '06/07/2011 RemoteInterface
 		Select Case famigliaCentrale
-			Case PanelFamily.FM
+			Case PanelFamily.DEFENDER
 				mConnessione.CH_Attivanti5 = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1386) & 5 & ":", 0, NomeProFile)
 				GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1387), "", mConnessione.NumeroTel, Len(mConnessione.NumeroTel) + 1, NomeProFile)
 				mConnessione.ModuloAssociato = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1768) & ":", 0, NomeProFile)
@@ -355,7 +384,7 @@ Friend Class CConnessione
 		Dim famigliaCentrale As PanelFamily '06/07/2011 RemoteInterface
 		famigliaCentrale = GetFamigliaCentrale(mParentPanel.ModelloCentrale) '06/07/2011 RemoteInterface
 		Select Case famigliaCentrale
-			Case PanelFamily.FM
+			Case PanelFamily.DEFENDER
 				rsCon = rkConnessioni.Table
 				
 				'Setto il campo chiave della tabella delle connessioni
@@ -449,7 +478,7 @@ Friend Class CConnessione
 		
 		famigliaCentrale = GetFamigliaCentrale(mParentPanel.ModelloCentrale) '06/07/2011 RemoteInterface
 		Select Case famigliaCentrale
-			Case PanelFamily.FM
+			Case PanelFamily.DEFENDER
 				If tvwCorr.Name = "trvwCentrale" Then
 					' Only the tree named trvwCentrale gets nodes. A connection with Area 0 gets
 					' none, and one appears only under a root whose last character equals its
@@ -501,7 +530,7 @@ Friend Class CConnessione
 		If mParentPanel Is Nothing = False Then
 			famigliaCentrale = GetFamigliaCentrale(mParentPanel.ModelloCentrale) '06/07/2011 RemoteInterface
 			Select Case famigliaCentrale
-				Case PanelFamily.FM
+				Case PanelFamily.DEFENDER
 				Case Else
 			End Select
 		End If

@@ -134,6 +134,20 @@ Friend Class CDialler
             End Try
         End Set
     End Property
+    ''' <summary>
+    ''' Names the callers use for Opzioni (option bytes 1 to 3): Config in the dialler page,
+    ''' ReportLine for the defaults of a new panel.
+    ''' </summary>
+    Public ReadOnly Property Config(ByVal Indice As Byte) As Byte
+        Get
+            Return Opzioni(Indice)
+        End Get
+    End Property
+    Public WriteOnly Property ReportLine(ByVal Indice As Byte) As Byte
+        Set(ByVal Value As Byte)
+            Opzioni(Indice) = Value
+        End Set
+    End Property
     Public Property NumeroSicurezza() As String
         Get
             'UPGRADE_WARNING: Couldn't resolve default property of object This.NumeroSicurezza. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
@@ -313,7 +327,7 @@ Friend Class CDialler
     End Function
     ''' <summary>
     ''' Each key is the localized label plus a 1-based index and a colon; for example the third
-    ''' option is the label followed by " 3:". The SIM keys are written only for the HS family,
+    ''' option is the label followed by " 3:". The SIM keys are written only for the DEFENDER family,
     ''' matching the check in Importa.
     ''' </summary>
     Public Sub Esporta(ByRef NomeProFile As String)
@@ -330,7 +344,7 @@ Friend Class CDialler
         For i = 0 To UBound(mDialler.Connessioni)
             WritePrivateProfileString(strSezione, CStr(GetLocaleString(IDLingua, "str" & CStr(1420))) & " " & CStr(i + 1) & ":", CStr(mDialler.Connessioni(i)), NomeProFile)
         Next i
-        If GetFamigliaCentrale(CInt(mParent.ModelloCentrale)) = PanelFamily.HS Then
+        If GetFamigliaCentrale(CInt(mParent.ModelloCentrale)) = PanelFamily.DEFENDER Then
             WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(5601)), CStr(mDialler.GiornoSIM), NomeProFile)
             WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(5602)), CStr(mDialler.MeseSIM), NomeProFile)
             WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(5603)), CStr(mDialler.AnnoSIM), NomeProFile)
@@ -357,9 +371,9 @@ Friend Class CDialler
             For i = 0 To UBound(.Connessioni)
                 .Connessioni(i) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & CStr(1420)) & " " & CStr(i + 1) & ":", 0, NomeProFile)
             Next i
-            If GetFamigliaCentrale(CInt(mParent.ModelloCentrale)) = PanelFamily.HS Then
-                GetPrivateProfileString(strSezione, "CRC :", "", mDialler.CodiceCRC_Centrale.ToString("X"), Len(mDialler.CodiceCRC_Centrale) + 1, NomeProFile)
-                WritePrivateProfileString(strSezione, "CRC :", mDialler.CodiceCRC_Centrale.ToString("X"), NomeProFile)
+            If GetFamigliaCentrale(CInt(mParent.ModelloCentrale)) = PanelFamily.DEFENDER Then
+                GetPrivateProfileString(strSezione, "CRC :", "", BitConverter.ToString(mDialler.CodiceCRC_Centrale), mDialler.CodiceCRC_Centrale.Length + 1, NomeProFile)
+                WritePrivateProfileString(strSezione, "CRC :", BitConverter.ToString(mDialler.CodiceCRC_Centrale), NomeProFile)
                 .GiornoSIM = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & CStr(5601)), 0, NomeProFile)
                 .MeseSIM = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & CStr(5602)), 0, NomeProFile)
                 .AnnoSIM = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & CStr(5603)), 0, NomeProFile)
@@ -368,7 +382,7 @@ Friend Class CDialler
         End With
     End Sub
     ''' <summary>
-    ''' Fills or updates one row per dialler, keyed by Numero, and only for the HS family. For other
+    ''' Fills or updates one row per dialler, keyed by Numero, and only for the DEFENDER family. For other
     ''' families the table is left as it is.
     ''' </summary>
     Public Sub CreaDBReport()
@@ -383,7 +397,7 @@ Friend Class CDialler
         Dim FA As Pelromex.Utils.PanelFamily
         FA = GetFamigliaCentrale(CInt(mParent.ModelloCentrale))
         Select Case FA
-            Case PanelFamily.HS
+            Case PanelFamily.DEFENDER
                 With rkDialler.Table
                     ' With this primary key, Rows.Find looks rows up by Numero. A second call for
                     ' the same Numero overwrites that row instead of adding another.
@@ -489,7 +503,7 @@ Friend Class CDialler
 
     ''' <summary>
     ''' The flag is set in every case. The CRC reset runs only when there is a parent, editing is
-    ''' enabled, the panel is HS and Numero is not &amp;HFF. It also needs the parent to return a
+    ''' enabled, the panel is DEFENDER and Numero is not &amp;HFF. It also needs the parent to return a
     ''' module for that Numero.
     ''' </summary>
     Private Sub SetToBeSent()
@@ -502,7 +516,7 @@ Friend Class CDialler
             Dim fa As PanelFamily
             fa = GetFamigliaCentrale(CInt(mParent.ModelloCentrale))
             Select Case fa
-                Case PanelFamily.HS
+                Case PanelFamily.DEFENDER
                     If mDialler.Numero <> &HFF Then
                         Dim Costante_Dialler As CModuloEsterno
                         Costante_Dialler = mParent.GetMPE(mDialler.Numero)

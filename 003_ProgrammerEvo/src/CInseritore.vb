@@ -228,8 +228,8 @@ Friend Class CInseritore
                         mParent.ToBeSent_Nomi(8) = True
                         l_panel_family = GetFamigliaCentrale(mParent.ModelloCentrale)
                         Select Case l_panel_family
-                            Case Pelromex.Utils.PanelFamily.PanelEvo
-                                ' Only the PanelEvo family also resets the CRC of the device
+                            Case Pelromex.Utils.PanelFamily.DEFENDER
+                                ' Only the DEFENDER family also resets the CRC of the device
                                 ' names.
                                 mParent.AzzeraCRC(CENTRALE_PARAMETRI.NOMI_OUTPUT.INSERITORI)
                         End Select
@@ -253,7 +253,7 @@ Friend Class CInseritore
                 mParent.ToBeSent_Modules(1) = True
                 l_panel_family = GetFamigliaCentrale(mParent.ModelloCentrale)
                 Select Case l_panel_family
-                    Case Pelromex.Utils.PanelFamily.PanelEvo
+                    Case Pelromex.Utils.PanelFamily.DEFENDER
                         mParent.AzzeraCRC(CENTRALE_PARAMETRI.INSERITORI)
                 End Select
             End If

@@ -4,7 +4,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
 ''' <summary>
 ''' One input line (zone) of a panel. Setters record what must be sent: the line's ToBeSend, the
-''' parent's flags, and the affected partitions, areas and input modules. On CE64T they also reset
+''' parent's flags, and the affected partitions, areas and input modules. On DEFENDER they also reset
 ''' CRCs in the parent. Most members tolerate a Nothing parent, but the constructor reads it.
 ''' </summary>
 Friend Class CLinea
@@ -453,7 +453,7 @@ Friend Class CLinea
                     If mParent.EditEnabled Then
                         mParent.ToBeSent_Nomi(0) = True
                         Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case PanelFamily.CE64T
+                            Case PanelFamily.DEFENDER
                                 mParent.AzzeraCRC(47)
                             Case PanelFamily.CE64
                         End Select
@@ -476,14 +476,14 @@ Friend Class CLinea
 
 
     ''' <summary>
-    ''' On CE64T, and only while the parent is in edit mode, this calls AzzeraCRC(7) on the parent.
+    ''' On DEFENDER, and only while the parent is in edit mode, this calls AzzeraCRC(7) on the parent.
     ''' For CE64, or with no parent, it does nothing.
     ''' </summary>
     Private Sub AzzeraCRCLinea()
         If mParent Is Nothing Then Exit Sub
         If Not mParent.EditEnabled Then Exit Sub
         Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-            Case PanelFamily.CE64T : mParent.AzzeraCRC(7)
+            Case PanelFamily.DEFENDER : mParent.AzzeraCRC(7)
             Case PanelFamily.CE64
         End Select
     End Sub
@@ -540,7 +540,7 @@ Friend Class CLinea
                     If mParent.EditEnabled Then
 
                         Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case PanelFamily.CE64T
+                            Case PanelFamily.DEFENDER
                                 mParent.AzzeraCRC(7)
                                 mParent.AzzeraCRC(5)
                                 mParent.AzzeraCRC(3)
@@ -586,7 +586,7 @@ Friend Class CLinea
                     Dim vArea As CArea
                     If mParent.EditEnabled Then
                         Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case PanelFamily.CE64T
+                            Case PanelFamily.DEFENDER
                                 mParent.AzzeraCRC(3)
                             Case PanelFamily.CE64
                         End Select
@@ -799,7 +799,7 @@ Friend Class CLinea
                 Call AzzeraCRCLinea()
             End If
             ' A changed OptSens also rewrites Impulsi directly, without using the Impulsi setter.
-            ' 0 gives 0 and 1 gives 5. 2 gives 5 on CE64T and leaves Impulsi unchanged on CE64.
+            ' 0 gives 0 and 1 gives 5. 2 gives 5 on DEFENDER and leaves Impulsi unchanged on CE64.
             ' Any other value is stored as 1 after a message, with Impulsi untouched.
             If Value <> mLinea.OptSens Then
                 Select Case Value
@@ -809,7 +809,7 @@ Friend Class CLinea
                         mLinea.Impulsi = 5
                     Case 2
                         Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case PanelFamily.CE64T
+                            Case PanelFamily.DEFENDER
                                 mLinea.Impulsi = 5
                             Case PanelFamily.CE64
                         End Select
@@ -1090,9 +1090,9 @@ Friend Class CLinea
             .OptSens = 0
             .ToBeSend = False
         End With
-        ' Only CE64T gets timing defaults; on CE64 the timings stay 0.
+        ' Only DEFENDER gets timing defaults; on CE64 the timings stay 0.
         Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-            Case PanelFamily.CE64T
+            Case PanelFamily.DEFENDER
                 With mLinea
                     .TUscita = 20
 
@@ -1260,9 +1260,9 @@ Friend Class CLinea
         'In Test
         Call WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 3541), mLinea.InTest, NomeProFile)
 
-        ' These five fields exist only for CE64T, and Importa reads them under the same condition.
+        ' These five fields exist only for DEFENDER, and Importa reads them under the same condition.
         ' The TAllarme key has " :" appended, and Importa must use exactly the same key.
-        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.CE64T Then
+        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.DEFENDER Then
             'TAllarme 
             Call WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 5096) & " :", mLinea.TAllarme, NomeProFile)
             'MaxAllLinea
@@ -1385,7 +1385,7 @@ Friend Class CLinea
         mLinea.InTest = IIf(Retstring.Value = Falso.Value, False, True)
 
         ' On CE64 these fields keep their previous values.
-        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.CE64T Then
+        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.DEFENDER Then
             'TAllarme 
             mLinea.TAllarme = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 5096) & " :", 0, NomeProFile)
 
@@ -1447,7 +1447,7 @@ Friend Class CLinea
             ' The text index is 1131 + TipoRFL; for example, TipoRFL 1 gives str1132.
             oRowLinee("TipoRFL") = GetLocaleString(IDLingua, "str" & (1131 + mLinea.TipoRFL))
             Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                Case PanelFamily.CE64T
+                Case PanelFamily.DEFENDER
                     Select Case mLinea.Tipo 'Enum rkEnumTipoLinea
                         ' The first matching Case wins, so 9 and 10 reach their own branches only
                         ' while N_TIPI_LINEA is below 9. Inside the range the text is str(1180 +
@@ -1459,7 +1459,7 @@ Friend Class CLinea
                         Case 10
                             oRowLinee("Tipo") = GetLocaleString(IDLingua, "str" & 5095)
                     End Select
-                    ' On CE64T these report columns carry TAllarme and ImpulsiConferma, and
+                    ' On DEFENDER these report columns carry TAllarme and ImpulsiConferma, and
                     ' LineaComune below carries MaxAllLinea.
                     oRowLinee("MaxDurataViolazione") = mLinea.TAllarme
                     oRowLinee("MaxDurataSupervisione") = mLinea.ImpulsiConferma
@@ -1611,12 +1611,12 @@ Friend Class CLinea
         Return rkLineaVO.IsValidNode(root)
     End Function
     ''' <summary>
-    ''' Uses the ModelloCentrale passed in, not the parent's. CE64T gives str9150 with the number
+    ''' Uses the ModelloCentrale passed in, not the parent's. DEFENDER gives str9150 with the number
     ''' unpadded (" 7"); other families give str1053 with two digits (" 07").
     ''' </summary>
     Public Function GetDefaultName(ByVal ModelloCentrale As Byte) As String
         Select Case GetFamigliaCentrale(ModelloCentrale)
-            Case PanelFamily.CE64T
+            Case PanelFamily.DEFENDER
                 Return GetLocaleString(IDLingua, "str" & 9150) & " " & mLinea.Numero.ToString("0")
         End Select
         Return GetLocaleString(IDLingua, "str" & 1053) & " " & mLinea.Numero.ToString("00")

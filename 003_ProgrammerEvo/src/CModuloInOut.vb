@@ -183,6 +183,9 @@ Friend Class CModuloInOut
 
     Private Const XML_NODE_NAME_IN As String = "MODULOIN"
     Private Const XML_NODE_NAME_OUT As String = "MODULOOUT"
+    'Tipo del modulo (indice di ToBeSent_Modules): ingressi 2, uscite 3
+    Public Const INPUT_MODULE_ON_MPE As Byte = 2
+    Public Const OUTPUT_MODULE_ON_MPE As Byte = 3
 
     ''' <summary>
     ''' Only the Numero property fills this. Esporta and Importa use it as the INI section, so it
@@ -209,7 +212,7 @@ Friend Class CModuloInOut
 
     ''' <summary>
     ''' ToBeSend is set even when there is no parent or editing is off. The panel CRCs are reset
-    ''' only for an editable Pelromex-family panel, and only the one matching the module kind.
+    ''' only for an editable DEFENDER-family panel, and only the one matching the module kind.
     ''' </summary>
     Private Sub AzzeraCRC()
         mMod.ToBeSend = True
@@ -217,7 +220,7 @@ Friend Class CModuloInOut
         If mParent.EditEnabled = False Then Exit Sub
 
         Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-            Case PanelFamily.Pelromex
+            Case PanelFamily.DEFENDER
                 If mMod.Type = TYPE_MODULO_INPUT Then
                     mParent.AzzeraCRC(CRC_INPUTS_DATA)
                 Else
@@ -276,7 +279,7 @@ Friend Class CModuloInOut
                         If mMod.Type = TYPE_MODULO_INPUT Then
                             mParent.ToBeSent_Modules(TYPE_MODULO_INPUT) = True
                             Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                                Case PanelFamily.Pelromex
+                                Case PanelFamily.DEFENDER
                                     mParent.AzzeraCRC(CRC_INPUTS_DATA)
                                     mParent.AzzeraCRC(27)
                                     mParent.AzzeraCRC(CRC_TASTIERE_DATA)
@@ -284,7 +287,7 @@ Friend Class CModuloInOut
                         Else
                             mParent.ToBeSent_Modules(3) = True
                             Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                                Case PanelFamily.Pelromex
+                                Case PanelFamily.DEFENDER
                                     mParent.AzzeraCRC(CRC_USCITE_DATA)
                                     mParent.AzzeraCRC(33)
                             End Select
@@ -322,7 +325,7 @@ Friend Class CModuloInOut
                             mParent.ToBeSent_Nomi(MODULO_INPUT_NOME) = True
                         End If
                         Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case PanelFamily.Pelromex
+                            Case PanelFamily.DEFENDER
                                 mParent.AzzeraCRC(CRC_NOMI_MODULI_EXT)
                         End Select
                     End If
@@ -383,7 +386,7 @@ Friend Class CModuloInOut
                         ' index as in Presente.
                         mParent.ToBeSent_Modules(mMod.Type) = True
                         Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case PanelFamily.Pelromex
+                            Case PanelFamily.DEFENDER
                                 If mMod.Type = TYPE_MODULO_INPUT Then
                                     mParent.AzzeraCRC(27)
                                     mParent.AzzeraCRC(CRC_INPUTS_DATA)

@@ -135,6 +135,15 @@ Friend Class CModuloWL
 #End Region
 
 #Region "Module generic constants"
+    ''' <summary>
+    ''' Positions of the virtual modules read from a wireless module, in reading order.
+    ''' </summary>
+    Public Enum mVirtPos As Byte
+        RCKSens = 0
+        Sirene = 1
+        Sens = 2
+        KeypadsDA = 3
+    End Enum
     Public Const NMAX_MODULI_VIRTUALI As Integer = 9
     Public Const MAX_VIRT_MOD_IN As Integer = 6
     Public Const MAX_VIRT_MOD_OUT As Integer = 1

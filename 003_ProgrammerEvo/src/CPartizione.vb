@@ -222,9 +222,9 @@ Friend Class CPartizione
                     If mParent.EditEnabled = True Then
                         mParent.ToBeSent_Nomi(2) = True
                         Select Case Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Utils.PanelFamily.rkCE64T:
+                            Case Utils.PanelFamily.DEFENDER:
                                 mParent.AzzeraCRC(47)
-                            Case Utils.PanelFamily.rkCE64:
+                            Case Utils.PanelFamily.CE64:
                                 ' Nothing for the moment
                         End Select
                     End If
@@ -238,9 +238,9 @@ Friend Class CPartizione
         If mParent IsNot Nothing Then
             If mParent.EditEnabled = True Then
                 Select Case Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                    Case Utils.PanelFamily.rkCE64T:
+                    Case Utils.PanelFamily.DEFENDER:
                         mParent.AzzeraCRC(5)
-                    Case Utils.PanelFamily.rkCE64:
+                    Case Utils.PanelFamily.CE64:
                         ' Nothing for the moment
                 End Select
             End If
@@ -276,13 +276,13 @@ Friend Class CPartizione
                 If mParent IsNot Nothing Then
                     If mParent.EditEnabled = True Then
                         Select Case Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Utils.PanelFamily.rkCE64T:
+                            Case Utils.PanelFamily.DEFENDER:
                                 mParent.AzzeraCRC(5)
                                 If mPartizione.Area <> 0 Then
                                     Dim objArea As CArea = mParent.Aree.Item("A" & VB6.Format(mPartizione.Area, "00"))
                                     objArea.ToBeSend = True
                                 End If
-                            Case Utils.PanelFamily.rkCE64:
+                            Case Utils.PanelFamily.CE64:
                                 ' Nothing for the moment
                         End Select
                     End If
@@ -310,17 +310,17 @@ Friend Class CPartizione
             Assegnata = mPartizione.Assegnata
         End Get
         Set(ByVal value As Boolean)
-            ' On rkCE64T, changing the assignment resets two CRCs, 5 and 3, where most other
+            ' On DEFENDER, changing the assignment resets two CRCs, 5 and 3, where most other
             ' fields reset only 5.
             If mPartizione.Assegnata <> value Then
                 mPartizione.ToBeSend = True
                 If mParent IsNot Nothing Then
                     If mParent.EditEnabled = True Then
                         Select Case Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Utils.PanelFamily.rkCE64T:
+                            Case Utils.PanelFamily.DEFENDER:
                                 mParent.AzzeraCRC(5)
                                 mParent.AzzeraCRC(3)
-                            Case Utils.PanelFamily.rkCE64:
+                            Case Utils.PanelFamily.CE64:
                                 ' Nothing for the moment
                         End Select
                     End If
@@ -342,9 +342,9 @@ Friend Class CPartizione
                     If mParent.EditEnabled = True Then
                         Dim objArea As CArea
                         Select Case Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                            Case Utils.PanelFamily.rkCE64T:
+                            Case Utils.PanelFamily.DEFENDER:
                                 mParent.AzzeraCRC(3)
-                            Case Utils.PanelFamily.rkCE64:
+                            Case Utils.PanelFamily.CE64:
                                 ' Nothing for the moment
                         End Select
                         If mPartizione.Area <> 0 Then
@@ -533,9 +533,9 @@ Friend Class CPartizione
         WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1146), Trim$(Me.mPartizione.Area), NomeProFile)
         WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1147), VB6.Format(Me.mPartizione.Tipo, "00"), NomeProFile)
         WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1834), VB6.Format(Me.mPartizione.Ordine, "00"), NomeProFile)
-        ' OptPart exists only for rkCE64T, and Importa reads it under the same condition. mParent
+        ' OptPart exists only for DEFENDER, and Importa reads it under the same condition. mParent
         ' must be set here.
-        If Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Utils.PanelFamily.rkCE64T Then
+        If Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Utils.PanelFamily.DEFENDER Then
             WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 5270), CStr(Me.mPartizione.OptPart), NomeProFile)
         End If
     End Sub
@@ -558,7 +558,7 @@ Friend Class CPartizione
         mPartizione.Area = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1146), 1, NomeProFile)
         mPartizione.Tipo = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1147), 1, NomeProFile)
         mPartizione.Ordine = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1834), 1, NomeProFile)
-        If Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Utils.PanelFamily.rkCE64T Then
+        If Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Utils.PanelFamily.DEFENDER Then
             mPartizione.OptPart = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 5270), 0, NomeProFile)
         End If
     End Sub

@@ -258,9 +258,9 @@ Friend Class CProgOrario
         WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1348) & ":", Compatibility.VB6.Format(mProgOr.DataOraSolare, "DD/MM/YY hh:mm:ss"), NomeProFile)
         WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1349) & ":", Compatibility.VB6.Format(mProgOr.DataOraCentrale, "DD/MM/YY hh:mm:ss"), NomeProFile)
 
-        ' Options and clock sync exist only on the EVO family. Importa reads them back under the
+        ' Options and clock sync exist only on the DEFENDER family. Importa reads them back under the
         ' same condition.
-        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.MODELLOEVO Then
+        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.DEFENDER Then
             WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 5609), CStr(mProgOr.Opzioni), NomeProFile)
             WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 5097) & " :", CStr(mProgOr.SincronizzaOra), NomeProFile)
         End If
@@ -283,7 +283,7 @@ Friend Class CProgOrario
         GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1349) & ":", "", LetString.Value, Len(mProgOr.DataOraCentrale) + 1, NomeProFile)
         mProgOr.DataOraCentrale = DateTime.ParseExact(LetString.Value, "dd/MM/yy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.AllowWhiteSpaces)
 
-        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.MODELLOEVO Then
+        If GetFamigliaCentrale(mParent.ModelloCentrale) = PanelFamily.DEFENDER Then
             ' A missing key gives Opzioni the value 1.
             mProgOr.Opzioni = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 5609), 1, NomeProFile)
             GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 5097) & " :", "", temp.Value, Len(temp.Value) + 1, NomeProFile)

@@ -161,7 +161,7 @@ Friend Class CSerials
 
     ''' <summary>
     ''' Acts only when a parent exists and editing is enabled. It flags the serials for resending,
-    ''' and for the CE64T family it also clears the listed CRCs. The CE64Dip family gets only the
+    ''' and for the DEFENDER family it also clears the listed CRCs. The CE64 family gets only the
     ''' flag.
     ''' </summary>
     Private Sub AzzeraCRC()
@@ -170,13 +170,13 @@ Friend Class CSerials
                 mParent.ToBeSent_Serials = True
 
                 Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                    Case Pelromex.Utils.PanelFamily.CE64TFamiglia
+                    Case Pelromex.Utils.PanelFamily.DEFENDER
                         mParent.AzzeraCRC(21)
                         mParent.AzzeraCRC(25)
                         mParent.AzzeraCRC(29)
                         mParent.AzzeraCRC(33)
                         mParent.AzzeraCRC(37)
-                    Case Pelromex.Utils.PanelFamily.CE64DipFamiglia
+                    Case Pelromex.Utils.PanelFamily.CE64
                 End Select
             End If
         End If

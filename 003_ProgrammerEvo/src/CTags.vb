@@ -169,8 +169,8 @@ Friend Class CTags
         End Set
     End Property
     ''' <summary>
-    ''' Acts only when a parent exists and editing is enabled. For the CE64T family it clears a
-    ''' single CRC, and CE64Dip gets only the resend flag.
+    ''' Acts only when a parent exists and editing is enabled. For the DEFENDER family it clears a
+    ''' single CRC, and CE64 gets only the resend flag.
     ''' </summary>
     Private Sub AzzeraCRC()
         If Not (mParent Is Nothing) Then
@@ -178,9 +178,9 @@ Friend Class CTags
                 mParent.ToBeSent_Tags = True
 
                 Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-                    Case Pelromex.Utils.PanelFamily.CE64TFamiglia
+                    Case Pelromex.Utils.PanelFamily.DEFENDER
                         mParent.AzzeraCRC(39)
-                    Case Pelromex.Utils.PanelFamily.CE64DipFamiglia
+                    Case Pelromex.Utils.PanelFamily.CE64
                 End Select
             End If
         End If

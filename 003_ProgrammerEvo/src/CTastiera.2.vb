@@ -12,14 +12,14 @@ Partial Friend Class CTastiera
     ''' Writes this keypad's settings, key actions, key targets and per-key user lists into one
     ''' report row, matched on Numero. It creates the row on first use and overwrites it on later
     ''' calls, so calling again does not add a second row for the same keypad. Only panels of the
-    ''' Easy family are handled.
+    ''' DEFENDER family are handled.
     ''' </summary>
     Public Sub CreaDBReport()
         Dim a As Byte
         Dim NuovoRecord As Boolean = False
         ' Panels of any other family leave the table and its data untouched.
         Select Case Pelromex.Utils.GetFamigliaCentrale(mParent.ModelloCentrale)
-            Case Pelromex.Utils.PanelFamily.Easy
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 NuovoRecord = False
                 With modADOReport.rkTastiere.Table
                     ' Rows.Find needs a primary key, so the key is set on every call. If the table

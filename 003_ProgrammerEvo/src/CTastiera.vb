@@ -46,10 +46,10 @@ Partial Friend Class CTastiera
             .AzioneTasto(0) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1331), 0, NomeProFile)
             .AzioneTasto(1) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1332), 0, NomeProFile)
             .AzioneTasto(2) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1333), 0, NomeProFile)
-            ' Actions for keys 5 to 12 are read only for the flexAlien_1 family. For other
+            ' Actions for keys 5 to 12 are read only for the DEFENDER family. For other
             ' families AzioneTasto(3) to (10) are not touched and keep whatever mKeyPad already
             ' held.
-            If Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Utils.PanelFamily.flexAlien_1 Then
+            If Utils.GetFamigliaCentrale(mParent.ModelloCentrale) = Utils.PanelFamily.DEFENDER Then
                 ' Index and key number differ by two: element 3 reads the key ending " 5 :", and
                 ' element 10 reads " 12 :".
                 .AzioneTasto(3) = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, _

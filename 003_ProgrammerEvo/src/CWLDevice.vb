@@ -470,6 +470,29 @@ Friend Class CWLDevice
             AzzeraCRC()
         End Set
     End Property
+    ''' <summary>
+    ''' Key and Item are the names callers use for Tasto (a remote-control key).
+    ''' </summary>
+    Public Property Key(ByVal index As Byte) As CTastoTelecomando
+        Get
+            Return Tasto(index)
+        End Get
+        Set(ByVal Value As CTastoTelecomando)
+            Tasto(index) = Value
+        End Set
+    End Property
+    Public ReadOnly Property Item(ByVal index As Byte) As CTastoTelecomando
+        Get
+            Return Tasto(index)
+        End Get
+    End Property
+    ''' <summary>
+    ''' Famiglia values of a device tied to a line (family 0, inputs) or to an output (family 1).
+    ''' </summary>
+    Public Enum FAType
+        FALinea = 0
+        FAOutput = 1
+    End Enum
     Default Public Property Tasto(ByVal index As Byte) As CTastoTelecomando
         Get
             Tasto = mModPro.Tasti(index)

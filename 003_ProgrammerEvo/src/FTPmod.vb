@@ -4,8 +4,8 @@ Public Class FTPmod
     'indirizzo del server
     Dim strPrefix As String = "ftp://"
     Public strServer As String = ""
-    Dim strUser As String = "<FTP_USER>"
-    Dim strPass As String = "<FTP_PASSWORD>"
+    Dim strUser As String = GetSetting("CE64T", "FTP", "User", "anonymous")
+    Dim strPass As String = GetSetting("CE64T", "FTP", "Password", "")
 
     Dim strFileClient As String = "C:/"
 

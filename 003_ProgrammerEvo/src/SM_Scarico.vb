@@ -833,7 +833,7 @@ Module SM_Scarico
                 If (M IsNot Nothing) Then
                     If M.Wireless Then
                         fmainform.ADebug("Terminazione wireless per linea " & L.Nome & " " & CStr(L.ModuloIngressi))
-                        L.TipoRFL = CLinea.TipoRFLCost.Wireless
+                        L.TipoRFL = Costanti.RFL_IDX.Wireless
                     End If
                 End If
                 Return ris

@@ -41,7 +41,7 @@ Partial Friend Class frmDocument
                     ' with the area.
                     LclUtente = modCE64.CentraleCorrente.Utenti("XM" & VB6.Format(LclArea.Numero, "0"))
                     If Not LclUtente Is Nothing Then LclUtente.Attivo = LclArea.Definita
-                    LclArea.AggiungiNodo(trvwCorr, Me.NodoCorrente)
+                    LclArea.AggiungiNodo(trvwCorr, Me.NodoCorrente, OperatoreCorrente.Livello, OperatoreCorrente.Opzioni)
                 End If
 
             Case "P" 'partizione 

@@ -64,7 +64,7 @@ Partial Friend Class frmDocument
             End If
           Next LclUscita
           Select Case GetFamigliaCentrale(CentraleCorrente.ModelloCentrale)
-            Case PanelFamily.EE
+            Case PanelFamily.DEFENDER
               For Each LclModuloEsterno In CentraleCorrente.ModuliEsterni
                 If LclModuloEsterno.isCombinatore Then
                   For Each LclCanale In DirectCast(LclModuloEsterno, CCTBUS).Canali
@@ -80,7 +80,7 @@ Partial Friend Class frmDocument
                   Next
                 End If
               Next
-            Case PanelFamily.EVO
+            Case PanelFamily.CE64
               '
             Case Else
           End Select
@@ -345,9 +345,9 @@ Partial Friend Class frmDocument
         End With
 
         Select Case fmainform.FamigliaCentrale
-          Case PanelFamily.EVO
+          Case PanelFamily.CE64
             '
-          Case PanelFamily.EE
+          Case PanelFamily.DEFENDER
             'Azzero dati utente
             For i = 1 To Costanti.NMAX_PARTIZIONI Step 1
               LclUtente.OldPartizioni(i) = 255
@@ -374,9 +374,9 @@ Partial Friend Class frmDocument
         'Canale Radio
         Nome = NodoCorrente.Name
         Select Case GetFamigliaCentrale(CentraleCorrente.ModelloCentrale)
-          Case PanelFamily.EVO
+          Case PanelFamily.CE64
             '
-          Case PanelFamily.EE
+          Case PanelFamily.DEFENDER
             ' The last character of the node name gives the module index and the first three
             ' characters give the channel key, so only single-digit module indexes can be
             ' resolved.
@@ -391,7 +391,7 @@ Partial Friend Class frmDocument
       Case "R"
         'Connessione
         Select Case fmainform.FamigliaCentrale
-          Case PanelFamily.EE
+          Case PanelFamily.DEFENDER
             Nome = NodoCorrente.Name
             LclConnessione = CentraleCorrente.Connessioni(CInt(Strings.Right(Nome, 1)))(Strings.Left(Nome, 3))
 
@@ -408,7 +408,7 @@ Partial Friend Class frmDocument
                 Dim CTU As CDialler = DirectCast(ModuloConnessione, CCTBUS).Dialler
                 CTU.Connessioni(PartArea) = CTU.Connessioni(PartArea) And Not (2 ^ NArea)
           End If
-          Case PanelFamily.EVO
+          Case PanelFamily.CE64
             '
           Case Else
         End Select

@@ -53,7 +53,7 @@ Partial Class frmDocument
 
         ' The match is on the first character and is case-sensitive: lowercase "s", "u", "t", "k"
         ' are wireless sub-nodes, distinct from "U" and "T".
-        Select Case Left(NodoCorrente.Name, 1)
+        Select Case Strings.Left(NodoCorrente.Name, 1)
             Case "Y" 'CICLO SU AREE
                 If IsTabCentraleTreeSelected() Then
                     ImageIndex = 1
@@ -439,8 +439,8 @@ Partial Class frmDocument
                 ' Only the SMART family lists channels here. CVDIGI and any other family add
                 ' nothing.
                 Select Case modCE64.fmainform.FamigliaCentrale
-                    Case PanelFamily.P_CVDIGI
-                    Case PanelFamily.P_SMART
+                    Case PanelFamily.CE64
+                    Case PanelFamily.DEFENDER
                         Dim LclMPE As CModuloEsterno
                         If Mid(NodoCorrente.Name, 2, 1) = "A" Then
                             ImageIndex = 25
@@ -471,8 +471,8 @@ Partial Class frmDocument
                 End Select
             Case "R"
                 Select Case modCE64.fmainform.FamigliaCentrale
-                    Case PanelFamily.P_CVDIGI
-                    Case PanelFamily.P_SMART
+                    Case PanelFamily.CE64
+                    Case PanelFamily.DEFENDER
 
                         If Mid(NodoCorrente.Name, 2, 1) = "A" Or Mid(NodoCorrente.Name, 2, 1) = "Y" Then
                             ImageIndex = 24

@@ -125,6 +125,7 @@ Partial Friend Class frmDocument
         Me.txtUpFile = New System.Windows.Forms.TextBox()
         Me.fraPorts = New System.Windows.Forms.GroupBox()
         Me._lblPort_0 = New System.Windows.Forms.Label()
+        Me._lblPort_4 = New System.Windows.Forms.Label()
         Me.txtApp = New System.Windows.Forms.TextBox()
         Me.fraNetSett = New System.Windows.Forms.GroupBox()
         Me.txtdns = New System.Windows.Forms.TextBox()
@@ -718,6 +719,7 @@ Partial Friend Class frmDocument
         'ImgEventi
         '
         Me.ImgEventi.ImageStream = CType(resources.GetObject("ImgEventi.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ImmaginiSegnaposto(Me.ImgEventi, 2, 16)
         Me.ImgEventi.TransparentColor = System.Drawing.Color.Silver
         Me.ImgEventi.Images.SetKeyName(0, "NoSpunta")
         Me.ImgEventi.Images.SetKeyName(1, "Spunta")
@@ -725,6 +727,7 @@ Partial Friend Class frmDocument
         'imglargeDocument
         '
         Me.imglargeDocument.ImageStream = CType(resources.GetObject("imglargeDocument.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ImmaginiSegnaposto(Me.imglargeDocument, 46, 32)
         Me.imglargeDocument.TransparentColor = System.Drawing.Color.Empty
         Me.imglargeDocument.Images.SetKeyName(0, "Logo.png")
         Me.imglargeDocument.Images.SetKeyName(1, "AREA.png")
@@ -813,6 +816,7 @@ Partial Friend Class frmDocument
         'imgsmallDocument
         '
         Me.imgsmallDocument.ImageStream = CType(resources.GetObject("imgsmallDocument.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ImmaginiSegnaposto(Me.imgsmallDocument, 46, 16)
         Me.imgsmallDocument.TransparentColor = System.Drawing.Color.Transparent
         Me.imgsmallDocument.Images.SetKeyName(0, "Logo.ico")
         Me.imgsmallDocument.Images.SetKeyName(1, "AREA.ICO")

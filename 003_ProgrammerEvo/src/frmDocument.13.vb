@@ -263,12 +263,12 @@ Partial Friend Class frmDocument
             ' Dropping "N" or "R" elements changes nothing and returns False.
             Case "N"                        'Unità Logiche Intelligenti
 
-                If fmainform.FamigliaCentrale <> Pelromex.Utils.PanelFamily.Solo64Plus Then
+                If fmainform.FamigliaCentrale <> Pelromex.Utils.PanelFamily.DEFENDER Then
                 End If
 
             Case "R"                        'Remoti
 
-                If fmainform.FamigliaCentrale <> Pelromex.Utils.PanelFamily.Solo64Plus Then
+                If fmainform.FamigliaCentrale <> Pelromex.Utils.PanelFamily.DEFENDER Then
                 End If
 
             Case Else
@@ -410,9 +410,9 @@ Partial Friend Class frmDocument
                             ' designed to be always installed and activated:
                             ' It is not yet possible to choose to activate it only as wireless
                             Dim fmf As Pelromex.Utils.PanelFamily = fmainform.FamigliaCentrale
-                            ' For panel families other than Solo64Plus, i keeps its start value 0.
+                            ' For panel families other than DEFENDER, i keeps its start value 0.
                             Select Case fmf
-                                Case Pelromex.Utils.PanelFamily.Solo64Plus
+                                Case Pelromex.Utils.PanelFamily.DEFENDER
                                     i = 20
                                 Case Else
                             End Select

@@ -97,7 +97,7 @@ Partial Friend Class frmDocument
 						LclArea = CentraleCorrente.Aree(VB.Right(NodoCorrente.Name, 3))
 						If Not LclArea Is Nothing Then
 							Select Case fmainform.FamigliaCentrale
-								Case PanelFamily.PNLFAMILY_DEFENDER_TWO
+								Case PanelFamily.DEFENDER
 									lblPartArea(0).Visible = False
 									lblPartArea(1).Text = GetLocaleString(IDLingua, "str1971")
 							End Select
@@ -188,7 +188,7 @@ Partial Friend Class frmDocument
             Case "U"
 
             Select Case fmainform.FamigliaCentrale
-                Case PanelFamily.PNLFAMILY_DEFENDER_TWO
+                Case PanelFamily.DEFENDER
                     RiempiCampiUscitaDEFENDER()
             End Select
 
@@ -472,7 +472,7 @@ Partial Friend Class frmDocument
 					LclProgOr = CentraleCorrente.ProgrammatoreOrario
 					If Not LclProgOr Is Nothing Then
                         Select Case fmainform.FamigliaCentrale
-                            Case PanelFamily.PNLFAMILY_DEFENDER_TWO
+                            Case PanelFamily.DEFENDER
                                 ' For Defender Two the holiday controls are moved onto TabPage26.
                                 fraProgOr.Parent = TabPage26
                                 lblProgOr(0).Parent = TabPage26
@@ -543,7 +543,7 @@ Partial Friend Class frmDocument
                                         LclDescrizione = GetLocaleString(IDLingua, "str" & 1254)
                                         LclDescrizione = LclDescrizione & " : " & GetLocaleString(IDLingua, "str" & 1289) & " "
                                         Select Case fmainform.FamigliaCentrale
-                                            Case PanelFamily.PNLFAMILY_DEFENDER_TWO
+                                            Case PanelFamily.DEFENDER
                                                 Select Case LclAzione.ParAzione
                                                     ' ParAzione 0..NMAX_UTENTI is shown as a two-digit
                                                     ' user number. NMAX_UTENTI_PROTOCOLLO+1 and +2 get a
@@ -562,7 +562,7 @@ Partial Friend Class frmDocument
                                         LclDescrizione = GetLocaleString(IDLingua, "str" & 1255)
                                         LclDescrizione = LclDescrizione & " : " & GetLocaleString(IDLingua, "str" & 1289) & " "
                                         Select Case fmainform.FamigliaCentrale
-                                            Case PanelFamily.PNLFAMILY_DEFENDER_TWO
+                                            Case PanelFamily.DEFENDER
                                                 Select Case LclAzione.ParAzione
                                                     Case 0 To NMAX_UTENTI
                                                         LclDescrizione = LclDescrizione & VB6.Format(LclAzione.ParAzione, "00")
@@ -613,7 +613,7 @@ Partial Friend Class frmDocument
                                         chkAzioneWeek(I).CheckState = VB.IIf((LclAzione.Settimana And (2 ^ I)) = (2 ^ I), System.Windows.Forms.CheckState.Checked, System.Windows.Forms.CheckState.Unchecked)
                                     Next
                                     Select Case GetFamigliaCentrale(CentraleCorrente.ModelloCentrale)
-                                        Case PanelFamily.PNLFAMILY_DEFENDER_TWO
+                                        Case PanelFamily.DEFENDER
                                             ' The ranges must be set before the Value assignments
                                             ' below, because a DateTimePicker rejects a Value
                                             ' outside MinDate..MaxDate. For other families the
@@ -654,20 +654,20 @@ Partial Friend Class frmDocument
 				
 			Case "D"
 				Select Case fmainform.FamigliaCentrale
-					Case PanelFamily.PNLFAMILY_DEFENDER_TWO
+					Case PanelFamily.DEFENDER
 						RiempiCampiDialler()
 				End Select
 				
 			Case "N"
 				Select Case fmainform.FamigliaCentrale
-					Case PanelFamily.PNLFAMILY_DEFENDER_TWO
+					Case PanelFamily.DEFENDER
 						RiempiCampiCanale()
 				End Select
 				
 				
 			Case "R"
 				Select Case fmainform.FamigliaCentrale
-					Case PanelFamily.PNLFAMILY_DEFENDER_TWO
+					Case PanelFamily.DEFENDER
 						LclConnessione = Nothing
 						LclCT = Nothing
 						If Not CentraleCorrente Is Nothing Then

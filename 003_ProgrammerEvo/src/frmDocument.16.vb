@@ -135,7 +135,7 @@ Partial Friend Class frmDocument
 		
 		
 		Select Case fmainform.FamigliaCentrale
-			Case PanelFamily.CX000
+			Case PanelFamily.DEFENDER
 				If NoNodeClick = False Then
 					If Not (Node.Parent Is Nothing) Then
 

@@ -50,10 +50,10 @@ Partial Friend Class frmDocument
 
         Node = eventArgs.Node
         Index = trvwEvUscita.GetIndex(eventSender)
-        ' Only the ebea family toggles events. For the other families the handler only syncs the
+        ' Only the DEFENDER family toggles events. For the other families the handler only syncs the
         ' selected images.
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.ebea
+            Case PanelFamily.DEFENDER
                 If Not NoNodeClick Then
                     If Node.Parent IsNot Nothing Then
                         ' ImageIndex -1 marks an event not assigned to the output and 1 marks an

@@ -67,7 +67,7 @@ Partial Friend Class frmDocument
 		Select Case fmainform.FamigliaCentrale
 			
 			
-			Case PanelFamily.CentraleEVO
+			Case PanelFamily.DEFENDER
 				
 				Dim ky As keyItem
 				Dim KyAudio As keyItem

@@ -101,7 +101,7 @@ Partial Friend Class frmDocument
                 LclModulo.Escluso = chkEscluso(Index).CheckState = CheckState.Checked
 
                 'aggiorna anche l'esclusione delle linee associate al modulo
-                If fmainform.FamigliaCentrale = PanelFamily.SPlus Then
+                If fmainform.FamigliaCentrale = PanelFamily.DEFENDER Then
                     If Not CentraleCorrente Is Nothing Then
                         Dim usciteatmp As CUscita
                         For Each usciteatmp In CentraleCorrente.Uscite
@@ -117,9 +117,9 @@ Partial Friend Class frmDocument
 
             Case 16 'connessioni pc
                 ' PC connections, the channel option and external modules are handled only on
-                ' SPlus. Other families return with nothing changed.
+                ' DEFENDER. Other families return with nothing changed.
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.SPlus
+                    Case PanelFamily.DEFENDER
 
                     Case Else
                         Return
@@ -146,7 +146,7 @@ Partial Friend Class frmDocument
                 End If
             Case 17 'no risposta attesa da canale
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.SPlus
+                    Case PanelFamily.DEFENDER
 
                     Case Else
                         Return
@@ -161,7 +161,7 @@ Partial Friend Class frmDocument
                 End If
             Case 18
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.SPlus
+                    Case PanelFamily.DEFENDER
 
                     Case Else
                         Return
@@ -252,7 +252,7 @@ Partial Friend Class frmDocument
         If mInitialized = False Then Exit Sub
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.SPlus
+            Case PanelFamily.DEFENDER
                 If First = True Then Exit Sub
 
                 Dim valore As Byte
@@ -282,7 +282,7 @@ Partial Friend Class frmDocument
         Dim valore As UShort
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.SPlus
+            Case PanelFamily.DEFENDER
                 If First = True Then Exit Sub
 
                 ' The bit number equals the checkbox index. Both branches give 2 ^ Index, which is
@@ -299,7 +299,7 @@ Partial Friend Class frmDocument
                     LclArea.Opzioni = CShort(LclArea.Opzioni And Not (valore))
                 End If
 
-                ' This runs only on SPlus and only after the new bit has been stored.
+                ' This runs only on DEFENDER and only after the new bit has been stored.
                 ImpostaOpzioniArea()
             Case Else
                 Return
@@ -347,7 +347,7 @@ Partial Friend Class frmDocument
         Dim Valore As Byte
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.SPlus
+            Case PanelFamily.DEFENDER
                 If First = True Then Exit Sub
 
                 ' Indexes 0 and 1 go to LclProgOr.Opzioni. Indexes 2 to 5 and 7 go to bit Index of
@@ -605,7 +605,7 @@ Partial Friend Class frmDocument
         Dim Index As Short = chkoptUtente.GetIndex(eventSender)
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.SPlus
+            Case PanelFamily.DEFENDER
                 If First = True Then Exit Sub
 
                 Select Case Index
@@ -686,7 +686,7 @@ Partial Friend Class frmDocument
                         End If
 
                 End Select
-                ' This runs after any SPlus user option change, once the new value is stored.
+                ' This runs after any DEFENDER user option change, once the new value is stored.
                 ImpostaOpzioniUtente()
             Case Else
                 Return

@@ -95,7 +95,7 @@ Partial Friend Class frmDocument
         If CentraleCorrente Is Nothing Then Exit Sub
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.CS_350, PanelFamily.CE_6200
+            Case PanelFamily.CE64, PanelFamily.CT
                 Exit Sub
         End Select
         ' Only the first list with a selection is handled, so a selection left in list 0 blocks
@@ -173,7 +173,7 @@ Partial Friend Class frmDocument
 
     ''' <summary>
     ''' Rebuilds the three lists from LclUtente and enables the buttons and lists to match. Both
-    ''' this and AssociaUtentePartizioni do nothing for the CS_350 and CE_6200 families.
+    ''' this and AssociaUtentePartizioni do nothing for the CE64 and CT families.
     ''' </summary>
     Public Sub InitUtentePartizioni()
 
@@ -186,7 +186,7 @@ Partial Friend Class frmDocument
         If CentraleCorrente Is Nothing Then Exit Sub
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.CS_350, PanelFamily.CE_6200
+            Case PanelFamily.CE64, PanelFamily.CT
                 Exit Sub
         End Select
 

@@ -243,10 +243,10 @@ Partial Friend Class frmDocument
         Dim lclTestoNodo As String
         Dim LclNode As TreeNode
         index = txtAzione.GetIndex(eventSender)
-        ' Only CentralPlus takes the typed name. For other families the node text is rebuilt from
+        ' Only DEFENDER takes the typed name. For other families the node text is rebuilt from
         ' the name already stored.
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.CentralPlus
+            Case PanelFamily.DEFENDER
                 LclAzione.Nome = Trim(txtAzione(index).Text)
         End Select
         ' For area 2 and action 5 the text is IDChar & "205: " & the name, while the node is
@@ -270,10 +270,10 @@ Partial Friend Class frmDocument
         Dim index As Short
         Dim appoggio As Integer
         index = txtCanale.GetIndex((CType(eventSender, System.Windows.Forms.TextBox)))
-        ' Channel fields are handled only for CentralPlus. For other families, edits are not
+        ' Channel fields are handled only for DEFENDER. For other families, edits are not
         ' written back.
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.CentralPlus
+            Case PanelFamily.DEFENDER
                 Select Case index
                     Case 1
 

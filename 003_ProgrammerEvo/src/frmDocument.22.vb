@@ -122,10 +122,10 @@ Partial Friend Class frmDocument
     Private Sub txtConnessione_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtConnessione.TextChanged
         If Not mInitialized Then Exit Sub
         Dim Index As Short = txtConnessione.GetIndex(eventSender)
-        ' Only the ELP family writes connection edits; for other families the text is shown but
+        ' Only the DEFENDER family writes connection edits; for other families the text is shown but
         ' not stored.
         Select Case fmainform.FamigliaCentrale
-            Case Utils.PanelFamily.FAMILY_ELP
+            Case Utils.PanelFamily.DEFENDER
                 Select Case Index
                     Case 1
                         LclConnessione.Nome = Trim(txtConnessione(Index).Text)
@@ -200,7 +200,7 @@ Partial Friend Class frmDocument
 
                 ' Index 3 stores nothing for any family.
                 Select Case fmainform.FamigliaCentrale
-                    Case Utils.PanelFamily.FAMILY_ELP
+                    Case Utils.PanelFamily.DEFENDER
                 End Select
             ' Any other index is forced back to 0.
             Case Else
@@ -244,7 +244,7 @@ Partial Friend Class frmDocument
         Dim Index As Short = txtLinea.GetIndex(eventSender)
 
         ' Each index uses its own spinner for bounds: 3 uses UpDownLinea(5), 4 uses (0), 5 uses
-        ' (1), 6 uses (2), 7 uses (3), 8 uses (4). Indices 3 to 5 are written only for the ELP
+        ' (1), 6 uses (2), 7 uses (3), 8 uses (4). Indices 3 to 5 are written only for the DEFENDER
         ' family; 6 to 8 are written for every family.
         Select Case Index
             Case 0
@@ -255,7 +255,7 @@ Partial Friend Class frmDocument
                     LclLinea.Descrizione = Trim(txtLinea(Index).Text)
             Case 3
                 Select Case fmainform.FamigliaCentrale
-                    Case Utils.PanelFamily.FAMILY_ELP
+                    Case Utils.PanelFamily.DEFENDER
                         If IsNumeric(txtLinea(Index).Text) Then
                             If (CShort(txtLinea(Index).Text) >= UpDownLinea(5).Minimum) And (CShort(txtLinea(Index).Text) <= UpDownLinea(5).Maximum) Then
                                 ' Sensitivity is also capped at 25. A value within the spinner
@@ -287,7 +287,7 @@ Partial Friend Class frmDocument
                 End Select
             Case 4
                 Select Case fmainform.FamigliaCentrale
-                    Case Utils.PanelFamily.FAMILY_ELP
+                    Case Utils.PanelFamily.DEFENDER
                         If IsNumeric(txtLinea(Index).Text) Then
                             If (CShort(txtLinea(Index).Text) >= UpDownLinea(0).Minimum) And (CShort(txtLinea(Index).Text) <= UpDownLinea(0).Maximum) Then
                                 LclLinea.Impulsi = CShort(txtLinea(Index).Text)
@@ -308,7 +308,7 @@ Partial Friend Class frmDocument
                 End Select
             Case 5
                 Select Case fmainform.FamigliaCentrale
-                    Case Utils.PanelFamily.FAMILY_ELP
+                    Case Utils.PanelFamily.DEFENDER
                         If IsNumeric(txtLinea(Index).Text) Then
                             If (CShort(txtLinea(Index).Text) >= UpDownLinea(1).Minimum) And (CShort(txtLinea(Index).Text) <= UpDownLinea(1).Maximum) Then
                                 LclLinea.TempoIntegrazione = CShort(txtLinea(Index).Text)
@@ -416,7 +416,7 @@ Partial Friend Class frmDocument
     Private Sub txtLinea_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtLinea.Leave
         Dim Index As Short = txtLinea.GetIndex(eventSender)
         Select Case fmainform.FamigliaCentrale
-            Case Utils.PanelFamily.FAMILY_ELP
+            Case Utils.PanelFamily.DEFENDER
                 Select Case Index
                     Case 3 'Attenzione: modificato la sensibilità del Living va da 1 a 25
                         ' Runs on leaving the box whatever mInitialized is, and does the final

@@ -81,7 +81,7 @@ Partial Friend Class frmDocument
     Select Case fmainform.FamigliaCentrale
 			' This family validates only when the box is left, so partial typing is not reverted
 			' while the user types.
-			Case Pelromex.Utils.PanelFamily.L500
+			Case Pelromex.Utils.PanelFamily.DEFENDER
 				'Gestito nel TxtLeave
 			Case Else
 				If IsNumeric(txtOptDialler.Text) Then
@@ -108,7 +108,7 @@ Partial Friend Class frmDocument
 	Private Sub txtOptDialler_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOptDialler.Leave
 		Dim Value As Byte
     Select Case fmainform.FamigliaCentrale
-			Case Pelromex.Utils.PanelFamily.L500
+			Case Pelromex.Utils.PanelFamily.DEFENDER
 				If IsNumeric(txtOptDialler.Text) Then
 					Value = CType(txtOptDialler.Text, Byte)
 					If Value >= 3 And Value <= 15 Then

@@ -18,7 +18,7 @@ Partial Friend Class frmDocument
         Dim LclUsc As CUscita
         LclUsc = Nothing
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.Cx500
+            Case PanelFamily.DEFENDER
                 Select Case Index
                     Case 0 To 3
                         Text = VB.Trim(txtUscita(Index).Text)
@@ -138,7 +138,7 @@ Partial Friend Class frmDocument
         Select Case Index
             Case 1
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.Cx500
+                    Case PanelFamily.DEFENDER
                         LclUtente.Nome = Text
                         If LclUtente.Numero <= NMAX_UTENTI Then
                             NodoCorrente.Text() = "XU" & VB6.Format(LclUtente.Numero, "00") & ": " & LclUtente.Nome
@@ -161,7 +161,7 @@ Partial Friend Class frmDocument
 
             Case 6
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.Cx500
+                    Case PanelFamily.DEFENDER
                         i = 0
                         If Not CentraleCorrente Is Nothing Then
                             ' The upper limit is the number of assigned partitions, capped at 4.
@@ -353,8 +353,8 @@ Partial Friend Class frmDocument
         Select Case Index
             Case 0
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.Cx500
-                        ' On Cx500 a pulse count of 0 is raised to 1. Setting Value re-raises the
+                    Case PanelFamily.DEFENDER
+                        ' On DEFENDER a pulse count of 0 is raised to 1. Setting Value re-raises the
                         ' event, which then stores 1.
                         If UpDownLinea(Index).Value = 0 Then
                             LclLinea.Impulsi = 1
@@ -367,7 +367,7 @@ Partial Friend Class frmDocument
                 End Select
             Case 1
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.Cx500
+                    Case PanelFamily.DEFENDER
                         LclLinea.TempoIntegrazione = CShort(UpDownLinea(Index).Value)
                 End Select
             Case 2
@@ -378,7 +378,7 @@ Partial Friend Class frmDocument
                 LclLinea.TRitardo = CByte(UpDownLinea(Index).Value)
             Case 5
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.Cx500
+                    Case PanelFamily.DEFENDER
                         ' Sensibilità takes the displayed text, not the numeric Value.
                         LclLinea.Sensibilità = UpDownLinea(Index).Text
                 End Select

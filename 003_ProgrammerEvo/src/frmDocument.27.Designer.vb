@@ -303,6 +303,7 @@ Partial Class frmDocument
 		Me._lblPort_0.TabIndex = 9
 		Me._lblPort_0.Tag = "8121"
 		Me._lblPort_0.Text = "App"
+		Me._lblPort_4.Name = "_lblPort_4"
 		Me.txtApp.Location = New System.Drawing.Point(92, 23)
 		Me.txtApp.MaxLength = 5
 		Me.txtApp.Name = "txtApp"

@@ -216,7 +216,7 @@ Partial Friend Class frmDocument
                                 ' free input module 3 is looked up as "T03". Any failure in this
                                 ' lookup or in the loop below is caught and treated as no keypad,
                                 ' which leaves Add disabled.
-                                scrTastiera = CTastiera(CentraleCorrente.Tastiere(CStr("T" + VB6.Format(CentraleCorrente.PrimoModuloINLibero.Numero, "00"))))
+                                scrTastiera = CType(CentraleCorrente.Tastiere(CStr("T" + VB6.Format(CentraleCorrente.PrimoModuloINLibero.Numero, "00"))), CTastiera)
                                 ' With an onboard keypad, slot 0 is already taken by it. The
                                 ' search therefore moves to the first input module that is not
                                 ' present and has a nonzero number.
@@ -225,7 +225,7 @@ Partial Friend Class frmDocument
                                     scrTastiera = Nothing
                                     For Each modulo In CentraleCorrente.ModuliInput
                                         If modulo.Presente = False And modulo.Numero <> 0 Then
-                                            scrTastiera = CTastiera(CentraleCorrente.Tastiere(CStr("T" + VB6.Format(modulo.Numero, "00"))))
+                                            scrTastiera = CType(CentraleCorrente.Tastiere(CStr("T" + VB6.Format(modulo.Numero, "00"))), CTastiera)
                                             Exit For
                                         End If
                                     Next
@@ -550,10 +550,10 @@ Partial Friend Class frmDocument
                     End If
 
                 Case "N"
-                    ' Modules and connections are handled only for the SPLIT family. For any other
+                    ' Modules and connections are handled only for the DEFENDER family. For any other
                     ' family these nodes keep the fully reset menu.
                     Select Case fmainform.FamigliaCentrale
-                        Case PanelFamily.SPLIT
+                        Case PanelFamily.DEFENDER
                             If Strings.Mid(Node.Name, 2, 1) = "A" Then
                                 'Add modulo esternoCTBUS
                                 lstrTesto(0) = GetLocaleString(IDLingua, "str" & 1346) 'Aggiunta Modulo Esterno
@@ -585,7 +585,7 @@ Partial Friend Class frmDocument
                 'CONNESSIONI
                 Case "R"
                     Select Case fmainform.FamigliaCentrale
-                        Case PanelFamily.SPLIT
+                        Case PanelFamily.DEFENDER
 
                             ' Both "A" and "Y" mark the connection group node here.
                             If Strings.Mid(Node.Name, 2, 1) = "A" Or Strings.Mid(Node.Name, 2, 1) = "Y" Then
@@ -670,7 +670,7 @@ Partial Friend Class frmDocument
 
                         ' Only wireless modules are evaluated. For any other module type, Add
                         ' stays visible but disabled from the reset above.
-                        If Mpe.Tipo = TModuliEsterni.MOD_WL Then
+                        If Mpe.Tipo = MPEType.MOD_WL Then
                             If (CType(Mpe, CModuloWL).PrimoDeviceLibero(Strings.Left(Node.Name, 1), CentraleCorrente) Is Nothing = True) Then
                                 AddtMnuItem(0).Enabled = False
                                 AddtMnuItem(1).Enabled = False

@@ -18,10 +18,10 @@ Partial Friend Class frmDocument
         Dim UtenteLibero As ComboBox
 
         ' This exits without clearing the list, so earlier items stay when there is no panel or
-        ' the family is not usMips.
+        ' the family is not DEFENDER.
         If CentraleCorrente Is Nothing Then Exit Sub
         LclFamiglia = fmainform.FamigliaCentrale
-        If LclFamiglia <> Pelromex.Utils.PanelFamily.usMips Then Exit Sub
+        If LclFamiglia <> Pelromex.Utils.PanelFamily.DEFENDER Then Exit Sub
 
         UtenteLibero = New ComboBox
         UtenteLibero.Visible = False
@@ -71,7 +71,7 @@ Partial Friend Class frmDocument
 
         If CentraleCorrente Is Nothing Then Exit Sub
         LclFamiglia = fmainform.FamigliaCentrale
-        If LclFamiglia <> Pelromex.Utils.PanelFamily.usMips Then Exit Sub
+        If LclFamiglia <> Pelromex.Utils.PanelFamily.DEFENDER Then Exit Sub
 
         cmbUscitaChiave.Items.Clear()
         i = 0
@@ -108,7 +108,7 @@ Partial Friend Class frmDocument
         Dim LclFamiglia As Pelromex.Utils.PanelFamily
 
         LclFamiglia = fmainform.FamigliaCentrale
-        If LclFamiglia <> Pelromex.Utils.PanelFamily.usMips Then Exit Sub
+        If LclFamiglia <> Pelromex.Utils.PanelFamily.DEFENDER Then Exit Sub
 
         cmbInAndCon.Items.Clear()
         ' Index 0 is the blank entry and means no AND link.

@@ -34,9 +34,9 @@ Partial Friend Class frmDocument
 		
 		
 		Select Case fmainform.FamigliaCentrale
-			' Any family other than PRO900 falls through with nothing done. The tree is not even
+			' Any family other than DEFENDER falls through with nothing done. The tree is not even
 			' cleared, so it keeps whatever nodes it held before.
-			Case Is <> Pelromex.Utils.PanelFamily.PRO900
+			Case Is <> Pelromex.Utils.PanelFamily.DEFENDER
 			
 			Case Else
 				'Keypad ON

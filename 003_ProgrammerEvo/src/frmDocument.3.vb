@@ -6,7 +6,7 @@ Partial Friend Class frmDocument
 
     ''' <summary>
     ''' Rebuilds the line page for the newly chosen type. LclLinea.Tipo is written first, and all
-    ''' layout work is done only for EVO panels.
+    ''' layout work is done only for DEFENDER panels.
     ''' </summary>
     Private Sub cmbTipoLinea_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbTipoLinea.SelectedIndexChanged
         Dim i As Short
@@ -31,9 +31,9 @@ Partial Friend Class frmDocument
 
         With modCE64.fmainform
             Select Case .FamigliaCentrale
-                Case PanelFamily.FAMILY_E80
+                Case PanelFamily.CE64
 
-                Case PanelFamily.FAMILY_EVO
+                Case PanelFamily.DEFENDER
 
                     ' Any type not listed here keeps [Default] at 0, so the loop disables every
                     ' option. The frames and time controls keep whatever state the previous type
@@ -583,13 +583,13 @@ Partial Friend Class frmDocument
             Exit Sub
         End If
 
-        ' The activation delay unit is only stored for EVO panels, and it is stored as the combo
+        ' The activation delay unit is only stored for DEFENDER panels, and it is stored as the combo
         ' index.
         With modCE64.fmainform
             Select Case .FamigliaCentrale
-                Case PanelFamily.FAMILY_E80
+                Case PanelFamily.CE64
 
-                Case PanelFamily.FAMILY_EVO
+                Case PanelFamily.DEFENDER
 
                     LclCanale.UMT_Attivazione = CByte(cmbUMRitAtt.SelectedIndex)
 
@@ -649,8 +649,8 @@ Partial Friend Class frmDocument
                 If Me.chkAnnoInCorso.CheckState <> 0 Then
                     F.Anno = CShort(mvwProgOr.SelectionRange.Start.Year)
 
-                    If modCE64.fmainform.FamigliaCentrale = PanelFamily.FAMILY_EVO Then
-                        ' EVO panels only accept a specific year from 2008 to 2062. Outside that
+                    If modCE64.fmainform.FamigliaCentrale = PanelFamily.DEFENDER Then
+                        ' DEFENDER panels only accept a specific year from 2008 to 2062. Outside that
                         ' range the entry is reset to the empty marker and the method exits before
                         ' the grid row is refreshed.
                         If F.Anno < 2008 Or F.Anno > 2062 Then
@@ -783,11 +783,11 @@ Partial Friend Class frmDocument
 
         Dim i As Short
 
-        ' Only EVO lists are emptied, but the tree is rebuilt for every family.
+        ' Only DEFENDER lists are emptied, but the tree is rebuilt for every family.
         Select Case modCE64.fmainform.FamigliaCentrale
-            Case PanelFamily.FAMILY_E80
+            Case PanelFamily.CE64
 
-            Case PanelFamily.FAMILY_EVO
+            Case PanelFamily.DEFENDER
 
                 With LclCanale
                     ' The count is taken before the loop starts, and each pass always passes the
@@ -816,10 +816,10 @@ Partial Friend Class frmDocument
 
         With modCE64.fmainform
             Select Case .FamigliaCentrale
-                Case PanelFamily.FAMILY_E80
+                Case PanelFamily.CE64
 
-                ' For non-EVO families nothing is cleared and the tree is left as it is.
-                Case PanelFamily.FAMILY_EVO
+                ' For non-DEFENDER families nothing is cleared and the tree is left as it is.
+                Case PanelFamily.DEFENDER
                     With LclUscita
                         If LclUscita(0) > 0 Then
                             For i = CShort(0) To CShort(LclUscita(0) - 1)

@@ -17,7 +17,7 @@ Partial Friend Class frmDocument
         Dim i As Short
         Dim n As Short
 
-        If fmainform.FamigliaCentrale <> PanelFamily.BPT Then Exit Sub
+        If fmainform.FamigliaCentrale <> PanelFamily.DEFENDER Then Exit Sub
         For n = 0 To 1
             cmbAzioneSuperTasto(n).Items.Clear()
             For i = 0 To 7 ' per ora non gestisco reset
@@ -39,7 +39,7 @@ Partial Friend Class frmDocument
 
         LclUtente.EliminaNodo(trvwCentrale, FindNode(trvwCentrale.Nodes, "XU" & VB6.Format(LclUtente.Numero, "00"), True))
 
-        If fmainform.FamigliaCentrale = PanelFamily.BPT Then
+        If fmainform.FamigliaCentrale = PanelFamily.DEFENDER Then
             ' RESETTA LE PARTIZIONI E LE USCITE
             For i = 1 To NMAX_PARTIZIONI
                 ' &HFF marks every partition and output slot as unassigned.
@@ -193,7 +193,7 @@ Partial Friend Class frmDocument
         Dim n As Short
         Dim nodo As System.Windows.Forms.TreeNode
 
-        If fmainform.FamigliaCentrale <> PanelFamily.BPT Then Exit Sub
+        If fmainform.FamigliaCentrale <> PanelFamily.DEFENDER Then Exit Sub
 
         ' With no stored events, the tree is left untouched.
         If LclUscita.NEventi <= 0 Then Exit Sub
@@ -224,7 +224,7 @@ Partial Friend Class frmDocument
         ' Tutte le zone disallarmate
         ' Allarme zona
 
-        If fmainform.FamigliaCentrale <> PanelFamily.BPT Then Exit Sub
+        If fmainform.FamigliaCentrale <> PanelFamily.DEFENDER Then Exit Sub
 
         If LclCanale.NEventi > 0 Then
             For n = 0 To LclCanale.NEventi - 1
@@ -296,7 +296,7 @@ Partial Friend Class frmDocument
         Dim utente As CUtente
 
         If Not (CentraleCorrente Is Nothing) Then
-            If fmainform.FamigliaCentrale <> PanelFamily.BPT Then Exit Sub
+            If fmainform.FamigliaCentrale <> PanelFamily.DEFENDER Then Exit Sub
             cmbAzioneCMD.Items.Clear()
             ' n tracks the index of the item just added, so the item data (user number) lines up
             ' with its entry.
@@ -344,7 +344,7 @@ Partial Friend Class frmDocument
         Dim uscita As CUscita
 
         If Not (CentraleCorrente Is Nothing) Then
-            If fmainform.FamigliaCentrale <> PanelFamily.BPT Then Exit Sub
+            If fmainform.FamigliaCentrale <> PanelFamily.DEFENDER Then Exit Sub
             cmbCmdSuperTasto(Index).Items.Clear()
             For Each uscita In CentraleCorrente.Uscite
                 If uscita.Definita And uscita.Numero <= NMAX_USCITE And uscita.Manuale Then
@@ -362,7 +362,7 @@ Partial Friend Class frmDocument
         Dim AllarmiAssociati(4) As Boolean
         Dim zona As CLinea = Nothing
 
-        If fmainform.FamigliaCentrale <> PanelFamily.BPT Then Exit Sub
+        If fmainform.FamigliaCentrale <> PanelFamily.DEFENDER Then Exit Sub
 
         cmbCmdSuperTasto(Index).Items.Clear()
         ' Item data 0..4 keep fixed codes, while the label IDs are offset by the numeric Tag.
@@ -448,7 +448,7 @@ Partial Friend Class frmDocument
         Dim nBit As Byte
 
         If Not (CentraleCorrente Is Nothing) Then
-            If fmainform.FamigliaCentrale <> PanelFamily.BPT Then Exit Sub
+            If fmainform.FamigliaCentrale <> PanelFamily.DEFENDER Then Exit Sub
             lstCanaliConn(0).Items.Clear()
             lstCanaliConn(1).Items.Clear()
             For Each canale In CentraleCorrente.Item(nMPE)
@@ -478,7 +478,7 @@ Partial Friend Class frmDocument
         Dim nIDModulo As Byte
         Dim nBit As Byte
 
-        If fmainform.FamigliaCentrale <> PanelFamily.BPT Then Exit Sub
+        If fmainform.FamigliaCentrale <> PanelFamily.DEFENDER Then Exit Sub
 
         If lstCanaliConn(0).SelectedIndex >= 0 Then
             If Not (CentraleCorrente Is Nothing) Then

@@ -108,7 +108,7 @@ Partial Friend Class frmDocument
 		Dim aElNodi As Short
 		Dim Nodo As TreeNode = Nothing
 
-		If fmainform.FamigliaCentrale <> Pelromex.Utils.PanelFamily.PLATFORM Then Exit Sub
+		If fmainform.FamigliaCentrale <> Pelromex.Utils.PanelFamily.DEFENDER Then Exit Sub
 
 		' Event n reads LclCanale(n + 1). For example, Ev003 with LclCanale(4) = 12 becomes "... -
 		' (012)". Ev019 has no node, so it is skipped.
@@ -140,7 +140,7 @@ Partial Friend Class frmDocument
 	''' Other panel families leave the action unchanged.
 	''' </summary>
 	Private Sub AggiornaAzione(ByVal azione As CAzione)
-		If fmainform.FamigliaCentrale <> Pelromex.Utils.PanelFamily.PLATFORM Then Exit Sub
+		If fmainform.FamigliaCentrale <> Pelromex.Utils.PanelFamily.DEFENDER Then Exit Sub
 		' Evento
 		azione.Definita = False
 		azione.Tipo = 0
@@ -192,11 +192,11 @@ Partial Friend Class frmDocument
 	End Sub
 
 	''' <summary>
-	''' Only for PLATFORM panels. Checkbox 1 drives labels 7, 8 and pickers 0, 1. Checkbox 2 drives
+	''' Only for DEFENDER panels. Checkbox 1 drives labels 7, 8 and pickers 0, 1. Checkbox 2 drives
 	''' labels 9, 13 and pickers 2, 3.
 	''' </summary>
 	Private Sub ImpostaOpzioniUtente()
-		If fmainform.FamigliaCentrale <> Pelromex.Utils.PanelFamily.PLATFORM Then Exit Sub
+		If fmainform.FamigliaCentrale <> Pelromex.Utils.PanelFamily.DEFENDER Then Exit Sub
 		If chkoptUtente.Item(1).CheckState = System.Windows.Forms.CheckState.Checked Then
 			lblUtenti.Item(7).Enabled = True
 			lblUtenti.Item(8).Enabled = True
@@ -268,7 +268,7 @@ Partial Friend Class frmDocument
 					ItemCorrente = NodoCorrente.Name
 					Select Case Pelromex.Utils.GetFamigliaCentrale(CentraleCorrente.ModelloCentrale)
 
-						Case Pelromex.Utils.PanelFamily.PLATFORM
+						Case Pelromex.Utils.PanelFamily.DEFENDER
 							' The last character of the name selects the group and the first three
 							' characters select the item. For example, "N012" gives group "2",
 							' item "N01". Other families copy nothing.
@@ -278,7 +278,7 @@ Partial Friend Class frmDocument
 				Case "R"
 					ItemCorrente = NodoCorrente.Name
 					Select Case Pelromex.Utils.GetFamigliaCentrale(CentraleCorrente.ModelloCentrale)
-						Case Pelromex.Utils.PanelFamily.PLATFORM
+						Case Pelromex.Utils.PanelFamily.DEFENDER
 							CopiaDiConnessione = CentraleCorrente.Connessioni(VB.Right(ItemCorrente, 1))(VB.Left(ItemCorrente, 3))
 					End Select
 

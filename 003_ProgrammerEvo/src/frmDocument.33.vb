@@ -379,9 +379,9 @@ Partial Friend Class frmDocument
 		' the rest stay blank.
 		Numero = 1
 		If CentraleCorrente IsNot Nothing Then
-			' Only the CE2W family fills the grid. For other families the rows stay empty.
+			' Only the DEFENDER family fills the grid. For other families the rows stay empty.
 			Select Case fmainform.FamigliaCentrale
-				Case Pelromex.Utils.PanelFamily.CE2W
+				Case Pelromex.Utils.PanelFamily.DEFENDER
 					For Each Connessione In CentraleCorrente.Connessioni(LclCanale.ModuloEsterno)
 						If Connessione.Area = LclCanale.Area And Connessione.ModuloEsterno = LclCanale.ModuloEsterno Then
 							' Channel membership is a bitmap of 8 channels per byte, with byte

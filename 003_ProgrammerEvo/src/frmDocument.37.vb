@@ -105,7 +105,7 @@ Partial Friend Class frmDocument
 
 #Region " GUI Event routines "
 
-    Private Sub IFR_Sen_Filtro_impulsi_TextChanged(sender As Object, e As EventArgs) Handles IFR_Sen_Filtro_impulsi.TextChanged
+    Private Sub IFR_Sen_Filtro_impulsi_TextChanged(sender As Object, e As EventArgs) Handles IFR_Sen_Filtro_impulsi.TextChanged, IFR_Sen_Filtro_impulsi.LostFocus
         ' The handlers here read NodoCorrente.Name, so NodoCorrente must be set before these
         ' controls can fire.
         Dim mWLDevice As CWLDevice = GetWLDeviceFromNodoCorrente(NodoCorrente.Name)

@@ -25,10 +25,10 @@ Partial Friend Class frmDocument
 					LclAzione.GiornoInizio = dtpDataAzione(Index).Value.Day
                     LclAzione.MeseInizio = dtpDataAzione(Index).Value.Month
 					
-					' The year is range-checked and stored only for the CE64 family. For any other
+					' The year is range-checked and stored only for the DEFENDER family. For any other
 					' family AnnoInizio is left as it was.
 					Select Case fmainform.FamigliaCentrale
-						Case Pelromex.Utils.PanelFamily.CE64
+						Case Pelromex.Utils.PanelFamily.DEFENDER
 							' riposizione se anno non giuto
                             If dtpDataAzione(Index).Value.Year < 2008 Then
                                 MsgBox(GetLocaleString(IDLingua, "str8098"))
@@ -50,12 +50,12 @@ Partial Friend Class frmDocument
 				Case 1
 					
 					' End date, handled the same way as the start date in Case 0: day and month
-					' first, then the CE64-only year range.
+					' first, then the DEFENDER-only year range.
 					LclAzione.GiornoFine = dtpDataAzione(Index).Value.Day
                     LclAzione.MeseFine = dtpDataAzione(Index).Value.Month
 					
 					Select Case fmainform.FamigliaCentrale
-						Case Pelromex.Utils.PanelFamily.CE64
+						Case Pelromex.Utils.PanelFamily.DEFENDER
 							' riposizione se anno non giuto
                             If dtpDataAzione(Index).Value.Year < 2008 Then
                                 MsgBox(GetLocaleString(IDLingua, "str8098"))
@@ -101,8 +101,8 @@ Partial Friend Class frmDocument
 				Case 1
 					'  data-ora legale
 					Select Case fmainform.FamigliaCentrale
-						Case Pelromex.Utils.PanelFamily.CE64
-                            ' DataOraLegale is written in all three branches, but only for CE64.
+						Case Pelromex.Utils.PanelFamily.DEFENDER
+                            ' DataOraLegale is written in all three branches, but only for DEFENDER.
                             ' For other families it is not updated.
                             If dtpProgOr(Index).Value.Year < 2008 Then
                                 ' A year of exactly 2000 is moved to 2008 without a message. Any
@@ -123,9 +123,9 @@ Partial Friend Class frmDocument
 				Case 2
 					' data-ora solare
 					Select Case fmainform.FamigliaCentrale
-						Case Pelromex.Utils.PanelFamily.CE64
+						Case Pelromex.Utils.PanelFamily.DEFENDER
                             ' Same rules as Case 1: a year of 2000 is corrected silently, and
-                            ' DataOraSolare is stored only for CE64.
+                            ' DataOraSolare is stored only for DEFENDER.
                             If dtpProgOr(Index).Value.Year < 2008 Then
                                 If dtpProgOr(Index).Value.Year <> 2000 Then MsgBox(GetLocaleString(IDLingua, "str8098"))
                                 dtpProgOr(Index).Value = New Date(2008, dtpProgOr(Index).Value.Month, dtpProgOr(Index).Value.Day)

@@ -258,10 +258,10 @@ Partial Friend Class frmDocument
         InitCmbSupertasto()
 
 
-        ' Only the CE64 family loads actions and users; other families only get the refilled
+        ' Only the DEFENDER family loads actions and users; other families only get the refilled
         ' combos.
         Select Case modCE64.fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.CE64
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 For i = 0 To Me.cmbAzioneSuperTasto.Count - 1
                     ' A combo stays unchanged when it has no items or no super-key is selected.
                     If cmbAzioneSuperTasto.Item(i).Items.Count > 0 And Me.lstSupertasto.SelectedIndex >= 0 Then

@@ -219,7 +219,7 @@ Partial Friend Class frmDocument
                     End If
                 Case "N"
                     Select Case fmainform.FamigliaCentrale
-                        Case Pelromex.Utils.PanelFamily.F3200kwe
+                        Case Pelromex.Utils.PanelFamily.DEFENDER
                             Dim LclEspansione As Collection
                             ' The fifth character of the node name selects the expansion, and
                             ' characters 3 and 4 give the area.
@@ -242,7 +242,7 @@ Partial Friend Class frmDocument
                     End Select
                 Case "R"
                     Select Case fmainform.FamigliaCentrale
-                        Case Pelromex.Utils.PanelFamily.F3200kwe
+                        Case Pelromex.Utils.PanelFamily.DEFENDER
 
                             Dim LclCrossBarBus As CModuloEsterno
                             ' The last character of the item name selects the module. Only

@@ -12,7 +12,7 @@ Partial Friend Class frmDocument
     Inherits System.Windows.Forms.Form
     '***************************************************************************************************
     Public dtpDataAzione() As System.Windows.Forms.DateTimePicker
-    Public WithEvents trvwCentrale As System.Windows.Forms.TreeView, lsvwDocument As System.Windows.Forms.ListView
+    Public WithEvents trvwCentrale As System.Windows.Forms.TreeView
     Friend WithEvents grdFeste As System.Windows.Forms.DataGridView
 
     Private lclWLDevice As CWLDevice
@@ -57,14 +57,14 @@ Partial Friend Class frmDocument
                     LclAzione = CentraleCorrente.Azioni.Item(ItemCorr.Name)
                 Case "N"
                     Select Case GetFamigliaCentrale(CentraleCorrente.ModelloCentrale)
-                        Case PanelFamily.PREVEDE
+                        Case PanelFamily.DEFENDER
                             ' The last character selects the channel group and the first three
                             ' characters give the key.
-                            LclCanale = CentraleCorrente.Canale(CInt(Microsoft.VisualBasic.Right(ItemCorr.Name, 1))).Item(Microsoft.VisualBasic.Left(ItemCorr.Name, 3))
+                            LclCanale = CentraleCorrente.Canali(CInt(Microsoft.VisualBasic.Right(ItemCorr.Name, 1))).Item(Microsoft.VisualBasic.Left(ItemCorr.Name, 3))
                     End Select
                 Case "R"
                     Dim fam As PanelFamily = Pelromex.Utils.GetFamigliaCentrale(CentraleCorrente.ModelloCentrale)
-                    If fam = PanelFamily.PREVEDE Then
+                    If fam = PanelFamily.DEFENDER Then
                         LclConnessione = CentraleCorrente.Connessioni(CInt(Microsoft.VisualBasic.Right(ItemCorr.Name, 1))).Item(Microsoft.VisualBasic.Left(ItemCorr.Name, 3))
                     End If
                 Case "W"
@@ -142,9 +142,9 @@ Partial Friend Class frmDocument
         If Not mInitialized Then Exit Sub
         Dim Index As Short = optAzioni.GetIndex(eventSender)
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.PREVEDE
+            Case PanelFamily.DEFENDER
                 Dim i As Short
-                ' All eight weekday boxes and both date fields are enabled for PREVEDE panels
+                ' All eight weekday boxes and both date fields are enabled for DEFENDER panels
                 ' only. Other families leave them as they were.
                 For i = 0 To 7
                     chkAzioneWeek(i).Enabled = True

@@ -50,7 +50,7 @@ Partial Friend Class frmDocument
         Dim Modulo As CModuloInOut = Nothing
 
         Select Case fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.PANEL_SISTEM__16
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 'CE64_16
                 If optSensibilità(Index).Checked = True Then lclOptSens = Index
                 LclLinea.OptSens = lclOptSens
@@ -234,7 +234,7 @@ Partial Friend Class frmDocument
 		Dim Index As Short = optStatoUscita.GetIndex(CType(eventSender, System.Windows.Forms.RadioButton))
 
         Select Case fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.PANEL_SISTEM__16
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 'Uscita ad 1 impulso
                 If optStatoUscita(Index).Checked = True Then
                     'Aggiorna le proprietà dell'oggetto
@@ -318,7 +318,7 @@ Partial Friend Class frmDocument
 		Dim Index As Short = optTipoCanale.GetIndex(CType(eventSender, System.Windows.Forms.RadioButton))
 		If eventSender.Checked And CentraleCorrente IsNot Nothing Then
 			Select Case fmainform.FamigliaCentrale
-				Case Pelromex.Utils.PanelFamily.PANEL_SISTEM__16
+				Case Pelromex.Utils.PanelFamily.DEFENDER
 
 					' The fields are refilled only when the type really changes. The first
 					' character of the node name selects what gets filled.
@@ -327,7 +327,7 @@ Partial Friend Class frmDocument
 						RiempiCampi(Microsoft.VisualBasic.Left(NodoCorrente.Name, 1), eInfoNodo.Canale)
 					End If
 			End Select
-			' The channel tab follows the chosen type for every panel family, not only SISTEM 16.
+			' The channel tab follows the chosen type for every panel family, not only DEFENDER.
 			TabControlChannelType.SelectedIndex = Index
 		End If
 
@@ -393,9 +393,9 @@ Partial Friend Class frmDocument
 
 	Private Sub ResetToDefaultLinee_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ResetToDefaultLinee.Click
         Select Case fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.PANEL_SISTEM__16
+            Case Pelromex.Utils.PanelFamily.DEFENDER
 
-                ' These are the SISTEM 16 defaults: sensitivity 10, impulses 5, integration time
+                ' These are the DEFENDER defaults: sensitivity 10, impulses 5, integration time
                 ' 10. Each is written to the line first and then mirrored in its control.
                 LclLinea.Sensibilità = 10
                 UpDownLinea(5).Value = LclLinea.Sensibilità

@@ -30,7 +30,7 @@ Partial Friend Class frmDocument
 		ElseIf Not ItemCorr Is Nothing Then
 			' The first character of the target name gives the element kind. When the second
 			' character is "A", the last two characters give the area.
-			Select Case Left(lclTarget.Name, 1)
+			Select Case Strings.Left(lclTarget.Name, 1)
 				Case "Y" 'drop x aree
 					If CentraleCorrente IsNot Nothing Then LclArea = CentraleCorrente.Aree(ItemCorr.Name)
 					If LclArea IsNot Nothing Then
@@ -39,23 +39,23 @@ Partial Friend Class frmDocument
 						' gives "XM5"), and it is activated together with the area.
 						LclUtente = CentraleCorrente.Utenti("XM" & Format(LclArea.Numero, "0"))
 						LclUtente.Attivo = True
-                        LclArea.AggiungiNodo(trvwCentrale, lclTarget)
+                        LclArea.AggiungiNodo(trvwCentrale, lclTarget, OperatoreCorrente.Livello, OperatoreCorrente.Opzioni)
                     End If
 				Case "P" 'doppio clik su partizioni
 					If Mid(lclTarget.Name, 2, 1) = "A" Then
-						LclPartizione.Area = CShort(Right(lclTarget.Name, 2))
+						LclPartizione.Area = CShort(Strings.Right(lclTarget.Name, 2))
 						LclPartizione.Assegnata = True
                         LclPartizione.AggiungiNodo(trvwCentrale, lclTarget, CPartizione.Relationship.Child)
                     Else
 						If Not (Mid(lclTarget.Name, 2, 1) = "A") Then
 							' The partition number is the last two characters of the node text,
 							' not of its name.
-							NumIn = Right(lclTarget.Text, 2)
-							If LclLinea.Area = CShort(Right(lclTarget.Parent.Name, 2)) Then
+							NumIn = Strings.Right(lclTarget.Text, 2)
+							If LclLinea.Area = CShort(Strings.Right(lclTarget.Parent.Name, 2)) Then
 								' One bit per partition: NumIn 3 gives mask 4. The same mask is
 								' OR-ed into the area's PartAreaCom and the line's Partizione.
 								NumPart = 2 ^ (NumIn - 1)
-								If Left(ItemCorr.Name, 1) = "A" Then
+								If Strings.Left(ItemCorr.Name, 1) = "A" Then
 									Area = Mid(ItemCorr.Name, 2, 4)
                                     LclArea.PartAreaCom = (LclArea.PartAreaCom Or NumPart)
                                     ' The node key is "A", a two-digit partition and a four-digit
@@ -77,12 +77,12 @@ Partial Friend Class frmDocument
                 Case "L" 'doppio clik su linee
                     If Mid(lclTarget.Name, 2, 1) = "A" Then
                         LclLinea.Assegnata = True
-                        LclLinea.Area = Right(lclTarget.Name, 2)
+                        LclLinea.Area = Strings.Right(lclTarget.Name, 2)
                         LclLinea.AggiungiNodo(trvwCentrale, lclTarget)
                     End If
                 Case "O" 'drop su uscite
                     If Mid(lclTarget.Name, 2, 1) = "A" Then
-                        LclUscita.Area = CShort(Right(lclTarget.Name, 2))
+                        LclUscita.Area = CShort(Strings.Right(lclTarget.Name, 2))
                         LclUscita.Assegnata = True
                         LclUscita.AggiungiNodo(trvwCentrale, lclTarget)
                     End If
@@ -95,7 +95,7 @@ Partial Friend Class frmDocument
 
                 Case "X" 'drop su utenti
                     If Mid(lclTarget.Name, 2, 1) = "A" Then
-                        LclUtente.Area = CShort(Right(lclTarget.Name, 2))
+                        LclUtente.Area = CShort(Strings.Right(lclTarget.Name, 2))
                         ' The user code is the area, the two-digit user number and "0000", and the
                         ' area is not padded: area 3, user 7 gives "3070000", but area 12 gives
                         ' "12070000".
@@ -114,15 +114,15 @@ Partial Friend Class frmDocument
                     End If
                 Case "G" 'doppio clik su gruppo
                     If Mid(lclTarget.Name, 2, 1) = "A" Then
-                        LclAzione.Area = Right(lclTarget.Name, 2)
+                        LclAzione.Area = Strings.Right(lclTarget.Name, 2)
                         LclAzione.Definita = True
                         LclAzione.Tipo = 2
                         LclAzione.AggiungiNodo(trvwCentrale, lclTarget)
                     End If
                 Case "N" 'inserimento canale audio
-                    ' Audio channels exist only on CS panels. Exit Select still reaches the
+                    ' Audio channels exist only on DEFENDER panels. Exit Select still reaches the
                     ' refresh.
-                    If fmainform.FamigliaCentrale <> PanelFamily.CS Then Exit Select
+                    If fmainform.FamigliaCentrale <> PanelFamily.DEFENDER Then Exit Select
 					If Mid(lclTarget.Name, 2, 1) = "A" Then
 						' Channel targets hold the area in characters 3 and 4 rather than at the
 						' end.
@@ -131,11 +131,11 @@ Partial Friend Class frmDocument
                         LclCanale.AggiungiNodo(trvwCentrale, lclTarget)
                     End If
                 Case "R" 'doppio clik su connessioni
-                    If fmainform.FamigliaCentrale <> PanelFamily.CS Then Exit Select
+                    If fmainform.FamigliaCentrale <> PanelFamily.DEFENDER Then Exit Select
                     If Mid(lclTarget.Name, 2, 1) = "A" Then
                         ' A connection goes only to the area whose name ends with its external
                         ' module. Any other target leaves it unchanged and skips the refresh.
-                        If LclConnessione.ModuloEsterno = Right(lclTarget.Name, 1) Then
+                        If LclConnessione.ModuloEsterno = Strings.Right(lclTarget.Name, 1) Then
                             LclConnessione.Area = Mid(lclTarget.Name, 3, 2)
                         Else
                             Exit Sub
@@ -202,11 +202,11 @@ Partial Friend Class frmDocument
 		If lclTarget IsNot Nothing Then
 			' Hovering opens a node so that its children can be reached as targets.
 			lclTarget.Expand()
-			Select Case Left(str, 1)
+			Select Case Strings.Left(str, 1)
 				Case "A" 'area
-					If Left(lclTarget.Name, 1) = "Y" Then
+					If Strings.Left(lclTarget.Name, 1) = "Y" Then
                         CanDrop = True
-                    ElseIf (Left(lclTarget.Name, 1) = "P" And Mid(lclTarget.Name, 2, 1) <> "A") Then
+                    ElseIf (Strings.Left(lclTarget.Name, 1) = "P" And Mid(lclTarget.Name, 2, 1) <> "A") Then
 						' An area fits a partition only if the area digits in the source name
 						' match characters 3 and 4 of the partition's parent name.
 						If Mid(str, 2, 2) = Mid(lclTarget.Parent.Name, 3, 2) Then
@@ -214,36 +214,36 @@ Partial Friend Class frmDocument
 						End If
 					End If
 				Case "L" 'Linea
-					If Left(lclTarget.Name, 2) = "LA" Then CanDrop = True
-					If Left(lclTarget.Name, 1) = "P" Then
+					If Strings.Left(lclTarget.Name, 2) = "LA" Then CanDrop = True
+					If Strings.Left(lclTarget.Name, 1) = "P" Then
 						If Not (Mid(lclTarget.Name, 2, 1) = "A") Then CanDrop = True
 					End If
 				Case "P" 'Partizioni
-					If Left(lclTarget.Name, 2) = "PA" Then CanDrop = True
+					If Strings.Left(lclTarget.Name, 2) = "PA" Then CanDrop = True
 				Case "U" 'Uscite
-					If Left(lclTarget.Name, 2) = "OA" Then CanDrop = True
-					If Left(lclTarget.Name, 2) = "UY" Then CanDrop = True
+					If Strings.Left(lclTarget.Name, 2) = "OA" Then CanDrop = True
+					If Strings.Left(lclTarget.Name, 2) = "UY" Then CanDrop = True
 				Case "X" 'Utenti
-					If Left(lclTarget.Name, 2) = "XA" Then
+					If Strings.Left(lclTarget.Name, 2) = "XA" Then
 						' The special users XTA, XTI and the XM area users cannot be moved into an
 						' area.
-						If str <> "XTA" And str <> "XTI" And Left(str, 2) <> "XM" Then CanDrop = True
+						If str <> "XTA" And str <> "XTI" And Strings.Left(str, 2) <> "XM" Then CanDrop = True
 					Else
-						If Left(lclTarget.Name, 2) = "XY" Then
+						If Strings.Left(lclTarget.Name, 2) = "XY" Then
 							If str = "XTA" Then CanDrop = True
 						End If
 					End If
 				Case "Z" 'gruppi
-					If Left(lclTarget.Name, 2) = "GA" Then
-						If Left(str, 2) = "Z" & Right(lclTarget.Name, 1) Then CanDrop = True
+					If Strings.Left(lclTarget.Name, 2) = "GA" Then
+						If Strings.Left(str, 2) = "Z" & Strings.Right(lclTarget.Name, 1) Then CanDrop = True
 					End If
 				Case "N" 'canali audio
-					If Left(lclTarget.Name, 2) = "NA" Then CanDrop = True
+					If Strings.Left(lclTarget.Name, 2) = "NA" Then CanDrop = True
 				Case "R" 'connessioni
-                    If Left(lclTarget.Name, 2) = "RA" Then
+                    If Strings.Left(lclTarget.Name, 2) = "RA" Then
                         CanDrop = True
                     Else
-                        If Left(lclTarget.Name, 2) = "RY" Then
+                        If Strings.Left(lclTarget.Name, 2) = "RY" Then
                             CanDrop = True
                         Else
                             CanDrop = False
@@ -252,7 +252,7 @@ Partial Friend Class frmDocument
                 Case "s", "u", "t", "k"
                     ' A wireless device fits only a container of its own kind ("s" goes to "sA")
                     ' whose name ends in the same two characters.
-                    If Left(lclTarget.Name, 2) = Left(str, 1) & "A" And Right(lclTarget.Name, 2) = Right(str, 2) Then
+                    If Strings.Left(lclTarget.Name, 2) = Strings.Left(str, 1) & "A" And Strings.Right(lclTarget.Name, 2) = Strings.Right(str, 2) Then
                         CanDrop = True
                     Else
                     End If
@@ -271,7 +271,7 @@ Partial Friend Class frmDocument
 		Dim sourcenode As System.Windows.Forms.TreeNode
 		sourcenode = e.Item
         If sourcenode IsNot Nothing Then
-            Select Case Left(sourcenode.Name, 1)
+            Select Case Strings.Left(sourcenode.Name, 1)
                 Case "P", "U", "N", "R" 'Partizioni-Uscite- canale
                     ' Container nodes, whose second character is "A" or "Y", cannot be dragged.
                     ' Only elements can.
@@ -282,15 +282,15 @@ Partial Friend Class frmDocument
                 Case "L" 'Linee
                     If Not (Mid(sourcenode.Name, 2, 1) = "A" Or Mid(sourcenode.Name, 2, 1) = "Y") Then
                         ' A line numbered NMAX_LINEE + 1 cannot be dragged.
-                        If (Right(sourcenode.Name, 2) <> Costanti.NMAX_LINEE + 1) Then
+                        If (Strings.Right(sourcenode.Name, 2) <> Costanti.NMAX_LINEE + 1) Then
                             lclSource = sourcenode
                             Call trvwCentrale.DoDragDrop(sourcenode, System.Windows.Forms.DragDropEffects.Move)
                         End If
                     End If
                 Case Else
                     ' An area node can be dragged only where its parent name starts with "LA".
-                    If Left(sourcenode.Name, 1) = "A" Then 'Aree
-                        If Left(sourcenode.Parent.Name, 2) = "LA" Then
+                    If Strings.Left(sourcenode.Name, 1) = "A" Then 'Aree
+                        If Strings.Left(sourcenode.Parent.Name, 2) = "LA" Then
                             lclSource = sourcenode
                             Call trvwCentrale.DoDragDrop(sourcenode, System.Windows.Forms.DragDropEffects.Move)
                         End If

@@ -124,10 +124,10 @@ Partial Friend Class frmDocument
                                 lclDel = False
 
                             Else
-                                ' Only NEOPLUS forces the flag off. Other families keep the
+                                ' Only DEFENDER forces the flag off. Other families keep the
                                 ' caller's lclDel.
                                 Select Case fmainform.FamigliaCentrale
-                                    Case PanelFamily.NEOPLUS
+                                    Case PanelFamily.DEFENDER
                                         lclDel = False
 
                                 End Select
@@ -199,7 +199,7 @@ Partial Friend Class frmDocument
                         If Mid(TempNode.Name, 2, 1) <> "Y" Then
 
                             Select Case fmainform.FamigliaCentrale
-                                Case PanelFamily.NEOPLUS
+                                Case PanelFamily.DEFENDER
                                     lclDel = False
 
                             End Select
@@ -346,7 +346,7 @@ Partial Friend Class frmDocument
             Case "N" 'MODULI ESTERNI
 
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.NEOPLUS
+                    Case PanelFamily.DEFENDER
                         If Mid(TempNode.Name, 2, 1) = "A" Then
                             Dim LMODULE As CModuloEsterno = CentraleCorrente.GetMPE(CShort(Microsoft.VisualBasic.Right(TempNode.Name, 1)))
                             If LMODULE IsNot Nothing Then
@@ -365,7 +365,7 @@ Partial Friend Class frmDocument
 
             Case "R" 'Ripetitori
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.NEOPLUS
+                    Case PanelFamily.DEFENDER
                         If Mid(TempNode.Name, 2, 1) = "A" Or Mid(TempNode.Name, 2, 1) = "Y" Then
                             lclAdd = False
                         Else
@@ -474,7 +474,7 @@ Partial Friend Class frmDocument
     End Sub
 
     ''' <summary>
-    ''' Removes partition NPart from every user in area nArea, only for NEOPLUS panels; other
+    ''' Removes partition NPart from every user in area nArea, only for DEFENDER panels; other
     ''' families are left untouched. User lists store partitions zero-based, so NPart 4 is stored as
     ''' 3. A match is removed by shifting later entries one slot left, and the last slot is filled
     ''' with 255.
@@ -488,7 +488,7 @@ Partial Friend Class frmDocument
         For Each LclUtente In CentraleCorrente.Utenti
             If LclUtente.Area = nArea Then
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.NEOPLUS
+                    Case PanelFamily.DEFENDER
                         For Ind = 1 To NMAX_PARTIZIONI
                             If LclUtente.Partizione(Ind) = NPart - 1 Then
                                 For Ind2 = Ind To NMAX_PARTIZIONI

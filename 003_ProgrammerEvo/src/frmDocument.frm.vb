@@ -28,7 +28,7 @@ Partial Friend Class frmDocument
     'UPGRADE_WARNING: Event cmbOptTelegest.SelectedIndexChanged may fire when form is initialized. Click for more: 'ms-help://MS.VSCC.2003/commoner/redir/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
 
     ''' <summary>
-    ''' Each check box maps to bit Index of LclLinea.Opzioni, e.g. Index 3 is value 8. Only the CE20
+    ''' Each check box maps to bit Index of LclLinea.Opzioni, e.g. Index 3 is value 8. Only the DEFENDER
     ''' family acts on it.
     ''' </summary>
     Private Sub chkOpzioniLinea_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chkOpzioniLinea.CheckStateChanged
@@ -39,7 +39,7 @@ Partial Friend Class frmDocument
         Select Case fmainform.FamigliaCentrale
             Case PanelFamily.CE64
                 '
-            Case PanelFamily.CE20
+            Case PanelFamily.DEFENDER
                 If Not First Then
                     'calcolo opzioni
                     N1 = 2 ^ Index
@@ -179,7 +179,7 @@ Partial Friend Class frmDocument
         End If
     End Sub
 
-    Private Sub chkUtenteAbilitato_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub chkUtenteAbilitato_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chkUtenteAbilitato.CheckStateChanged
         If Not mInitialized Then Exit Sub
 
         If Not First Then
@@ -251,7 +251,7 @@ Partial Friend Class frmDocument
 
             LclConnessione.Area = GetItemData(cmbAreaConnessione, cmbAreaConnessione.SelectedIndex)
             ' Area 0 clears fields 1 to 4 of the connection and clears its bit in the dialler. Any
-            ' other area sets the bit. Only the CE20 family keeps that bitmap.
+            ' other area sets the bit. Only the DEFENDER family keeps that bitmap.
             If LclConnessione.Area = 0 Then
                 LclConnessione(1) = 0
                 LclConnessione(2) = 0
@@ -261,7 +261,7 @@ Partial Friend Class frmDocument
                     Select Case GetFamigliaCentrale(CentraleCorrente.ModelloCentrale)
                         Case PanelFamily.CE64
                             '
-                        Case PanelFamily.CE20
+                        Case PanelFamily.DEFENDER
                             M1 = CentraleCorrente.GetMPE(LclConnessione.ModuloEsterno)
                             If M1 IsNot Nothing Then
                                 LclDialler = CType(M1, CCTBUS).Dialler
@@ -275,7 +275,7 @@ Partial Friend Class frmDocument
                     Select Case GetFamigliaCentrale(CentraleCorrente.ModelloCentrale)
                         Case PanelFamily.CE64
                             '
-                        Case PanelFamily.CE20
+                        Case PanelFamily.DEFENDER
                             M1 = CentraleCorrente.GetMPE(LclConnessione.ModuloEsterno)
                             If M1 IsNot Nothing Then
                                 LclDialler = CType(M1, CCTBUS).Dialler
@@ -292,7 +292,7 @@ Partial Friend Class frmDocument
 
     End Sub
 
-    Private Sub cmbAreaUtente_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub cmbAreaUtente_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmbAreaUtente.SelectedIndexChanged
         If Not mInitialized Then Exit Sub
         Dim Msg As String
         Dim Titolo As String
@@ -470,7 +470,7 @@ Partial Friend Class frmDocument
         Select Case fmainform.FamigliaCentrale
             Case PanelFamily.CE64
                 '
-            Case PanelFamily.CE20
+            Case PanelFamily.DEFENDER
                 If cmbInAndCon.Text = "" Then
                     'qui devo azzerare l'Input
                     If LclLinea.InAndCon Then
@@ -560,7 +560,7 @@ Partial Friend Class frmDocument
         Select Case fmainform.FamigliaCentrale
             Case PanelFamily.CE64
                 '
-            Case PanelFamily.CE20
+            Case PanelFamily.DEFENDER
                 Select Case Index
                     Case 0 'rip. mancata rete
                         ' Bit 7 (value 128) is always set in dialler byte 3, together with the

@@ -8,19 +8,8 @@ Partial Friend Class frmDocument
 
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' These pickers are created by field initializers, before InitializeComponent runs.
-    ''' </summary>
-    Public AxDTPicker1 As New DateTimePicker
-    Public AxDTPicker2 As New DateTimePicker
-    Public AxDTPicker3 As New DateTimePicker
-    Public AxDTPicker4 As New DateTimePicker
-    Public AxDTPicker5 As New DateTimePicker
-    Public AxDTPicker6 As New DateTimePicker
-
     Private InNameEditing As Boolean = False   'È True se si è nella procedura di modifica diretta del nome Documento
 
-    Dim ftp As New FTPmod
     Dim scritturaOK As Boolean = False
     ''' <summary>
     ''' New Integer(11) sets the upper bound to 11, so exactly twelve initializer values are

@@ -33,7 +33,7 @@ Partial Friend Class frmDocument
     Friend WithEvents _TabNumeri1 As System.Windows.Forms.DataGridView
     Friend WithEvents grdAzioni As System.Windows.Forms.DataGridView
     Friend WithEvents Label18 As System.Windows.Forms.Label
-    Friend WithEvents ftp As FTPmod
+    Friend WithEvents ftp As New FTPmod
 
     Public Sub ftp_Update(ByRef e As UpdateEventArgs) Handles ftp.Update
         getFTPState(e.EventArgs)

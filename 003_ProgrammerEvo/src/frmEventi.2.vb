@@ -69,7 +69,7 @@ Partial Friend Class frmEventi
         End If
 
         Select Case Pelromex.Utils.GetFamigliaCentrale(fmainform.ModelloDaCentrale)
-            Case Pelromex.Utils.PanelFamily.STAND_ALONE
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 fraAree.Visible = False
                 optAreaEv(naree).Enabled = False
         End Select

@@ -297,9 +297,9 @@ Partial Friend Class frmEventi
 						Stringa = Stringa & GetLocaleString(IDLingua, "str" & CStr(8063))
 				End Select
 			Case 28, 29
-				Stringa = " - " & GetLocaleString(IDLingua, "str" & CStr(1346)) & " n. " & VB6.Format(mEvento.Codice + 1, "00") & " - " & CentraleXEventi.Canali(mEvento.Codice + 1).Nome
+				Stringa = " - " & GetLocaleString(IDLingua, "str" & CStr(1346)) & " n. " & VB6.Format(mEvento.Codice + 1, "00") & " - " & CentraleXEventi.Canali()(mEvento.Codice + 1).Nome
 			Case 30
-				Stringa = " - " & "Connessione n. " & VB6.Format(mEvento.Codice + 1, "00") & " - " & CentraleXEventi.Connessioni(mEvento.Codice + 1).Nome
+				Stringa = " - " & "Connessione n. " & VB6.Format(mEvento.Codice + 1, "00") & " - " & CentraleXEventi.Connessioni()(mEvento.Codice + 1).Nome
 				For Idx = 0 To 3
 					' Bits 0 to 3 of Partizione are independent flags, and each set bit appends
 					' its label in bit order. Partizione 5 (bits 0 and 2) appends 8071 then 8073.

@@ -342,9 +342,9 @@ Partial Friend Class frmEventi
 	Private Sub cmdEsportaEventi_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdEsportaEventi.Click
 		With fmainform.dlgCommonDialogSave
 			' The save dialog is shared through fmainform, so for families other than
-			' FAMILY_6000_NP it keeps the file name left from its last use.
+			' DEFENDER it keeps the file name left from its last use.
 			Select Case fmainform.FamigliaCentrale
-				Case Pelromex.Utils.PanelFamily.FAMILY_6000_NP
+				Case Pelromex.Utils.PanelFamily.DEFENDER
 					.FileName = EVNT_CSV_NP & ".csv"
 				Case Else
 			End Select
@@ -358,7 +358,7 @@ Partial Friend Class frmEventi
 			' export.
 			If .ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
 			Select Case fmainform.FamigliaCentrale
-				Case Pelromex.Utils.PanelFamily.FAMILY_6000_NP
+				Case Pelromex.Utils.PanelFamily.DEFENDER
 					EsportaEventiNP(.FileName)
 				Case Else
 			End Select
@@ -368,8 +368,8 @@ Partial Friend Class frmEventi
 	Private Sub cmdEventi_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdEventi.Click
 		AzioneSelezionata = 3
 		Select Case fmainform.FamigliaCentrale
-			Case Pelromex.Utils.PanelFamily.FAMILY_6000_NP
-				
+			Case Pelromex.Utils.PanelFamily.DEFENDER
+				fmainform.mnuScaricoEventi_Click(eventSender, eventArgs)
 			Case Else
 				
 		End Select

@@ -66,7 +66,7 @@ Partial Friend Class frmMain
 	''' <summary>
 	''' The driver flag changes only when idle, but the parameters are saved either way.
 	''' </summary>
-	Private Sub chkModem_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs)
+	Private Sub chkModem_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles chkModem.CheckStateChanged
 		If Not BkgrndActivity Then
 			LclCE64DRv.CE64TDrvConnessioneModem = chkModem.Checked
 		End If
@@ -290,7 +290,7 @@ Partial Friend Class frmMain
 		End If
 	End Sub
 
-	Private Sub tlbConnessione_MouseDown(eventSender As System.Object, eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub tlbConnessione_MouseDown(eventSender As System.Object, eventArgs As System.Windows.Forms.MouseEventArgs) Handles tlbConnessione.MouseDown
 		Dim Button As Short = eventArgs.Button \ &H100000
 		Dim Shift As Short = Control.ModifierKeys \ &H10000
 		Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)

@@ -159,7 +159,7 @@ Partial Friend Class frmMain
 
 
         'IMPOSTATO true all'uscita del supervisore
-        USCITA = True
+        modCE64.USCITA = True
 
     End Sub
 
@@ -195,7 +195,7 @@ Partial Friend Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Only the IP_INTRUCTION family acts here. Index 0 starts a backup with AzioneSelezionata 4.
+    ''' Only the DEFENDER family acts here. Index 0 starts a backup with AzioneSelezionata 4.
     ''' Index 1 requests ApriFileIscritture with AzioneSelezionata 5.
     ''' </summary>
     Sub mnuBackUp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuBackUp.Click
@@ -205,7 +205,7 @@ Partial Friend Class frmMain
 
         Dim Famiglia As Pelromex.Utils.PanelFamily = Pelromex.Utils.GetFamigliaCentrale(fmainform.ModelloDaCentrale)
         Select Case Famiglia
-            Case PanelFamily.IP_INTRUCTION
+            Case PanelFamily.DEFENDER
 
                 Select Case Index
 
@@ -230,7 +230,7 @@ Partial Friend Class frmMain
                         fmainform.ReqDaEvadereDn = CE64TDriver.CE64TDrv.OpCodeConst.ApriFileIscritture
                 End Select
 
-            Case PanelFamily.NOT_IP_INTRUCTION
+            Case PanelFamily.CE64
 
         End Select
 
@@ -390,7 +390,7 @@ Partial Friend Class frmMain
 
         Dim Famiglia As Pelromex.Utils.PanelFamily = Pelromex.Utils.GetFamigliaCentrale(fmainform.ModelloDaCentrale)
         Select Case Famiglia
-            Case PanelFamily.IP_INTRUCTION
+            Case PanelFamily.DEFENDER
 
                 '0.2.6 - 3.4.1
                 ' + dichiarazione di ModelloCentrale al formale lo dichiara non settato nella CSM
@@ -409,7 +409,7 @@ Partial Friend Class frmMain
 
                 IniziaScaricoCompletoSM()
 
-            Case PanelFamily.NOT_IP_INTRUCTION
+            Case PanelFamily.CE64
 
         End Select
 
@@ -722,7 +722,7 @@ Partial Friend Class frmMain
 
                 Dim Famiglia As PanelFamily = CType(fmainform.FamigliaCentrale, PanelFamily)
                 Select Case Famiglia
-                    Case PanelFamily.IP_INTRUCTION
+                    Case PanelFamily.DEFENDER
                         ' Restore is offered only when all 512 backup files, EEPR000.dat to
                         ' EEPR511.dat, exist in NEW_BCK_PATH. The scan stops at the first missing
                         ' file.
@@ -734,7 +734,7 @@ Partial Friend Class frmMain
                             End If
                         Next
 
-                    Case PanelFamily.NOT_IP_INTRUCTION
+                    Case PanelFamily.CE64
 
                 End Select
 

@@ -198,6 +198,7 @@ Partial Friend Class frmMain
             CentraleCorrente = ElencoCentrali.Aggiungi(Centra)
             Call VisualizzaGaugeBar(True)
             If Not CentraleCorrente Is Nothing Then
+                AggiornaModello(Model)
                 CentraleCorrente.CreaStruttura()
                 CentraleCorrente.ImpostaUsciteOnBoard()
             End If
@@ -243,9 +244,9 @@ Partial Friend Class frmMain
             If Not CentraleCorrente Is Nothing Then
                 CentraleCorrente.Carica(m_ProgressMonitor)
                 CentraleCorrente.VerificaDatiCaricati()
-                ' Only CE64Evo panels are kept. Any other family is removed from the list right
+                ' Only DEFENDER panels are kept. Any other family is removed from the list right
                 ' after loading, and nothing further is set up.
-                If GetFamigliaCentrale(CentraleCorrente.ModelloCentrale) <> PanelFamily.CE64Evo Then
+                If GetFamigliaCentrale(CentraleCorrente.ModelloCentrale) <> PanelFamily.DEFENDER Then
                     MsgBox(GetLocaleString(IDLingua, "str" & 1611), MsgBoxStyle.OkOnly, My.Application.Info.Title)
                     ElencoCentrali.Elimina(CentraleCorrente.Numero)
                     Call VisualizzaGaugeBar(False)
@@ -499,7 +500,7 @@ Partial Friend Class frmMain
         If Not CentraleCorrente Is Nothing Then
             CentraleCorrente.Importa(m_ProgressMonitor)
             ' Imports from other panel families are rejected and removed from the list.
-            If GetFamigliaCentrale(CentraleCorrente.ModelloCentrale) <> PanelFamily.CE64Evo Then
+            If GetFamigliaCentrale(CentraleCorrente.ModelloCentrale) <> PanelFamily.DEFENDER Then
                 MsgBox(GetLocaleString(IDLingua, "str" & 1611), _
                        MsgBoxStyle.OkOnly, _
                        My.Application.Info.Title)

@@ -212,7 +212,7 @@ Partial Friend Class frmMain
             Dim NumPag As Short
             Dim LName As String
             Select Case fmainform.FamigliaCentrale
-                Case Pelromex.Utils.PanelFamily.CE64T
+                Case Pelromex.Utils.PanelFamily.DEFENDER
                     For NumPag = 0 To 511
                         LName = String.Concat(NEW_BCK_PATH, "EEPR", VB6.Format(NumPag, "000"), ".dat")
                         If File.Exists(LName) = False Then Exit For

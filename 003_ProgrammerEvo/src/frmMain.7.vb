@@ -592,7 +592,9 @@ Partial Friend Class frmMain
     Private Sub _tlbStandard_Button5_Click(sender As Object, e As EventArgs) Handles _tlbStandard_Button5.ButtonClick
         If Not bkgrndActivity Then
             If _tlbStandard_Button5.ImageKey = "Anteprima" Then
+                StampaImpianto(True)
             Else
+                StampaImpianto(False)
             End If
         End If
     End Sub
@@ -658,6 +660,7 @@ Partial Friend Class frmMain
         Dim l = sss.ToList
 
         myPorts.AddRange(l)
+        myPorts.Add(PortaLan)
 
         updateList(cmbPort.ComboBox, myPorts.ToArray(Type.GetType("System.String")))
 

@@ -206,8 +206,8 @@ Partial Friend Class frmMain
                         If (Utente.Attivo) Then Exit For
                     Next
                 End If
-                ' Panels of the CE64T_ family skip the external modules section.
-                If (fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.CE64T_) Then
+                ' Panels of the CE64 family skip the external modules section.
+                If (fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.CE64) Then
                 Else
                     If (OpzioniReport And TReportOption.ModuliEsteriOptions) Then
                         For Each Modulo In CentraleCorrente.ModuliEsterni
@@ -232,7 +232,7 @@ Partial Friend Class frmMain
                         If (Azione.Definita) Then Exit For
                     Next
                 End If
-                If (fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.CE64T_) Then
+                If (fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.CE64) Then
                 Else
                     If (OpzioniReport And TReportOption.ModuliEsteriOptions) Then
                         For Each Modulo In CentraleCorrente.ModuliEsterni
@@ -261,7 +261,7 @@ Partial Friend Class frmMain
                         If (Azione.Definita) Then Exit For
                     Next
                 End If
-                If (fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.CE64T_) Then
+                If (fmainform.FamigliaCentrale = Pelromex.Utils.PanelFamily.CE64) Then
                 Else
                     If (OpzioniReport And TReportOption.ModuliEsteriOptions) Then
                         For Each Modulo In CentraleCorrente.ModuliEsterni

@@ -84,7 +84,7 @@ Partial Friend Class frmMonitor
             Case 1 'Centrale
                 'Nome Modulo e Visibilita' per Centrale
                 Select Case modCE64.fmainform.FamigliaCentrale
-                    Case PanelFamily.CH
+                    Case PanelFamily.DEFENDER
                         IdCicloAree = 1
                         IdCicloMax = 2
                         IdCicloCorpo = 0
@@ -243,7 +243,7 @@ Partial Friend Class frmMonitor
             ' exception if it is not a number, including when the code is empty. The value 9
             ' enables every defined area; any other value is taken as the one area number the
             ' user may see.
-            VuotoVal = CByte(Left(fmainform.CodiceUtenteSessione, 1))
+            VuotoVal = CByte(Strings.Left(fmainform.CodiceUtenteSessione, 1))
 
             If VuotoVal = 9 Then
                 Area = CentraleXMonitor.Aree.Item("A" & VB6.Format(k + 1, "00"))
@@ -264,9 +264,9 @@ Partial Friend Class frmMonitor
                 End If
 
             Else
-                ' CH panels always use area 1 for users without full visibility, whatever
+                ' DEFENDER panels always use area 1 for users without full visibility, whatever
                 ' their code says.
-                If fmainform.FamigliaCentrale = PanelFamily.CH Then
+                If fmainform.FamigliaCentrale = PanelFamily.DEFENDER Then
                     VuotoVal = 1
                 End If
 
@@ -308,10 +308,10 @@ Partial Friend Class frmMonitor
                 ' be Chr(1) before the state is read. sMsg(9) is a plain string, so it must
                 ' hold at least 2 * k + 2 characters for an enabled area. Past the end, Left
                 ' returns an empty string and Asc raises an exception.
-                If Asc(Left(Mid(sMsg(9), 2 * k + 1, 2), 1)) = 1 Then
+                If Asc(Strings.Left(Mid(sMsg(9), 2 * k + 1, 2), 1)) = 1 Then
                     ' And 127 strips bit 7, which carries the alarm flag read below, so the
                     ' area state compares the same whether or not an alarm is active.
-                    Select Case Asc(Right(Mid(sMsg(9), 2 * k + 1, 2), 1)) And 127
+                    Select Case Asc(Strings.Right(Mid(sMsg(9), 2 * k + 1, 2), 1)) And 127
                         Case 0, 128 ' Definita e disinserita
                             If Not shpStatoA(k).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStatoA(k).FillColor = System.Drawing.SystemColors.Control
                         Case 1 To 32 ' Definita e inserita parzialmente
@@ -332,10 +332,10 @@ Partial Friend Class frmMonitor
                     End Select
 
                     ' SOLO PER XN
-                    If fmainform.FamigliaCentrale = PanelFamily.CH Then
+                    If fmainform.FamigliaCentrale = PanelFamily.DEFENDER Then
                         ' The alarm bit is always taken from the first pair (characters 1 and
                         ' 2), whichever k is being drawn.
-                        If (Asc(Right(Mid(sMsg(9), 1, 2), 1)) And 128) <> 0 Then ' allarme attivo
+                        If (Asc(Strings.Right(Mid(sMsg(9), 1, 2), 1)) And 128) <> 0 Then ' allarme attivo
                             If ColorTranslator.ToOle(shpStatoAllarme.FillColor) <> &H80FF Then shpStatoAllarme.FillColor = ColorTranslator.FromOle(&H80FF)
                         Else
                             If Not shpStatoAllarme.FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStatoAllarme.FillColor = System.Drawing.SystemColors.Control
@@ -347,11 +347,11 @@ Partial Friend Class frmMonitor
                     If Not shpStatoA(k).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStatoA(k).FillColor = System.Drawing.SystemColors.Control
 
                     ' SOLO PER XN
-                    If fmainform.FamigliaCentrale = PanelFamily.CH Then
+                    If fmainform.FamigliaCentrale = PanelFamily.DEFENDER Then
                         ' Here the first character is not exactly 1, yet bit 64 of it still
                         ' lights the alarm lamp. A flag byte of 65 (64 + 1) counts as invalid
                         ' area data but marks the alarm.
-                        If (Asc(Left(Mid(sMsg(9), 2 * k + 1, 2), 1)) And 64) <> 0 Then ' modulo scollegato
+                        If (Asc(Strings.Left(Mid(sMsg(9), 2 * k + 1, 2), 1)) And 64) <> 0 Then ' modulo scollegato
                             If ColorTranslator.ToOle(shpStatoAllarme.FillColor) <> &H80FF Then shpStatoAllarme.FillColor = ColorTranslator.FromOle(&H80FF)
                         Else
                             If Not shpStatoAllarme.FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStatoAllarme.FillColor = System.Drawing.SystemColors.Control
@@ -386,7 +386,7 @@ Partial Friend Class frmMonitor
 
                     Case 1 'Centrale
                         Select Case modCE64.fmainform.FamigliaCentrale
-                            Case PanelFamily.CH
+                            Case PanelFamily.DEFENDER
 
                                 ' Straight mapping as on the module pages; the two pairs give
                                 ' lamps 0 to 15.
@@ -395,12 +395,12 @@ Partial Friend Class frmMonitor
                                 Value.Value = Mid(MonitorBuffer, j, 2)
 
                                 For X = 0 To 7
-                                    If Asc(Left(Value.Value, 1)) = 1 Then
+                                    If Asc(Strings.Left(Value.Value, 1)) = 1 Then
                                         ' 2 ^ X is a Double, and assigning it to the Short Y
                                         ' gives masks 1 to 128 for X 0 to 7.
                                         Y = 2 ^ X
 
-                                        If (Asc(Right(Value.Value, 1)) And Y) = Y Then
+                                        If (Asc(Strings.Right(Value.Value, 1)) And Y) = Y Then
                                             ObjFrame(k + X).Enabled = True
                                         Else
                                             ObjFrame(k + X).Enabled = False
@@ -424,9 +424,9 @@ Partial Friend Class frmMonitor
                                             End If
 
                                             If ObjFrame(k + X).Enabled Then
-                                                If Asc(Left(Val.Value, 1)) = 1 Then
+                                                If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                                     Y = 2 ^ X
-                                                    If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                                    If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                         If ColorTranslator.ToOle(shpStato1(k + X).FillColor) <> &H80 Then shpStato1(k + X).FillColor = ColorTranslator.FromOle(&H80)
                                                     Else
                                                         If Not shpStato1(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato1(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -446,9 +446,9 @@ Partial Friend Class frmMonitor
                                             End If
 
                                             If ObjFrame(k + X).Enabled Then
-                                                If Asc(Left(Val.Value, 1)) = 1 Then
+                                                If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                                     Y = 2 ^ X
-                                                    If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                                    If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                         If ColorTranslator.ToOle(shpStato2(k + X).FillColor) <> &HFF Then shpStato2(k + X).FillColor = ColorTranslator.FromOle(&HFF)
                                                     Else
                                                         If Not shpStato2(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato2(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -468,9 +468,9 @@ Partial Friend Class frmMonitor
                                             End If
 
                                             If ObjFrame(k + X).Enabled Then
-                                                If Asc(Left(Val.Value, 1)) = 1 Then
+                                                If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                                     Y = 2 ^ X
-                                                    If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                                    If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                         If ColorTranslator.ToOle(shpStato3(k + X).FillColor) <> &HFFFF Then shpStato3(k + X).FillColor = ColorTranslator.FromOle(&HFFFF)
                                                     Else
                                                         If Not shpStato3(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato3(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -490,9 +490,9 @@ Partial Friend Class frmMonitor
                                             End If
 
                                             If ObjFrame(k + X).Enabled Then
-                                                If Asc(Left(Val.Value, 1)) = 1 Then
+                                                If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                                     Y = 2 ^ X
-                                                    If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                                    If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                         If ColorTranslator.ToOle(shpStato4(k + X).FillColor) <> &H8000 Then shpStato4(k + X).FillColor = ColorTranslator.FromOle(&H8000)
                                                     Else
                                                         If Not shpStato4(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato4(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -544,12 +544,12 @@ Partial Friend Class frmMonitor
                         Value.Value = Mid(MonitorBuffer, j, 2)
 
                         For X = 0 To 7
-                            If Asc(Left(Value.Value, 1)) = 1 Then
+                            If Asc(Strings.Left(Value.Value, 1)) = 1 Then
                                 Y = 2 ^ X
 
-                                If (Asc(Right(Value.Value, 1)) And Y) = Y Then
+                                If (Asc(Strings.Right(Value.Value, 1)) And Y) = Y Then
                                     'GESTIONE AREA
-                                    VuotoVal = CByte(Left(fmainform.CodiceUtenteSessione, 1))
+                                    VuotoVal = CByte(Strings.Left(fmainform.CodiceUtenteSessione, 1))
 
                                     ' Keys are two digits and 1-based: k = 8, X = 2 gives
                                     ' "L11".
@@ -566,7 +566,7 @@ Partial Friend Class frmMonitor
 
                                             Else
 
-                                                If fmainform.FamigliaCentrale = PanelFamily.CH Then
+                                                If fmainform.FamigliaCentrale = PanelFamily.DEFENDER Then
                                                     VuotoVal = 1
                                                 End If
 
@@ -616,9 +616,9 @@ Partial Friend Class frmMonitor
                                     ' refreshes.
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato1(k + X).BorderWidth <> 2 Then shpStato1(k + X).BorderWidth = 2
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato1(k + X).FillColor) <> &HFF Then shpStato1(k + X).FillColor = ColorTranslator.FromOle(&HFF)
                                             Else
                                                 If Not shpStato1(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato1(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -641,9 +641,9 @@ Partial Friend Class frmMonitor
 
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato2(k + X).BorderWidth <> 2 Then shpStato2(k + X).BorderWidth = 2
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato2(k + X).FillColor) <> &H80 Then shpStato2(k + X).FillColor = ColorTranslator.FromOle(&H80)
                                             Else
                                                 If Not shpStato2(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato2(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -666,9 +666,9 @@ Partial Friend Class frmMonitor
 
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato3(k + X).BorderWidth <> 2 Then shpStato3(k + X).BorderWidth = 2
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato3(k + X).FillColor) <> &H808080 Then shpStato3(k + X).FillColor = ColorTranslator.FromOle(&H808080)
                                             Else
                                                 If Not shpStato3(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato3(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -691,9 +691,9 @@ Partial Friend Class frmMonitor
 
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato4(k + X).BorderWidth <> 2 Then shpStato4(k + X).BorderWidth = 2
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato4(k + X).FillColor) <> &HFF00 Then shpStato4(k + X).FillColor = ColorTranslator.FromOle(&HFF00)
                                             Else
                                                 If Not shpStato4(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato4(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -719,9 +719,9 @@ Partial Friend Class frmMonitor
 
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato6(k + X).BorderWidth <> 2 Then shpStato6(k + X).BorderWidth = 2
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato6(k + X).FillColor) <> &H8000 Then shpStato6(k + X).FillColor = ColorTranslator.FromOle(&H8000)
                                             Else
                                                 If Not shpStato6(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato6(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -744,9 +744,9 @@ Partial Friend Class frmMonitor
 
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato7(k + X).BorderWidth <> 2 Then shpStato7(k + X).BorderWidth = 2
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato7(k + X).FillColor) <> &HFF0000 Then shpStato7(k + X).FillColor = ColorTranslator.FromOle(&HFF0000)
                                             Else
                                                 If Not shpStato7(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato7(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -769,9 +769,9 @@ Partial Friend Class frmMonitor
 
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato8(k + X).BorderWidth <> 2 Then shpStato8(k + X).BorderWidth = 2
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato8(k + X).FillColor) <> &H80FF Then shpStato8(k + X).FillColor = ColorTranslator.FromOle(&H80FF)
                                             Else
                                                 If Not shpStato8(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato8(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -794,9 +794,9 @@ Partial Friend Class frmMonitor
 
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato9(k + X).BorderWidth <> 2 Then shpStato9(k + X).BorderWidth = 2
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato9(k + X).FillColor) <> &HFFFF Then shpStato9(k + X).FillColor = ColorTranslator.FromOle(&HFFFF)
                                             Else
                                                 If Not shpStato9(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato9(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -843,12 +843,12 @@ Partial Friend Class frmMonitor
                         Value.Value = Mid(MonitorBuffer, j, 2) 'VARCENTR Uscite Attive
 
                         For X = 0 To 7
-                            If Asc(Left(Value.Value, 1)) = 1 Then
+                            If Asc(Strings.Left(Value.Value, 1)) = 1 Then
                                 Y = 2 ^ X
 
-                                If (Asc(Right(Value.Value, 1)) And Y) = Y Then
+                                If (Asc(Strings.Right(Value.Value, 1)) And Y) = Y Then
                                     'GESTIONE AREA
-                                    VuotoVal = CByte(Left(fmainform.CodiceUtenteSessione, 1))
+                                    VuotoVal = CByte(Strings.Left(fmainform.CodiceUtenteSessione, 1))
 
                                     Uscita = CentraleXMonitor.Uscite.Item("U" & VB6.Format(k + 1 + X, "00"))
                                     If Not Uscita Is Nothing Then
@@ -860,7 +860,7 @@ Partial Friend Class frmMonitor
                                             If VuotoVal = 9 Then
                                                 ObjFrame(k + X).Enabled = True
                                             Else
-                                                If fmainform.FamigliaCentrale = PanelFamily.CH Then
+                                                If fmainform.FamigliaCentrale = PanelFamily.DEFENDER Then
                                                     VuotoVal = 1
                                                 End If
                                                 If VuotoVal = Uscita.Area Then
@@ -896,9 +896,9 @@ Partial Friend Class frmMonitor
 
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato1(k + X).BorderWidth <> 2 Then shpStato1(k + X).BorderWidth = 2
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato1(k + X).FillColor) <> &HFF Then shpStato1(k + X).FillColor = ColorTranslator.FromOle(&HFF)
                                             Else
                                                 If Not shpStato1(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato1(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -921,9 +921,9 @@ Partial Friend Class frmMonitor
 
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato2(k + X).BorderWidth <> 2 Then shpStato2(k + X).BorderWidth = 2
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato2(k + X).FillColor) <> &H8000 Then shpStato2(k + X).FillColor = ColorTranslator.FromOle(&H8000)
                                             Else
                                                 If Not shpStato2(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato2(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -946,9 +946,9 @@ Partial Friend Class frmMonitor
 
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato3(k + X).BorderWidth <> 2 Then shpStato3(k + X).BorderWidth = 2
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato3(k + X).FillColor) <> &HFFFF Then shpStato3(k + X).FillColor = ColorTranslator.FromOle(&HFFFF)
                                             Else
                                                 If Not shpStato3(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato3(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -987,10 +987,10 @@ Partial Friend Class frmMonitor
                         Value.Value = Mid(MonitorBuffer, j, 2)
 
                         For X = 0 To 7
-                            If Asc(Left(Value.Value, 1)) = 1 Then
+                            If Asc(Strings.Left(Value.Value, 1)) = 1 Then
                                 Y = 2 ^ X
 
-                                If (Asc(Right(Value.Value, 1)) And Y) = Y Then
+                                If (Asc(Strings.Right(Value.Value, 1)) And Y) = Y Then
                                     ObjFrame(k + X).Enabled = True
                                 Else
                                     ObjFrame(k + X).Enabled = False
@@ -1008,9 +1008,9 @@ Partial Friend Class frmMonitor
                                     End If
 
                                     If ObjFrame(k + X).Enabled Then
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato1(k + X).FillColor) <> &H80 Then shpStato1(k + X).FillColor = ColorTranslator.FromOle(&H80)
                                             Else
                                                 If Not shpStato1(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato1(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -1030,9 +1030,9 @@ Partial Friend Class frmMonitor
                                     End If
 
                                     If ObjFrame(k + X).Enabled Then
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato2(k + X).FillColor) <> &HFF Then shpStato2(k + X).FillColor = ColorTranslator.FromOle(&HFF)
                                             Else
                                                 If Not shpStato2(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato2(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -1052,9 +1052,9 @@ Partial Friend Class frmMonitor
                                     End If
 
                                     If ObjFrame(k + X).Enabled Then
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato3(k + X).FillColor) <> &HFFFF Then shpStato3(k + X).FillColor = ColorTranslator.FromOle(&HFFFF)
                                             Else
                                                 If Not shpStato3(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato3(k + X).FillColor = System.Drawing.SystemColors.Control
@@ -1074,9 +1074,9 @@ Partial Friend Class frmMonitor
                                     End If
 
                                     If ObjFrame(k + X).Enabled Then
-                                        If Asc(Left(Val.Value, 1)) = 1 Then
+                                        If Asc(Strings.Left(Val.Value, 1)) = 1 Then
                                             Y = 2 ^ X
-                                            If (Asc(Right(Val.Value, 1)) And Y) = Y Then
+                                            If (Asc(Strings.Right(Val.Value, 1)) And Y) = Y Then
                                                 If ColorTranslator.ToOle(shpStato4(k + X).FillColor) <> &H8000 Then shpStato4(k + X).FillColor = ColorTranslator.FromOle(&H8000)
                                             Else
                                                 If Not shpStato4(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato4(k + X).FillColor = System.Drawing.SystemColors.Control

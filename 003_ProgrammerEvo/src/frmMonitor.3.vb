@@ -108,7 +108,7 @@ Partial Friend Class frmMonitor
         frmAbout.Close()
         frmModemOption.Close()
         ' This runs on every close, whatever the reason, after the two other forms are closed.
-        USCITA = True
+        modCE64.USCITA = True
 
     End Sub
     Public Sub CloseSession()
@@ -380,10 +380,10 @@ Partial Friend Class frmMonitor
         Dim NUM_OGGETTI As Short
         Select Case PaginaAttiva
             Case 1
-                ' Only the PanelSerie5000 family has selectable items on this page, and clicks
+                ' Only the DEFENDER family has selectable items on this page, and clicks
                 ' under other families change nothing.
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.PanelSerie5000
+                    Case PanelFamily.DEFENDER
                         NUM_OGGETTI = Costanti.NMAX_MPE '- elementi A-H
                         If ModuloAusiliareSelezionatoAttivo = SubPaginaGAttiva * NUM_OGGETTI + Index + 1 Then
                             ModuloAusiliareSelezionatoAttivo = 0

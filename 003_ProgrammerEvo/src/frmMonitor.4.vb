@@ -49,14 +49,14 @@ Partial Friend Class frmMonitor
 
         ' Each page resets the range-button grid (nRow, nCol, intDispari) to zero and refreshes
         ' its state through AggiornaStato before the layout. Page 0 does neither. Page 1 resets
-        ' the grid only for the CX family but always calls AggiornaStato. When First is set, the
+        ' the grid only for the DEFENDER family but always calls AggiornaStato. When First is set, the
         ' counters keep their default of zero.
         If Not First Then
             Select Case PaginaAttiva
                 Case 0
                 Case 1
                     Select Case modCE64.fmainform.FamigliaCentrale
-                        Case PanelFamily.CX
+                        Case PanelFamily.DEFENDER
                             ArrayIndex = Costanti.NMAX_MPE
                             nRow = 0
                             nCol = 0
@@ -145,8 +145,8 @@ Partial Friend Class frmMonitor
             Case 0
             Case 1
                 Select Case modCE64.fmainform.FamigliaCentrale
-                    Case PanelFamily.CX
-                        ' Only the CX family gets a layout on page 1. For other families, and for
+                    Case PanelFamily.DEFENDER
+                        ' Only the DEFENDER family gets a layout on page 1. For other families, and for
                         ' page 0, ArrayIndex stays 0 and the frame loop below does not run.
                         ArrayIndex = Costanti.NMAX_MPE
                         nRow = 1
@@ -192,7 +192,7 @@ Partial Friend Class frmMonitor
                 Select Case PaginaAttiva
                     Case 1
                         Select Case modCE64.fmainform.FamigliaCentrale
-                            Case PanelFamily.CX
+                            Case PanelFamily.DEFENDER
                                 'UPGRADE_WARNING: Conversione Cadena() en s tiene un conflicto potencial porque tiene ahora otro valor predeterminado. Haga clic aquí para obtener más información: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="042ED6E9-3AAD-434F-9D89-42B0D6EF2EE2"'
                                 myEtichetta = "W. "
                                 sToolTip = CStr(GetLocaleString(IDLingua, "str" & 5099)) & " "
@@ -566,7 +566,7 @@ Partial Friend Class frmMonitor
         Select Case PaginaAttiva
             Case 1
                 Select Case modCE64.fmainform.FamigliaCentrale
-                    Case PanelFamily.CX
+                    Case PanelFamily.DEFENDER
 
                         Call SelezionaOggetto(ModuloAusiliareSelezionatoAttivo - 1)
                 End Select

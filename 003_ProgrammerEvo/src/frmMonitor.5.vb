@@ -18,11 +18,11 @@ Partial Friend Class frmMonitor
         Dim SubPaginaVisible As Short
         Select Case PaginaAttiva
             Case 1
-                ' Only the CE187 family sets a range on page 1. For any other family, and for a
+                ' Only the DEFENDER family sets a range on page 1. For any other family, and for a
                 ' page outside 1 to 7, MinNum and MaxNum stay 0, so the loop runs once with J = 0
                 ' and checks frame 0.
                 Select Case fmainform.FamigliaCentrale
-                    Case PanelFamily.CE187
+                    Case PanelFamily.DEFENDER
                         MinNum = 0
                         MaxNum = NMAX_MPE - 1
                         ' Page 1 reads the same sub-page index as page 7.
@@ -89,7 +89,7 @@ Partial Friend Class frmMonitor
         SSCmdPagine(7).Enabled = True
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.CE187
+            Case PanelFamily.DEFENDER
                 ' The buttons start at 150 twips and advance 1100 twips each, so every 1000-twip
                 ' button leaves a 100-twip gap. Button 1 is shown but not moved here.
                 SSCmdPagine(0).Left = CInt(Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(150))
@@ -135,7 +135,7 @@ Partial Friend Class frmMonitor
         '   Riporto il Pulsante al suo spazio elettronorma
         CmdPerPagina(0).Visible = True
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.CE187
+            Case PanelFamily.DEFENDER
                 CmdPerPagina(0).Left = CInt(Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(1900))
                 CmdPerPagina(1).Visible = False
                 CmdPerPagina(2).Left = CInt(Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(5400))
@@ -147,7 +147,7 @@ Partial Friend Class frmMonitor
         CmdPerPagina(4).Visible = False
 
         CmdPerPagina(0).Text = GetLocaleString(IDLingua, "str1965")
-        ' The caption is set even when CE187 has just hidden this button.
+        ' The caption is set even when DEFENDER has just hidden this button.
         CmdPerPagina(1).Text = GetLocaleString(IDLingua, "str1966")
         CmdPerPagina(2).Text = GetLocaleString(IDLingua, "str1967")
 
@@ -205,7 +205,7 @@ Partial Friend Class frmMonitor
         SSCmdPagine(7).Enabled = True
 
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.CE187
+            Case PanelFamily.DEFENDER
                 SSCmdPagine(0).Left = CInt(Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(150))
                 SSCmdPagine(0).Width = CInt(Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(1000))
                 SSCmdPagine(2).Left = CInt(Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(1250))
@@ -247,7 +247,7 @@ Partial Friend Class frmMonitor
         '   Riporto il Pulsante al suo spazio elettronorma
         CmdPerPagina(0).Visible = True
         Select Case fmainform.FamigliaCentrale
-            Case PanelFamily.CE187
+            Case PanelFamily.DEFENDER
                 CmdPerPagina(0).Left = CInt(Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(1900))
                 CmdPerPagina(1).Visible = False
                 CmdPerPagina(2).Left = CInt(Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(5400))

@@ -29,9 +29,9 @@ Partial Friend Class frmMonitor
         '13/01/03: modificato lo spazio per allineare a sx come la F
         Select Case fmainform.FamigliaCentrale
 
-            ' Only CE64T panels get this layout: 1000-twip buttons at a 1100-twip pitch starting
+            ' Only DEFENDER panels get this layout: 1000-twip buttons at a 1100-twip pitch starting
             ' at 150. Other families keep their positions, and button 1 is left as it was.
-            Case PanelFamily.CE64T
+            Case PanelFamily.DEFENDER
                 SSCmdPagine(0).Left = VB6.TwipsToPixelsX(150)
                 SSCmdPagine(0).Width = VB6.TwipsToPixelsX(1000)
                 SSCmdPagine(2).Left = VB6.TwipsToPixelsX(1250)
@@ -50,7 +50,7 @@ Partial Friend Class frmMonitor
                 SSCmdPagine(1).Visible = True
                 SSCmdPagine(1).Enabled = True
 
-                ' This check runs only for CE64T panels. For other families, button 7 stays
+                ' This check runs only for DEFENDER panels. For other families, button 7 stays
                 ' enabled from above.
                 If Is_Base_Model(fmainform.Modello) Then
                     SSCmdPagine(7).Enabled = False
@@ -81,12 +81,12 @@ Partial Friend Class frmMonitor
         '' modifiche 29/01/03
         Select Case fmainform.FamigliaCentrale
 
-            Case PanelFamily.CE64T
+            Case PanelFamily.DEFENDER
                 CmdPerPagina(0).Left = VB6.TwipsToPixelsX(1900)
-                ' Button 1 is hidden only for CE64T panels. Its caption is still set below.
+                ' Button 1 is hidden only for DEFENDER panels. Its caption is still set below.
                 CmdPerPagina(1).Visible = False
                 CmdPerPagina(2).Left = VB6.TwipsToPixelsX(5400)
-                ' The alarm oval and its label are shown only for CE64T panels. Nothing here hides
+                ' The alarm oval and its label are shown only for DEFENDER panels. Nothing here hides
                 ' them for other families.
                 shpStatoAllarme.Visible = True
                 lblshpStatoAllarme.Visible = True
@@ -159,7 +159,7 @@ Partial Friend Class frmMonitor
         '13/01/03: modificato lo spazio per allineare a sx come la F
         Select Case fmainform.FamigliaCentrale
 
-            Case PanelFamily.CE64T
+            Case PanelFamily.DEFENDER
                 SSCmdPagine(0).Left = VB6.TwipsToPixelsX(150)
                 SSCmdPagine(0).Width = VB6.TwipsToPixelsX(1000)
                 SSCmdPagine(2).Left = VB6.TwipsToPixelsX(1250)
@@ -207,7 +207,7 @@ Partial Friend Class frmMonitor
         '' modifiche 29/01/03
         Select Case fmainform.FamigliaCentrale
 
-            Case PanelFamily.CE64T
+            Case PanelFamily.DEFENDER
                 CmdPerPagina(0).Left = VB6.TwipsToPixelsX(1900)
                 CmdPerPagina(1).Visible = False
                 CmdPerPagina(2).Left = VB6.TwipsToPixelsX(5400)

@@ -20,9 +20,9 @@ Partial Friend Class frmMonitor
         SSCmdPagine(6).Enabled = False
         SSCmdPagine(7).Enabled = True
         Select Case fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.DevEVO
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 ' Buttons are 1000 twips wide and spaced 1100 twips apart, leaving 100-twip gaps:
-                ' 150, 1250, … 6750. Layout only changes for DevEVO; other families keep their
+                ' 150, 1250, … 6750. Layout only changes for DEFENDER; other families keep their
                 ' positions.
                 SSCmdPagine(0).Left = VB6.TwipsToPixelsX(150)
                 SSCmdPagine(0).Width = VB6.TwipsToPixelsX(1000)
@@ -63,7 +63,7 @@ Partial Friend Class frmMonitor
         End If
         CmdPerPagina(0).Visible = True
         Select Case fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.DevEVO
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 CmdPerPagina(0).Left = VB6.TwipsToPixelsX(1900)
                 CmdPerPagina(1).Visible = False
                 CmdPerPagina(2).Left = VB6.TwipsToPixelsX(5400)
@@ -74,7 +74,7 @@ Partial Friend Class frmMonitor
         CmdPerPagina(3).Visible = False
         CmdPerPagina(4).Visible = False
         CmdPerPagina(0).Text = GetLocaleString(IDLingua, "str1965")
-        ' Text is set even though DevEVO hides this button.
+        ' Text is set even though DEFENDER hides this button.
         CmdPerPagina(1).Text = GetLocaleString(IDLingua, "str1966")
         CmdPerPagina(2).Text = GetLocaleString(IDLingua, "str1967")
 		lblLegendA(0).Text = GetLocaleString(IDLingua, "str1575")
@@ -127,7 +127,7 @@ Partial Friend Class frmMonitor
         SSCmdPagine(6).Enabled = True
         SSCmdPagine(7).Enabled = False
         Select Case fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.DevEVO
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 SSCmdPagine(0).Left = VB6.TwipsToPixelsX(150)
                 SSCmdPagine(0).Width = VB6.TwipsToPixelsX(1000)
                 SSCmdPagine(2).Left = VB6.TwipsToPixelsX(1250)
@@ -161,7 +161,7 @@ Partial Friend Class frmMonitor
         End If
         CmdPerPagina(0).Visible = True
         Select Case fmainform.FamigliaCentrale
-            Case Pelromex.Utils.PanelFamily.DevEVO
+            Case Pelromex.Utils.PanelFamily.DEFENDER
                 CmdPerPagina(0).Left = VB6.TwipsToPixelsX(1900)
                 CmdPerPagina(1).Visible = False
                 CmdPerPagina(2).Left = VB6.TwipsToPixelsX(5400)

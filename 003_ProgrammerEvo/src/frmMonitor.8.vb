@@ -73,10 +73,10 @@ Partial Friend Class frmMonitor
 
         'VISUALIZZA/AGGIORNA LO STATO DEI GUASTI
         Select Case fmainform.FamigliaCentrale
-            ' On SFERA50BUS, fault indicators 2 and 3 are hidden. Indicators 4 and 5 are shown at
+            ' On DEFENDER, fault indicators 2 and 3 are hidden. Indicators 4 and 5 are shown at
             ' fixed twip positions, and 6 and 7 are only repositioned. Other families keep their
             ' layout.
-            Case PanelFamily.SFERA50BUS
+            Case PanelFamily.DEFENDER
                 'GUASTI PER ALIM, BATT, 12V, LINEA, ALL REMOTI
                 For ii = 2 To 7
                     'STA A ZERO I LED DEI GUASTI 2, 3 CHE ORA NON SERVONO
@@ -149,8 +149,8 @@ Partial Friend Class frmMonitor
 
         'VISUALIZZA/AGGIORNA LO STATO DEI SOVRACCARICHI
         Select Case fmainform.FamigliaCentrale
-            ' On SFERA50BUS only overload indicators 0 to 2 are shown; 3 to 7 are hidden.
-            Case PanelFamily.SFERA50BUS
+            ' On DEFENDER only overload indicators 0 to 2 are shown; 3 to 7 are hidden.
+            Case PanelFamily.DEFENDER
                 'SOVRACCARICHI PER AUX1, AUX2, SIRENA ED USCITE
                 For ii = 0 To 7
                     If ii < 2 Then
@@ -218,9 +218,9 @@ Partial Friend Class frmMonitor
                     End If
                 Else
                     ' For any other panel type, the digit picks the one enabled area index, digit
-                    ' - 1. SFERA50BUS forces it to 1, i.e. area 0. A digit of 3 would enable index
+                    ' - 1. DEFENDER forces it to 1, i.e. area 0. A digit of 3 would enable index
                     ' 2, which the override below then disables.
-                    If Pelromex.Utils.GetFamigliaCentrale(CType(fmainform.ModelloDaCentrale, PanelModel)) = Pelromex.Utils.PanelFamily.SFERA50BUS Then
+                    If Pelromex.Utils.GetFamigliaCentrale(CType(fmainform.ModelloDaCentrale, PanelModel)) = Pelromex.Utils.PanelFamily.DEFENDER Then
                         xTipoCentrale = 1
                     End If
 
@@ -258,7 +258,7 @@ Partial Friend Class frmMonitor
                     ' Stato holds two characters per area; the pair for area aCt starts at
                     ' position 2*aCt+1, e.g. aCt = 3 reads characters 7 and 8. A first character
                     ' of &H1 marks a valid record. Otherwise the area is shown disarmed, and on
-                    ' SFERA50BUS bit &H40 of that character drives the fire LED.
+                    ' DEFENDER bit &H40 of that character drives the fire LED.
                     If Asc(Strings.Left(Mid(Stato, 2 * aCt + 1, 2), 1)) = &H1 Then
                         ' Only the low 7 bits of the second character carry the area state. Bit
                         ' &H80 separately drives shpStatoAllarme as a fire flag.
@@ -308,7 +308,7 @@ Partial Friend Class frmMonitor
                         If shpStatoA(aCt).FillColor.Equals(SystemColors.Control) = False Then shpStatoA(aCt).FillColor = SystemColors.Control
 
                         'LE CPU01 NON FANNO INCENDI
-                        If fmainform.FamigliaCentrale = PanelFamily.SFERA50BUS Then
+                        If fmainform.FamigliaCentrale = PanelFamily.DEFENDER Then
                             'IMPOSTO L'ALLARME INCENDIO SUL LED ADIACENTE
                             If (Asc(Strings.Left(Mid(Stato, 2 * aCt + 1, 2), 1)) And &H40) <> 0 Then
                                 'COLORE ARANCIONE

@@ -30,10 +30,10 @@ Partial Friend Class frmMonitor
 
             Case 1 ' soglie
                 Select Case fmainform.FamigliaCentrale
-                    ' On the thresholds page only the CE64 family gets a legend. For any other
+                    ' On the thresholds page only the DEFENDER family gets a legend. For any other
                     ' family the entries stay hidden and the frame and window size are not
                     ' touched.
-                    Case Is <> PanelFamily.CE64
+                    Case Is <> PanelFamily.DEFENDER
                         Exit Sub
                 End Select
 

@@ -69,8 +69,8 @@ Friend Class frmSetReport
 
     Sub InitRptOptions()
         Dim i As Short
-        ' For VST, items 7, 12 and 13 are only hidden. Their bits are still read and set.
-        If Pelromex.Utils.GetFamigliaCentrale(fMainForm.Modello) = Pelromex.Utils.PanelFamily.VST Then
+        ' For DEFENDER, items 7, 12 and 13 are only hidden. Their bits are still read and set.
+        If Pelromex.Utils.GetFamigliaCentrale(fMainForm.Modello) = Pelromex.Utils.PanelFamily.DEFENDER Then
             chkRptOpt.Item(7).Visible = False
             chkRptOpt.Item(12).Visible = False
             chkRptOpt.Item(13).Visible = False

@@ -243,7 +243,7 @@ Partial Friend Class frmTastiera
         Timer_Lento.Enabled = False
         TimerOrario.Enabled = False
         StringaOrario = "        "
-        USCITA = True
+        modCE64.USCITA = True
     End Sub
 
     Public Sub CloseSession()
@@ -510,7 +510,7 @@ Partial Friend Class frmTastiera
         Dim IndiceArray As Byte
         IndiceArray = frmMain.CifraDato(Tasto)
 
-        NomeSoundFile = My.Application.Info.DirectoryPath & "\Suoni\" & VB6.Format(14, "00") & ".wav"
+        NomeSoundFile = IO.Path.Combine(My.Application.Info.DirectoryPath, "Suoni", VB6.Format(14, "00") & ".wav")
 
         ' SoundLocation is reassigned only when it changes, so the player does not reload the same
         ' file. This player also plays the panel sounds, so a key click replaces whatever it is
@@ -666,7 +666,7 @@ Partial Friend Class frmTastiera
 
                 ' The file name is the sound number padded to two digits, so 7 gives 07.wav. Suono
                 ' 0 plays nothing.
-                NomeSoundFile = My.Application.Info.DirectoryPath & "\Suoni\" & VB6.Format(Suono, "00") & ".wav"
+                NomeSoundFile = IO.Path.Combine(My.Application.Info.DirectoryPath, "Suoni", VB6.Format(Suono, "00") & ".wav")
 
                 If Sound.SoundLocation <> NomeSoundFile Then Sound.SoundLocation = NomeSoundFile
 
@@ -778,7 +778,7 @@ Partial Friend Class frmTastiera
                 Return
             ElseIf Suono <> 0 Then
 
-                NomeSoundFile = My.Application.Info.DirectoryPath & "\Suoni\" & VB6.Format(Suono, "00") & ".wav"
+                NomeSoundFile = IO.Path.Combine(My.Application.Info.DirectoryPath, "Suoni", VB6.Format(Suono, "00") & ".wav")
 
                 If Sound.SoundLocation <> NomeSoundFile Then Sound.SoundLocation = NomeSoundFile
 

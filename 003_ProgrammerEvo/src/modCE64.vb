@@ -119,6 +119,7 @@ Module modCE64
         MOD_WL = 2
         MOD_LAN = 3
         CT_BUS_GSM_ONLY = 4
+        CT_BUS_FULL = 5
         Unknown = 255
     End Enum
     Public LclLanConnectionInfo As TypeLclLanConnectionInfo
@@ -159,7 +160,7 @@ Module modCE64
 
     Public LclOptions As TypeLclOptions
 
-    Public riConfiguration As RemoteInterface.Configuration
+    Public riConfiguration As CRemoteInterface
 
     Private ipcCh As System.Runtime.Remoting.Channels.Ipc.IpcServerChannel
 
@@ -259,12 +260,12 @@ Module modCE64
             Dim propertyMap As Hashtable = New System.Collections.Hashtable()
             propertyMap.Add("portName", "RemoteProgrammerSicurezza")
             propertyMap.Add("exclusiveAddressUse", False)
+            propertyMap.Add("secure", False)
 
             ipcCh = New System.Runtime.Remoting.Channels.Ipc.IpcServerChannel(CType(propertyMap, IDictionary), Nothing)
-            ipcCh.IsSecured = False
             System.Runtime.Remoting.Channels.ChannelServices.RegisterChannel(ipcCh, False)
 
-            System.Runtime.Remoting.RemotingConfiguration.RegisterWellKnownServiceType(GetType(RemoteInterface.Configuration), "ConfigurationRemoteInterfaceURI", System.Runtime.Remoting.WellKnownObjectMode.Singleton)
+            System.Runtime.Remoting.RemotingConfiguration.RegisterWellKnownServiceType(GetType(CRemoteInterface), "ConfigurationRemoteInterfaceURI", System.Runtime.Remoting.WellKnownObjectMode.Singleton)
 
             Dim nServiceConfigurationTypes() As System.Runtime.Remoting.WellKnownServiceTypeEntry
 
@@ -459,7 +460,7 @@ Module modCE64
 
                             If frmMain.LclCE64DRv.CE64TDrvStatoConnessione = CE64T_STATO_SCARICO_CENTRALE Then
 
-                                If GetFamigliaCentrale(fmainform.ModelloDaCentrale) = PanelFamily.EvoPlus Then
+                                If GetFamigliaCentrale(fmainform.ModelloDaCentrale) = PanelFamily.DEFENDER Then
 
                                     If CentraleCorrente Is Nothing Then
 
@@ -542,9 +543,9 @@ Module modCE64
                             fmainform.LclCE64DRv.forceScarico = False
 
                             Select Case GetFamigliaCentrale(fmainform.ModelloDaCentrale)
-                                Case PanelFamily.EvoPlus
+                                Case PanelFamily.DEFENDER
                                     SM_Scarico.ScaricoCompletoSM()
-                                Case PanelFamily.EvoCross
+                                Case PanelFamily.CE64
                                 Case Else
                             End Select
                         End If
@@ -553,9 +554,9 @@ Module modCE64
                         If frmMain.LclCE64DRv.CE64TDrvStatoConnessione = CE64T_STATO_SCARICO_CENTRALE Then
 
                             Select Case GetFamigliaCentrale(fmainform.ModelloDaCentrale)
-                                Case PanelFamily.EvoPlus
+                                Case PanelFamily.DEFENDER
                                     SM_Scarico.ScaricoCompletoSM()
-                                Case PanelFamily.EvoCross
+                                Case PanelFamily.CE64
                                 Case Else
                             End Select
                         End If
@@ -564,9 +565,9 @@ Module modCE64
                         fmainform.LclCE64DRv.forceScarico = False
 
                         Select Case GetFamigliaCentrale(fmainform.ModelloDaCentrale)
-                            Case PanelFamily.EvoPlus
+                            Case PanelFamily.DEFENDER
                                 BackUpEEPROM_NP()
-                            Case PanelFamily.EvoCross
+                            Case PanelFamily.CE64
                             Case Else
                         End Select
 
@@ -595,7 +596,7 @@ Module modCE64
 
                             Select Case GetFamigliaCentrale(fmainform.ModelloDaCentrale)
 
-                                Case PanelFamily.EvoPlus
+                                Case PanelFamily.DEFENDER
 
                                     If CInt(fmainform.Modello) = fmainform.ModelloDaCentrale Then
                                         SM_Scarico.ScaricoCompletoSM()
@@ -615,7 +616,7 @@ Module modCE64
 
                                     End If
 
-                                Case PanelFamily.EvoCross
+                                Case PanelFamily.CE64
 
                                 Case Else
 
@@ -688,7 +689,7 @@ Module modCE64
 
                             Select Case (fmainform.FamigliaCentrale)
 
-                                Case PanelFamily.EvoPlus
+                                Case PanelFamily.DEFENDER
 
                                     If (AzioneSelezionata = cmRestoreEEPROM) And (NumeroDaScaricare_int = 510) Then
                                         If LclOptions.AutoConnect Then
@@ -711,7 +712,7 @@ Module modCE64
                                             fmainform.AttivaSessione(False)
                                         End If
                                     End If
-                                Case PanelFamily.EvoCross
+                                Case PanelFamily.CE64
 
                             End Select
                         Else
@@ -734,10 +735,10 @@ Module modCE64
 
         Select Case fmainform.FamigliaCentrale
 
-            Case PanelFamily.EvoPlus
+            Case PanelFamily.DEFENDER
                 isDownloadRunning = SM_invio.isInvioSMRunning
 
-            Case PanelFamily.EvoCross
+            Case PanelFamily.CE64
 
             Case Else
         End Select
@@ -752,7 +753,7 @@ Module modCE64
 
         Select Case fmainform.FamigliaCentrale
 
-            Case PanelFamily.EvoPlus
+            Case PanelFamily.DEFENDER
 
                 For Each Modulo In CentraleCorrente.ModuliEsterni
 
@@ -784,7 +785,7 @@ Module modCE64
 
                 SM_invio.IniziaInvioCompletoSM()
 
-            Case PanelFamily.EvoCross
+            Case PanelFamily.CE64
 
         End Select
 

@@ -289,11 +289,11 @@ Module modMain
 
         Select Case language
             Case 0            ' Italiano
-                dictionaryPath &= "\resources_ita.ini"
+                dictionaryPath = IO.Path.Combine(dictionaryPath, "resources_ita.ini")
             Case 10000        ' Francese
-                dictionaryPath &= "\resources_fra.ini"
+                dictionaryPath = IO.Path.Combine(dictionaryPath, "resources_fra.ini")
             Case Else         ' Default: Inglese
-                dictionaryPath &= "\resources_eng.ini"
+                dictionaryPath = IO.Path.Combine(dictionaryPath, "resources_eng.ini")
         End Select
 
         LangDict = New FileIni(dictionaryPath)

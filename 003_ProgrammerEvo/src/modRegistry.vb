@@ -25,7 +25,7 @@ Friend Module modRegistry
         Dim ParamDir As String = RepositoryDir & "\Parametri"
         Dim BackupDir As String = ParamDir & "\Backup"
         Dim LogStd As String = ParamDir & "\Log.cfg"
-        Dim LogInAppPath As String = My.Application.Info.DirectoryPath & "\Log.cfg"
+        Dim LogInAppPath As String = Path.Combine(My.Application.Info.DirectoryPath, "Log.cfg")
 
         If Not Directory.Exists(RepositoryDir) Then
             Try
@@ -45,7 +45,7 @@ Friend Module modRegistry
             ' Defaults are copied only on the run that finds the parameter folder missing, so
             ' later deletions are never restored; the new folder starts empty, so copies don't
             ' clash.
-            Dim names As String() = Directory.GetFiles(My.Application.Info.DirectoryPath & "\CE64DRV\", "*.dat")
+            Dim names As String() = Directory.GetFiles(Path.Combine(My.Application.Info.DirectoryPath, "CE64DRV"), "*.dat")
             For Each name As String In names
                 File.Copy(name, ParamDir & "\" & Path.GetFileName(name))
             Next

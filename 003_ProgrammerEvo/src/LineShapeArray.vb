@@ -1,0 +1,50 @@
+Option Strict Off
+Option Explicit On
+''' <summary>
+''' Index array of the line shapes (frmAbout), written like NumericUpDownArray. No handler subscribes to this
+''' array, so it forwards no events.
+''' </summary>
+<System.ComponentModel.ProvideProperty("Index", GetType(Microsoft.VisualBasic.PowerPacks.LineShape))> _
+Friend Class LineShapeArray
+	Inherits Microsoft.VisualBasic.Compatibility.VB6.BaseControlArray
+	Implements System.ComponentModel.IExtenderProvider
+
+	Public Overloads Function CanExtend(ByVal Target As Object) As Boolean Implements System.ComponentModel.IExtenderProvider.CanExtend
+		If TypeOf Target Is Microsoft.VisualBasic.PowerPacks.LineShape Then
+			CanExtend = BaseCanExtend(Target)
+		End If
+	End Function
+
+	Public Shadows Function GetIndex(ByVal o As Microsoft.VisualBasic.PowerPacks.LineShape) As Short
+		GetIndex = BaseGetIndex(o)
+	End Function
+
+	Public Shadows Sub SetIndex(ByVal o As Microsoft.VisualBasic.PowerPacks.LineShape, ByVal Index As Short)
+		BaseSetIndex(o, Index)
+	End Sub
+
+	Public Shadows Function ShouldSerializeIndex(ByVal o As Microsoft.VisualBasic.PowerPacks.LineShape) As Boolean
+		ShouldSerializeIndex = BaseShouldSerializeIndex(o)
+	End Function
+
+	Public Shadows Sub ResetIndex(ByVal o As Microsoft.VisualBasic.PowerPacks.LineShape)
+		BaseResetIndex(o)
+	End Sub
+
+	Default Public ReadOnly Property Item(ByVal Index As Short) As Microsoft.VisualBasic.PowerPacks.LineShape
+		Get
+			Item = BaseGetItem(Index)
+		End Get
+	End Property
+	Protected Overrides Sub HookUpControlEvents(ByVal o As Object)
+	End Sub
+	Protected Overrides Function GetControlInstanceType() As System.Type
+		Return GetType(Microsoft.VisualBasic.PowerPacks.LineShape)
+	End Function
+	Public Sub New()
+		MyBase.New()
+	End Sub
+	Public Sub New(ByVal Container As System.ComponentModel.IContainer)
+		MyBase.New(Container)
+	End Sub
+End Class
