@@ -46,10 +46,10 @@ Partial Friend Class frmDocument
 
         ' Il cambio tipo ridisegna la pagina; se il tipo non cambia il gestore si chiama qui.
         Prec = cmbTipoLinea.SelectedIndex
-        For Each ky As keyItem In cmbTipoLinea.Items
-            If ky.k = CStr(LclLinea.Tipo) Then cmbTipoLinea.SelectedItem = ky
+        For Each ky As Object In cmbTipoLinea.Items
+            If TypeOf ky Is keyItem AndAlso CType(ky, keyItem).k = CStr(LclLinea.Tipo) Then cmbTipoLinea.SelectedItem = ky
         Next
-        If cmbTipoLinea.SelectedIndex = Prec And Prec >= 0 Then cmbTipoLinea_SelectedIndexChanged(cmbTipoLinea, EventArgs.Empty)
+        If cmbTipoLinea.SelectedIndex = Prec And TypeOf cmbTipoLinea.SelectedItem Is keyItem Then cmbTipoLinea_SelectedIndexChanged(cmbTipoLinea, EventArgs.Empty)
 
         If LclLinea.TipoRFL <= 4 Then optBilanciamento(LclLinea.TipoRFL).Checked = True
         If LclLinea.OptSens <= 2 Then optSensibilità(LclLinea.OptSens).Checked = True
@@ -152,10 +152,11 @@ Partial Friend Class frmDocument
             End If
         Next
         mInitialized = True
-        cmbAreaUtente.SelectedIndex = 0
+        Dim Voce As Short = 0
         For I = 1 To cmbAreaUtente.Items.Count - 1
-            If Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cmbAreaUtente, I) = LclUtente.Area Then cmbAreaUtente.SelectedIndex = I
+            If Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cmbAreaUtente, I) = LclUtente.Area Then Voce = I
         Next
+        cmbAreaUtente.SelectedIndex = Voce
 
         chkUtenteAbilitato.CheckState = Spunta(LclUtente.Abilitato <> 0)
         If LclUtente.Tipo <= 3 Then optTipoUtente(LclUtente.Tipo).Checked = True
@@ -345,7 +346,7 @@ Partial Friend Class frmDocument
         Select Case Strings.Left(Chiave, 1)
             Case "A"
                 Sorgente = CopiaDiArea
-                If Sorgente IsNot Nothing Then Destinazione = CentraleCorrente.Aree.Item(Chiave)
+                If Sorgente IsNot Nothing And Strings.Left(NodoCorrente.Parent.Name, 1) = "Y" Then Destinazione = CentraleCorrente.Aree.Item(Chiave)
                 Tieni = New String() {"Numero", "Nome", "Definita"}
             Case "L"
                 Sorgente = CopiaDiLinea

@@ -30,7 +30,7 @@ Partial Friend Class frmDocument
                     If Len(ItemCorr.Name) > 3 Then
                         ' Names longer than three characters keep only their last two characters.
                         ' Example: "A0105" looks up "A05".
-                        LclArea = CentraleCorrente.Aree.Item("A" & Format(Microsoft.VisualBasic.Right(ItemCorr.Name, 2), "00"))
+                        LclArea = CentraleCorrente.Aree.Item("A" & Format(Val(Microsoft.VisualBasic.Right(ItemCorr.Name, 2)), "00"))
                     Else
                         LclArea = CentraleCorrente.Aree.Item(ItemCorr.Name)
                     End If
@@ -340,7 +340,7 @@ Partial Friend Class frmDocument
                 If Lnode IsNot Nothing Then
                     ' Lines already defined in the panel get the image of their balancing type.
                     ' Empty terminals get the default image for the module size.
-                    If Not CentraleCorrente Is Nothing Then lineaNodo = CentraleCorrente.Linee.Item("L" & Format(Microsoft.VisualBasic.Right(Lnode.Text, 2), "00"))
+                    If Not CentraleCorrente Is Nothing Then lineaNodo = CentraleCorrente.Linee.Item("L" & Format(Val(Microsoft.VisualBasic.Right(Lnode.Text, 2)), "00"))
                     If lineaNodo IsNot Nothing Then
                         ' The image index is 4 plus TipoRFL, the same offset optBilanciamento
                         ' uses. Example: TipoRFL 2 gives image 6.

@@ -315,7 +315,7 @@ Partial Class frmMain
         Me._sbStatusBar_Panel1.Name = "_sbStatusBar_Panel1" : Me._sbStatusBar_Panel1.AutoSize = False : Me._sbStatusBar_Panel1.Size = New System.Drawing.Size(24, 17)
         Me._sbStatusBar_Panel2.Name = "_sbStatusBar_Panel2"
         Me._sbStatusBar_Panel3.Name = "_sbStatusBar_Panel3"
-        Me._sbStatusBar_Panel4.Name = "_sbStatusBar_Panel4" : Me._sbStatusBar_Panel4.Spring = True : Me._sbStatusBar_Panel4.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me._sbStatusBar_Panel4.Name = "_sbStatusBar_Panel4"
         Me.lblGauge.Name = "lblGauge"
         Me.prgBarGauge.Name = "prgBarGauge" : Me.prgBarGauge.Size = New System.Drawing.Size(150, 16)
         Me._sbStatusBar_Panel6.Name = "_sbStatusBar_Panel6" : Me._sbStatusBar_Panel6.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.Left

@@ -1502,6 +1502,7 @@ Module modCE64
         NMAX_CHIAVI_EL = 64
         NMAX_SERIALS = 242
 
+        NMAX_SUPERTASTI = 4
         If Not (CentraleCorrente Is Nothing) Then
 
             Dim FirmWareVersion As String = CentraleCorrente.FirmWare
