@@ -46,6 +46,7 @@ Friend Class CCTBUS
             Return LclParent
         End Function
         Public Sub SaveBaseXml(ByVal xmodules As System.Xml.XmlNode, ByVal parent As System.Xml.XmlNode)
+            If parent Is Nothing Then Exit Sub
             Dim xnode As System.Xml.XmlNode = parent.OwnerDocument.CreateNode(System.Xml.XmlNodeType.Element, "IDChar", "")
             xnode.InnerText = "d".ToString
             parent.AppendChild(xnode)

@@ -103,6 +103,7 @@ Friend Class CModuloLAN
             Dim sottoNodo As XmlNode
             Dim strToWrite As String
             Dim i As Integer
+            If parent Is Nothing Then Exit Sub
 
             sottoNodo = parent.OwnerDocument.CreateNode(XmlNodeType.Element, "IDChar", "")
             sottoNodo.InnerText = IDChar.ToString

@@ -94,6 +94,7 @@ Friend Class CModuloWL
         End Function
         Public Sub SaveBaseXml(ByVal xmodules As Xml.XmlNode, ByVal parent As Xml.XmlNode)
             Dim xBase As Xml.XmlNode
+            If parent Is Nothing Then Exit Sub
             xBase = parent.OwnerDocument.CreateNode(Xml.XmlNodeType.Element, "IDChar", "")
             xBase.InnerText = IDChar.ToString
             parent.AppendChild(xBase)

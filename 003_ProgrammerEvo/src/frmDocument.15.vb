@@ -525,9 +525,9 @@ Partial Friend Class frmDocument
 						grdAzioni.Rows.Item(I - 1).Cells(1).Value = ""
 					Next 
 					grdAzioni.Columns.Item(0).HeaderCell.Value = ""
-					' Column 0 is collapsed to zero width, and its width is handed to column 1.
+					' Column 0 is collapsed to its minimum width, and its width is handed to column 1.
 					grdAzioni.Columns.Item(1).Width = grdAzioni.Columns.Item(1).Width + grdAzioni.Columns.Item(0).Width
-					grdAzioni.Columns.Item(0).Width = 0
+					grdAzioni.Columns.Item(0).Width = grdAzioni.Columns.Item(0).MinimumWidth
 					grdAzioni.Columns.Item(0).Resizable = System.Windows.Forms.DataGridViewTriState.[False]
 					For Each LclAzione In CentraleCorrente.Azioni
                         ' The last character of the node name is the area digit, so only actions

@@ -117,6 +117,7 @@ Partial Friend Class frmDocument
         ' routines read only the last character, which limits them to modules 0 to 9.
         LclModuloEsterno = CentraleCorrente.GetMPE(CByte(Strings.Right(NodoCorrente.Name, 2)))
         If Not LclModuloEsterno Is Nothing Then
+            frmMPE.Enabled = True
             With LclModuloEsterno
                 txtMPE(0).Text = .Nome
                 txtMPE(1).Text = .Descrizione

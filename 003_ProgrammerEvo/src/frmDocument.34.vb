@@ -53,6 +53,7 @@ Partial Friend Class frmDocument
             ' hidden, TabPage25 is removed and the tab strip is hidden.
             grpArea.Parent = TabPage26
             grpCen.Visible = False
+            TabControlAreaCentrale.SelectedTab = TabPage26
             TabPage25.Parent = Nothing
             TabControlAreaCentrale.HideTabs = True
             fraOptArea(1).Height = (VB6.TwipsToPixelsY(3400))

@@ -314,6 +314,7 @@ Partial Friend Class frmDocument
     ''' Mostra il sottomenu come menu contestuale nella posizione del mouse (il PopupMenu di VB6).
     ''' </summary>
     Private Sub PopupMenu(ByVal Menu As ToolStripMenuItem)
+        Menu.DropDown.OwnerItem = Nothing
         If Menu.DropDownItems.Count > 0 Then Menu.DropDown.Show(Cursor.Position)
     End Sub
 
@@ -593,15 +594,44 @@ Partial Friend Class frmDocument
     End Sub
 
     ' Combo 0 prima azione del supertasto, l'altra la seconda (come lstSupertasto_SelectedIndexChanged le mostra).
+    ' L'azione decide la destinazione, come CTastiera.CreaDBReport la legge: 1-3 le partizioni (ListPart),
+    ' 4-6 un'uscita, 7 il tipo di reset (cmbCmdSuperTasto).
     Private Sub cmbAzioneSuperTasto_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmbAzioneSuperTasto.SelectedIndexChanged
         If Not mInitialized Then Exit Sub
         Dim Index As Short = cmbAzioneSuperTasto.GetIndex(eventSender)
         If lstSupertasto.SelectedIndex < 0 Or cmbAzioneSuperTasto(Index).SelectedIndex < 0 Then Exit Sub
+        Dim Tasto As Byte = CByte(lstSupertasto.SelectedIndex)
+        Dim Azione As Short = cmbAzioneSuperTasto(Index).SelectedIndex
+        Dim Valore As Integer
+        Dim I As Short
         If Index <> 0 Then
-            LclTastiera.SecondaAzioneTasto(CByte(lstSupertasto.SelectedIndex)) = cmbAzioneSuperTasto(Index).SelectedIndex
+            LclTastiera.SecondaAzioneTasto(Tasto) = Azione
+            Valore = LclTastiera.SecondaUscitaTasto(Tasto)
         Else
-            LclTastiera.AzioneTasto(CByte(lstSupertasto.SelectedIndex)) = cmbAzioneSuperTasto(Index).SelectedIndex
+            LclTastiera.AzioneTasto(Tasto) = Azione
+            Valore = LclTastiera.UscitaTasto(Tasto)
         End If
+        mInitialized = False
+        ListPart(Index).Visible = (Azione >= 1 And Azione <= 3)
+        cmbCmdSuperTasto(Index).Visible = Not ListPart(Index).Visible
+        ListPart(Index).Items.Clear()
+        ListPart(Index).DisplayMember = "Key"
+        cmbCmdSuperTasto(Index).Items.Clear()
+        Select Case Azione
+            Case 1 To 3
+                For Each P As CPartizione In CentraleCorrente.Partizioni
+                    If P.Assegnata Then ListPart(Index).Items.Add(New KeyValuePair(Of String, Integer)(P.IDChar & P.Numero.ToString("00") & ": " & P.Nome, P.Numero - 1), (Valore And 2 ^ (P.Numero - 1)) <> 0)
+                Next
+                ListPart(Index).Items.Add(New KeyValuePair(Of String, Integer)(GetLocaleString(IDLingua, "str1974"), Costanti.NMAX_PARTIZIONI), (LclTastiera.PartTotSuper And 2 ^ (Tasto + 12 * Index)) <> 0)
+            Case 4 To 6
+                ImpostaSTastoUscita(Index)
+            Case 7
+                ImpostaSTastoAllarme(Index)
+        End Select
+        For I = 0 To cmbCmdSuperTasto(Index).Items.Count - 1
+            If Microsoft.VisualBasic.Compatibility.VB6.GetItemData(cmbCmdSuperTasto(Index), I) = Valore Then cmbCmdSuperTasto(Index).SelectedIndex = I
+        Next
+        mInitialized = True
     End Sub
 
     Private Sub UpDownUscita_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _UpDownUscita_0.ValueChanged, _UpDownUscita_1.ValueChanged

@@ -174,7 +174,7 @@ Partial Friend Class frmEventi
             .RowHeadersDefaultCellStyle.Alignment = Allineamento(0)
             For I = 1 To .ColumnCount
                 .Columns(I - 1).DefaultCellStyle.Alignment = Allineamento(I)
-                .Columns(I - 1).Width = VB6.TwipsToPixelsX(Larghezze(I))
+                .Columns(I - 1).Width = Math.Max(VB6.TwipsToPixelsX(Larghezze(I)), .Columns(I - 1).MinimumWidth)
                 .Columns(I - 1).SortMode = DataGridViewColumnSortMode.NotSortable
                 If Larghezze(I) = 0 Then
                     .Columns(I - 1).Visible = False

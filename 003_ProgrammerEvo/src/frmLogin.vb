@@ -65,8 +65,8 @@ Friend Class frmLogin
         ' TipoInterfaccia must be a valid index into the list built above. Setting it raises
         ' SelectedIndexChanged, which writes the code back to fmainform.
         cmbTipoInterfaccia.SelectedIndex = TipoInterfaccia
-        'solo lettura
-        cmbTipoInterfaccia.Enabled = False
+        'l'operatore sceglie il tipo di sessione tra quelli ammessi
+        cmbTipoInterfaccia.Enabled = True
         '
         cmbTipoUSer.Items.Clear()
         cmbTipoUSer.Items.Add("0 - " & GetLocaleString(IDLingua, "str" & 1305))

@@ -181,6 +181,7 @@ Partial Friend Class frmMain
 					frmMonitor.CloseSession()
 			End Select
 			ResetComunicazione()
+			Disconnect_needed = False 'chiudere la finestra della sessione non chiude il collegamento
 			frmLogin.Riconnessione = True
 			' Mode 1 is modal, so CambiaSessione runs only after the login form closes.
 			VB6.ShowForm(frmLogin, 1, Me)

@@ -213,7 +213,7 @@ Partial Friend Class frmMain
                 Dim FolderName As String = ""
                 Dim RecordKey As String = ""
                 If CE64Repository.CE64Repository.GetPlantFolderAndFileNames(Me.IpKey, FolderName, RecordKey, False) Then
-                    Centra.NomeFile = FolderName & "\" & RecordKey & ".dat"
+                    Centra.NomeFile = IO.Path.Combine(FolderName, RecordKey & ".DAT")
                 Else
                     If exit_if_no_repository Then
                         Return
@@ -444,9 +444,9 @@ Partial Friend Class frmMain
                         PlantsRepository.Remove(XmlPlant)
                     End If
                     Dim RepositoryDatFileName As String = IO.Path.Combine(XmlPlant.LastFolderName, XmlPlant.LastXmlFileName)
-                    RepositoryDatFileName = RepositoryDatFileName.Replace(".XML", ".DAT")
-                    ' The copy is skipped if Salva left no DAT file.
-                    If File.Exists(DatFileName) Then
+                    RepositoryDatFileName = IO.Path.ChangeExtension(RepositoryDatFileName, ".DAT")
+                    ' The copy is skipped if Salva left no DAT file, or left it there already.
+                    If File.Exists(DatFileName) And String.Compare(DatFileName, RepositoryDatFileName, True) <> 0 Then
                         File.Copy(DatFileName, RepositoryDatFileName, True)
                     End If
                 End If

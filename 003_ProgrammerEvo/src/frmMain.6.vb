@@ -601,9 +601,9 @@ Partial Friend Class frmMain
 
 
         Else
-            ' Disconnecting first ends the session, then clears the operator flag, marks a
+            ' Disconnecting first ends a session still open, then clears the operator flag, marks a
             ' disconnect as needed and drops any pending download.
-            AttivaSessione(False)
+            If StatoSessioneCorrente <> 0 Then AttivaSessione(False)
             CodiceOperatoreAttivo = False
             Disconnect_needed = True
             CentraleXScarico = Nothing

@@ -348,6 +348,8 @@ Partial Friend Class frmMain
 
 	Public Sub ApriMonitor()
 		CentraleXMonitor = New CCentrale
+		AggiornaModello(CByte(ModelloDaCentrale))
+		CentraleXMonitor.ModelloCentrale = ModelloDaCentrale
 		CentraleXMonitor.CreaStruttura()
 		CentraleXMonitor.EliminaLineeOnBoard()
 		fmainform.SetAllMenu(False)

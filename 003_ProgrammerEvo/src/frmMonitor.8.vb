@@ -200,7 +200,7 @@ Partial Friend Class frmMonitor
                 If xTipoCentrale = 9 Then
                     ' Area keys are "A01" to "A08"; aCt = 0 gives "A01". An area is enabled only
                     ' if it exists, is defined and has Dipendenza = 0.
-                    Area = CentraleXMonitor.Aree("A" & Support.Format(aCt + 1, "00"))
+                    Area = If(CentraleXMonitor.Aree.Contains("A" & Support.Format(aCt + 1, "00")), CentraleXMonitor.Aree("A" & Support.Format(aCt + 1, "00")), Nothing)
                     If Not Area Is Nothing Then
 
                         If Area.Definita Then

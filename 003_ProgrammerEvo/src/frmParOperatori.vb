@@ -64,7 +64,7 @@ Friend Class frmParOperatori
 			End If
 		End If
 
-		lblOperatore(1).Text = Nome
 		AggiornaStringhe(Me)
+		lblOperatore(1).Text = Nome
 	End Sub
 End Class

@@ -15,6 +15,7 @@ Friend Class frmVerifica
         VerOK = False
         If Not interactive Then
             VerOK = Verifica(user, pwd)
+            If Not VerOK Then LclOptions.ExitCode = 128
             Exit Sub
         End If
         txtOperatore(0).Text = user

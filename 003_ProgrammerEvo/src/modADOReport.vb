@@ -44,6 +44,7 @@ Module modADOReport
     ''' Recordsets member.
     ''' </summary>
     Public Function InitDBReport() As Integer
+        On Error Resume Next
 
         rkCentrale = Recordsets.Centrale
         rkAree = Recordsets.Aree

@@ -642,12 +642,12 @@ Module modCE64
 
                         If (IsCentraleMultiarea(fmainform.ModelloDaCentrale)) Then
                             If Not ((Left(fmainform.CodiceUtenteSessione, 1) = OperatoreCorrente.Opzioni) Or (OperatoreCorrente.Livello = COperatore.CE64TLivelli.OpLivSuperAdmin)) Then
-                                fmainform.AttivaSessione(False)
+                                fmainform.AttivaSessione(False) : fmainform.EndSendingConfigurationToDevice()
                                 Exit Sub
                             End If
                         Else
                             If Not ((OperatoreCorrente.Opzioni <= COperatore.CE64TConsensi.OpConsGestioneCentrale) And (OperatoreCorrente.Livello <> COperatore.CE64TLivelli.OpLivSuperAdmin)) Then
-                                fmainform.AttivaSessione(False)
+                                fmainform.AttivaSessione(False) : fmainform.EndSendingConfigurationToDevice()
                                 Exit Sub
                             End If
                         End If

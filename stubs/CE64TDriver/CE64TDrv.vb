@@ -158,10 +158,11 @@ Namespace CE64TDriver
         End Function
 
         ' on: the panel checks the session user code (wrong code: session 4, authentication result 1)
+        ' off: the session is busy closing (2) until the next tick; a request meanwhile is refused
         Public Function CE64TDrvAbilitaDisabilitaSessione() As Short
-            If Not mConnessa Then Return 1
+            If Not mConnessa OrElse mSessione = 2 Then Return 1
             If mSessione = 7 Then
-                mSessione = 0
+                mSessione = 2
             Else
                 mUtente = Pannello.CercaUtente(CE64TDrvCodiceUtenteSessione)
                 If mUtente < 0 Then
@@ -188,6 +189,7 @@ Namespace CE64TDriver
         End Sub
 
         Private Sub Ciclo_Tick(sender As Object, e As EventArgs) Handles Ciclo.Tick
+            If mSessione = 2 Then mSessione = 0
             AggiornaStato()
         End Sub
 

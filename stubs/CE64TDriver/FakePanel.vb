@@ -222,16 +222,17 @@ Namespace CE64TDriver
             Return r.ToArray()
         End Function
 
-        ' ---- areas: 0 off, 33 total; bit 7 alarm memory ----
+        ' ---- areas: 0 off, 1..32 partial, 33 total; bit 7 alarm memory ----
+        ' commands as the monitor's buttons send them: 97 arm total, 225 arm partial, 33 disarm
         Public Sub ComandoArea(Area As Integer, Comando As Byte, Utente As Byte)
             If Area < 0 OrElse Area > 7 Then Return
             Select Case Comando
                 Case 97
                     StatoAree(Area) = 33 : RegistraEvento(52, CByte(Area), Utente, Utente, 0)
                 Case 225
-                    StatoAree(Area) = 0 : RegistraEvento(54, CByte(Area), Utente, Utente, 0)
+                    StatoAree(Area) = 1 : RegistraEvento(53, CByte(Area), Utente, Utente, 0)
                 Case Else
-                    StatoAree(Area) = CByte(StatoAree(Area) And 127)
+                    StatoAree(Area) = 0 : RegistraEvento(54, CByte(Area), Utente, Utente, 0)
             End Select
         End Sub
 
@@ -278,7 +279,7 @@ Namespace CE64TDriver
                     Else
                         Dim inserisci As Boolean = Not AreeInserite()
                         For a As Integer = 0 To 7
-                            ComandoArea(a, CByte(If(inserisci, 97, 225)), CByte(u))
+                            ComandoArea(a, CByte(If(inserisci, 97, 33)), CByte(u))
                         Next
                         Mostra(If(inserisci, "INSERITA", "DISINSERITA"))
                     End If

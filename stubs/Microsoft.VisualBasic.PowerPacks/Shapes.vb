@@ -31,6 +31,13 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End Get
         End Property
 
+        Protected Overrides Sub ScaleControl(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
+            MyBase.ScaleControl(factor, specified)
+            For Each s As Shape In mShapes
+                s.Scala(factor)
+            Next
+        End Sub
+
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             MyBase.OnPaint(e)
             For Each s As Shape In mShapes
@@ -144,6 +151,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
         End Sub
 
         Friend MustOverride Sub Disegna(ByVal g As Graphics)
+        Friend MustOverride Sub Scala(ByVal f As SizeF)
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             If disposing AndAlso mParent IsNot Nothing Then mParent.Shapes.Remove(Me)
@@ -265,6 +273,10 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End Set
         End Property
 
+        Friend Overrides Sub Scala(ByVal f As SizeF)
+            SetBounds(CInt(mBounds.X * f.Width), CInt(mBounds.Y * f.Height), CInt(mBounds.Width * f.Width), CInt(mBounds.Height * f.Height))
+        End Sub
+
         Protected MustOverride Sub Figura(ByVal g As Graphics, ByVal b As Brush, ByVal p As Pen, ByVal r As Rectangle)
 
         Friend Overrides Sub Disegna(ByVal g As Graphics)
@@ -347,6 +359,11 @@ Namespace Microsoft.VisualBasic.PowerPacks
                 Invalidate()
             End Set
         End Property
+
+        Friend Overrides Sub Scala(ByVal f As SizeF)
+            mX1 = CInt(mX1 * f.Width) : mX2 = CInt(mX2 * f.Width) : mY1 = CInt(mY1 * f.Height) : mY2 = CInt(mY2 * f.Height)
+            Invalidate()
+        End Sub
 
         Friend Overrides Sub Disegna(ByVal g As Graphics)
             Using p As New Pen(BorderColor, BorderWidth)
