@@ -539,12 +539,19 @@ Partial Friend Class CCentrale
 
                         Case "MODULIESTERNI"
                             For Each xATag As XmlNode In node.ChildNodes
-                                If CModuloEsterno.IsValidNode(xATag) Then
+                                If CModuloEsterno.IsValidNode(xATag) Or xATag.Name Like "MODULO_*" Then
                                     LclModuloEsterno = New CModuloEsterno(Me)
                                     If LclModuloEsterno.LoadFromXml(xATag) Then
                                         ' ToString("00") pads the same way as Format above, so 4
                                         ' becomes "W04".
                                         mModPro.Add(LclModuloEsterno, "W" & LclModuloEsterno.Numero.ToString("00"))
+                                        ' Moduli CT-BUS, LAN e wireless: come in Carica, il tipo letto ricrea il modulo.
+                                        If Not CModuloEsterno.IsValidNode(xATag) Then
+                                            Dim oldaccess As Integer = LclModuloEsterno.Tipo
+                                            LclModuloEsterno.Tipo = TIPO_DA_RIPOSIZIONARE
+                                            ChangeMPEType(LclModuloEsterno.Numero, oldaccess, TIPO_DA_RIPOSIZIONARE)
+                                            GetMPE(LclModuloEsterno.Numero).LoadFromXml(xATag)
+                                        End If
                                     Else
                                         Return False
                                     End If

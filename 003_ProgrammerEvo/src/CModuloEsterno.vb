@@ -506,7 +506,7 @@ Friend Class CModuloEsterno
         Dim B As FixedLengthString = New FixedLengthString(5)
 
         ' Values are written straight into mModPro, bypassing the setters, so an import marks
-        ' nothing to send and resets no CRC. Missing keys give Numero 1 and Tipo 0.
+        ' nothing to send and resets no CRC. Missing keys give Numero 1 and leave Tipo as it is.
         mModPro.Numero = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1067), 1, NomeProFile)
         ' B holds 5 characters, and the buffer size passed is one more to leave room for the
         ' terminator.
@@ -517,7 +517,7 @@ Friend Class CModuloEsterno
         GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 5607), "", mModPro.Descrizione, Len(mModPro.Descrizione), NomeProFile)
         GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1241) & " : ", "", B.Value, Len(B.Value) + 1, NomeProFile)
         mModPro.Escluso = IIf(B.Value = Falso.Value, False, True)
-        mModPro.Tipo = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1384) & " :", 0, NomeProFile)
+        mModPro.Tipo = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1384) & " :", mModPro.Tipo, NomeProFile)
     End Sub
 
     Public Overridable Sub CreaDBReport()

@@ -136,7 +136,7 @@ Partial Friend Class frmDocument
 
             Case "L"                        'Linee
 
-                Linea = CentraleCorrente.Linee(SourceKey)
+                Linea = CentraleCorrente.Linee(VB.Left(SourceKey, 1) & VB.Right(SourceKey, 2))
 
                 If Not Linea Is Nothing Then
 

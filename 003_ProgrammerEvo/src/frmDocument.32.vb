@@ -237,14 +237,14 @@ Partial Friend Class frmDocument
 						ItemCorrente = NodoCorrente.Name ' Numero dell'area
 						CopiaDiArea = CentraleCorrente.Aree.Item(ItemCorrente)
 					End If
-				' Only parents starting with "L" or "I" set a lookup key.
+				' Under an "L" parent the node name is the key; elsewhere the key ends the node text.
 				Case "L"
 					' Se la linea è di tipo PIR o se è di espansione o se è di tipo integrato ha il suo nome proprio
 					If VB.Left(NodoCorrente.Parent.Name, 1) = "L" Then
 						' Linea interna o di espansione
 						ItemCorrente = NodoCorrente.Name
-					ElseIf VB.Left(NodoCorrente.Parent.Name, 1) = "I" Then
-						' Linea di integrazione
+					Else
+						' Linea di integrazione o sotto la partizione
 						ItemCorrente = VB.Right(NodoCorrente.Text, 3)
 					End If
 					CopiaDiLinea = CentraleCorrente.Linee.Item(ItemCorrente)

@@ -160,6 +160,8 @@ Partial Friend Class frmDocument
 
         chkUtenteAbilitato.CheckState = Spunta(LclUtente.Abilitato <> 0)
         If LclUtente.Tipo <= 3 Then optTipoUtente(LclUtente.Tipo).Checked = True
+        If LclUtente.MaskAttivazioni <= 2 Then optAttUser(LclUtente.MaskAttivazioni).Checked = True
+        If LclUtente.MaskDisattivazioni <= 2 Then optDisattUser(LclUtente.MaskDisattivazioni).Checked = True
 
         chkoptUtente(0).CheckState = Spunta(LclUtente.Festivi <> 0)
         chkoptUtente(1).CheckState = Spunta(LclUtente.Validità <> 0)

@@ -105,7 +105,7 @@ Partial Friend Class frmDocument
     ''' first child of the node selected after the rebuild is selected.
     ''' </summary>
     Private Sub chkRTC_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles chkRTC.CheckStateChanged
-        If Not mInitialized Then Exit Sub
+        If Not mInitialized Or First Then Exit Sub
 
         If CentraleCorrente IsNot Nothing Then
             If chkRTC.CheckState = System.Windows.Forms.CheckState.Checked Then

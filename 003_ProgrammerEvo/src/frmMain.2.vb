@@ -67,6 +67,7 @@ Partial Friend Class frmMain
 	''' The driver flag changes only when idle, but the parameters are saved either way.
 	''' </summary>
 	Private Sub chkModem_CheckStateChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles chkModem.CheckStateChanged
+		mLineaModem = chkModem.Checked
 		If Not BkgrndActivity Then
 			LclCE64DRv.CE64TDrvConnessioneModem = chkModem.Checked
 		End If

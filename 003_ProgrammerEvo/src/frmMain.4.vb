@@ -432,7 +432,7 @@ Partial Friend Class frmMain
                 End If
                 ' The DAT file sits next to the export with the same base name: "C:\Out\a.xml"
                 ' gives "C:\Out\a.dat".
-                Dim DatFileName As String = Path.GetDirectoryName(dlgCommonDialogSave.FileName) & "\" & Path.GetFileNameWithoutExtension(dlgCommonDialogSave.FileName) & ".dat"
+                Dim DatFileName As String = Path.Combine(Path.GetDirectoryName(dlgCommonDialogSave.FileName), Path.GetFileNameWithoutExtension(dlgCommonDialogSave.FileName) & ".dat")
                 CentraleCorrente.Salva(m_ProgressMonitor, DatFileName)
                 If Not XmlPlant Is Nothing Then
                     PlantsRepository.Add(XmlPlant)

@@ -215,7 +215,7 @@ Partial Friend Class frmMain
                 Case Pelromex.Utils.PanelFamily.DEFENDER
                     For NumPag = 0 To 511
                         LName = String.Concat(NEW_BCK_PATH, "EEPR", VB6.Format(NumPag, "000"), ".dat")
-                        If File.Exists(LName) = False Then Exit For
+                        If File.Exists(LName) = False Then BckXCE64 = False : Exit For
                     Next NumPag
                 Case Else
             End Select
@@ -569,6 +569,7 @@ Partial Friend Class frmMain
             If LclCE64DRv.CE64TDrvApriConnessione() <= 0 Then
                 ' modifiche per la versione Headless
                 If LclOptions.ExitOnCompletion Then
+                    LclOptions.ExitCode = 129
                     Me.Close()
                 Else
                     ' The session code is cleared so the next IP attempt asks for it again.

@@ -553,8 +553,8 @@ Partial Friend Class frmMain
                 chkModem.Visible = False
                 cmbBps.Visible = False
             Else
-                chkModem.Visible = False
-                cmbBps.Visible = False
+                chkModem.Visible = True
+                cmbBps.Visible = True
             End If
         Else
             chkModem.Visible = False

@@ -303,7 +303,7 @@ Partial Friend Class frmTastiera
     ''' matched against key rows (inclusive twip ranges), and X is matched against columns.
     ''' frmTastiera_MouseDown repeats the same table, and the two must stay equal.
     ''' </summary>
-    Private Sub imgTastiera_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub imgTastiera_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove, ShapeContainer1.MouseMove
         Dim Button As Short = eventArgs.Button \ &H100000
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim ratio As Single = Me.Height / (Me.Height - stbBarKeyb.Height)
@@ -998,7 +998,7 @@ Partial Friend Class frmTastiera
     ''' when the overlay is hidden. It then shows the overlay and forwards to imgBtn_MouseDown. Any
     ''' exception is caught and the click is dropped.
     ''' </summary>
-    Private Sub frmTastiera_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub frmTastiera_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, ShapeContainer1.MouseDown
         Try
             If e.Button = Windows.Forms.MouseButtons.Right Then Return 'menu contestuale
             Dim Button As Short = e.Button \ &H100000

@@ -383,10 +383,13 @@ Module modCE64
                 ElseIf sValue.Substring(0, 2) = "-u" Then
 
                     LclLanConnectionInfo.LocalUser = sValue.Substring(2, sValue.Length - 2)
+                    'il valore può seguire separato da uno spazio (-u nome)
+                    If LclLanConnectionInfo.LocalUser.Length = 0 And i < Environment.GetCommandLineArgs().Length - 1 Then i += 1 : LclLanConnectionInfo.LocalUser = Environment.GetCommandLineArgs().GetValue(i).ToString()
 
                 ElseIf sValue.Substring(0, 2) = "-s" Then
 
                     LclLanConnectionInfo.LocalPassword = sValue.Substring(2, sValue.Length - 2)
+                    If LclLanConnectionInfo.LocalPassword.Length = 0 And i < Environment.GetCommandLineArgs().Length - 1 Then i += 1 : LclLanConnectionInfo.LocalPassword = Environment.GetCommandLineArgs().GetValue(i).ToString()
 
                 ElseIf sValue.Substring(0, 4) = "-SOT" Then
                     LclSelectObj.TypeOfObject = sValue.Substring(4, sValue.Length - 4)
