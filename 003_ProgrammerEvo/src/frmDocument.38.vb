@@ -18,12 +18,18 @@ Partial Friend Class frmDocument
     End Sub
 
     ' Le immagini delle liste vengono da ImageStream nel .resx; se non ce ne sono, ogni chiave ha
-    ' un'immagine vuota, così SetKeyName trova le sue voci.
+    ' un'immagine segnaposto, così SetKeyName trova le sue voci.
     Private Sub ImmaginiSegnaposto(ByVal Lista As ImageList, ByVal Numero As Integer, ByVal Lato As Integer)
         If Lista.Images.Count > 0 Then Exit Sub
         Lista.ImageSize = New Size(Lato, Lato)
-        For I As Integer = 1 To Numero
-            Lista.Images.Add(New Bitmap(Lato, Lato))
+        For I As Integer = 0 To Numero - 1
+            Dim Immagine As New Bitmap(Lato, Lato)
+            ' Riquadro vuoto per la prima immagine (es. NoSpunta), pieno e di colore diverso per le altre (es. Spunta).
+            Using G As Graphics = Graphics.FromImage(Immagine)
+                G.DrawRectangle(Pens.DimGray, 1, 1, Lato - 3, Lato - 3)
+                If I > 0 Then G.FillRectangle(New SolidBrush(Color.FromArgb((I * 97) Mod 256, (I * 53 + 96) Mod 256, (I * 29 + 160) Mod 256)), 3, 3, Lato - 6, Lato - 6)
+            End Using
+            Lista.Images.Add(Immagine)
         Next
     End Sub
 

@@ -81,7 +81,7 @@ Namespace CE64TDriver
         Public Property CE64TDrvIndirizzoModulo As String = "30"
         Public Property CE64TDrvIndirizzoTastiera As Short
         Public Property CE64TDRVKeybSet As Byte = 3
-        Public Property CE64TDrvIpEndPoint As LclIpEndPoint = New LclIpEndPoint With {.HostAddress = "localhost", .AuthenticationCode = ""}
+        Public Property CE64TDrvIpEndPoint As LclIpEndPoint = New LclIpEndPoint With {.HostAddress = "localhost", .Port = 50002, .AuthenticationCode = ""}
         Public Property CE64TDrvIntervallo As Integer
         Public Property CE64DRVLenDatiInvio As Byte
         Public Property CE64TDrvTipoInterfacciaSessione As Short
