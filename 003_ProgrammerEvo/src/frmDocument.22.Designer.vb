@@ -977,7 +977,7 @@ Partial Class frmDocument
         Me._lblAzioneSuperTasto_3.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me._lblAzioneSuperTasto_3.Size = New System.Drawing.Size(77, 13)
         Me._lblAzioneSuperTasto_3.TabIndex = 798
-        Me._lblAzioneSuperTasto_3.Text = "Label2"
+        Me._lblAzioneSuperTasto_3.Text = "Uscita / Tipo Allarme (dipende da azione)"
         Me._lblAzioneSuperTasto_3.Visible = False
         '
         '_lblAzioneSuperTasto_4

@@ -39,6 +39,7 @@ Friend Class frmParOperatori
 		Dim i As Short
 
 		COp.Nome = Nome
+		cmbOpzioni.Items.Clear()
 		' Adds NMAX_AREE area entries, then the reduced-option entry last, at index NMAX_AREE.
 		For i = 0 To NMAX_AREE
 			If i = NMAX_AREE Then
