@@ -1211,7 +1211,7 @@ Friend Class CArea
                 For Each L In mParent.Linee
                     nodoL = Nothing
 
-                    nodoL = FindNode(tvwCorr.Nodes, "LA" & Format$(Microsoft.VisualBasic.Left$(CStr(mArea.Numero), 1), "00"), True)
+                    nodoL = FindNode(tvwCorr.Nodes, "L" & nodoArea.Name, True)
                     ' The line numbered NMAX_LINEE + 1 is added under every area, besides the
                     ' lines whose Area matches.
                     If L.Area = mArea.Numero Or L.Numero = NMAX_LINEE + 1 Then

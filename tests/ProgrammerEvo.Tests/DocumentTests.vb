@@ -65,4 +65,13 @@ Public Class DocumentTests
                          Assert.Equal(0, CInt(utente.Abilitato))
                      End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ANewInstallationListsTheAreasLinesUnderItsLinesNode()
+        ConProgramma(Sub(f)
+                         Dim d = Nuova(f)
+                         Dim linee = d.trvwCentrale.Nodes.Find("LA01", True)(0)    ' "Linee" under area 1
+                         Assert.Contains("L01", linee.Nodes.Cast(Of TreeNode).Select(Function(n) n.Name))
+                     End Sub)
+    End Sub
 End Class
