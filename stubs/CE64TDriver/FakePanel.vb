@@ -1,6 +1,7 @@
 ' Stand-in for the alarm panel itself (a device that can't be had): a plain in-memory panel behind the
 ' CE64TDrv stand-in. It keeps the records sent, per-block CRC words, a hardware profile, area and line
 ' states, an event ring, a small keypad and 512 EEPROM pages. Nothing here touches a network or a port.
+' Out of the box it holds what a new installation of its model holds (area 1 defined, keypad contrast 4).
 Option Strict Off
 Option Explicit On
 
@@ -25,6 +26,8 @@ Namespace CE64TDriver
         Public ReadOnly Presenti(10) As UInteger
         Public ReadOnly Esclusi(10) As UInteger
         Public ReadOnly StatoAree(7) As Byte
+        ' areas the model has: all the protocol's on a multi-area model, else one
+        Public ReadOnly NAree As Integer
 
         ' keypad
         Public Digitato As String = ""
@@ -42,7 +45,14 @@ Namespace CE64TDriver
                 Presenti(f) = CUInt(Val("&H" & Impostazione("CE64T_PRESENTI_" & f, If(f = 0, "1", "0")) & "&"))
             Next
             For i As Integer = 0 To 511 : Eeprom(i) = New Byte(DIM_EEPROM - 1) {} : Next
+            NAree = If(Pelromex.Utils.IsCentraleMultiarea(CType(Modello, Pelromex.Utils.PanelModel)), StatoAree.Length, 1)
         End Sub
+
+        ' a record size of the program's own (modCE64.AggiornaModello sets them for the panel's model before a read)
+        Private Shared Function Dimensione(Nome As String) As Integer
+            Dim t As Type = Type.GetType("ProgrammerEvo.Costanti, ProgrammerEvo")
+            Return If(t Is Nothing, 0, CInt(t.GetField(Nome).GetValue(Nothing)))
+        End Function
 
         Private Shared Function Impostazione(Nome As String, Predefinito As String) As String
             Dim s As String = Environ(Nome)
@@ -145,7 +155,7 @@ Namespace CE64TDriver
             Return r.ToArray()
         End Function
 
-        ' a record never sent, as a blank panel memory holds it
+        ' a record never sent, as the panel holds it out of the box: blank but for a new installation's values
         Private Function Vuoto(Op As Integer, K As Byte()) As Byte()
             Dim lung As Integer = 64, riemp As Byte = 0, r() As Byte
             Select Case Op
@@ -170,6 +180,11 @@ Namespace CE64TDriver
                     r(1) = K(0) : r(2) = CByte(p >> 24) : r(3) = CByte((p >> 16) And 255) : r(4) = CByte((p >> 8) And 255) : r(5) = CByte(p And 255)
                 Case Else
                     For i As Integer = 0 To K.Length - 1 : r(i + 1) = K(i) : Next
+            End Select
+            Select Case Op
+                Case &H7C : r(5) = 4     ' keypad contrast
+                Case &H74                ' area 1 defined: its own bit in the areas byte, after the bitmaps
+                    If K(0) = 0 Then r(2 + Dimensione("NBYTE_LINEE") + Dimensione("NBYTE_USCITE") + Dimensione("NBYTE_PARTIZIONI") + Dimensione("NBYTE_AUDIO") + Dimensione("NBYTE_INSERITORI")) = 1
             End Select
             Return r
         End Function
@@ -225,7 +240,7 @@ Namespace CE64TDriver
         ' ---- areas: 0 off, 1..32 partial, 33 total; bit 7 alarm memory ----
         ' commands as the monitor's buttons send them: 97 arm total, 225 arm partial, 33 disarm
         Public Sub ComandoArea(Area As Integer, Comando As Byte, Utente As Byte)
-            If Area < 0 OrElse Area > 7 Then Return
+            If Area < 0 OrElse Area >= NAree Then Return
             Select Case Comando
                 Case 97
                     StatoAree(Area) = 33 : RegistraEvento(52, CByte(Area), Utente, Utente, 0)
@@ -263,7 +278,7 @@ Namespace CE64TDriver
             Return -1
         End Function
 
-        ' ---- keypad: digits build a code, ':' (Enter) arms or disarms all areas, ';' (Esc) clears ----
+        ' ---- keypad: digits build a code, ':' (Enter) arms or disarms the model's areas, ';' (Esc) clears ----
         Public Sub Tasto(K As Byte)
             Suono = 0
             Select Case Chr(K)
@@ -278,7 +293,7 @@ Namespace CE64TDriver
                         Mostra("CODICE ERRATO") : Suono = 2
                     Else
                         Dim inserisci As Boolean = Not AreeInserite()
-                        For a As Integer = 0 To 7
+                        For a As Integer = 0 To NAree - 1
                             ComandoArea(a, CByte(If(inserisci, 97, 33)), CByte(u))
                         Next
                         Mostra(If(inserisci, "INSERITA", "DISINSERITA"))

@@ -173,6 +173,20 @@ Public Class PanelTests
     End Sub
 
     <Fact>
+    Public Sub KeypadPageOfAConfigurationReadFromAPanelNobodyProgrammedShowsItsContrast()
+        ConProgramma(Sub(f)
+                         Collega(f, "999999")
+                         f.mnuUpload_Click(Nothing, EventArgs.Empty)
+                         AttendiFineAzione(20)
+                         Dim d As frmDocument = DirectCast(f.ActiveMdiChild, frmDocument)
+                         d.TabControlTrees.SelectedTab = CType(d.trvwHardWare.Parent, TabPage)
+                         d.trvwHardWare.SelectedNode = d.trvwHardWare.Nodes.Find("T00", True)(0)
+                         Application.DoEvents()
+                         Assert.Equal(4, CInt(d.UpDownTastiera.Value))
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AreaCommandFromTheMonitorChangesTheAreaStateAndItsLamp()
         ' a panel whose installer code does not start with 9 (the monitor reads a 9 as an old panel type)
         Environment.SetEnvironmentVariable("CE64T_CODICE_INSTALLATORE", "123456")
