@@ -89,8 +89,9 @@ Partial Friend Class frmEventi
 
     'UPGRADE_ISSUE: Event Form.Resize was not upgraded. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="FF1CBA18-A498-44EF-9775-F9E9E62D1151"'
     Private Sub frmEventi_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
-        ' The width always follows the grid, so resizing only changes the height.
-        Me.Width = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(fgrdEventi.Width) + 200)
+        ' The width follows the grid, so resizing only changes the height; a maximized window keeps
+        ' the width of the MDI area (setting it there raises Resize again without end).
+        If Me.WindowState = FormWindowState.Normal Then Me.Width = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(fgrdEventi.Width) + 200)
         fgrdEventi.Left = 0
         fgrdEventi.Top = 0
         ' The grid fills the space above picEventi, leaving a 100-twip margin.

@@ -174,9 +174,12 @@ Partial Friend Class frmTastiera
     ''' <summary>
     ''' The size is forced on every resize: 10000 twips high, with the width three quarters of that.
     ''' At 96 DPI (15 twips per pixel) this is about 667 by 500 pixels. Setting the same size again
-    ''' raises no further Resize, so the nested call stops.
+    ''' raises no further Resize, so the nested call stops. Among maximized MDI siblings the keypad
+    ''' opens maximized, where setting the size raises Resize without end: it is restored once that
+    ''' activation is over, and the Resize of the restore sets the size.
     ''' </summary>
     Private Sub frmTastiera_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
+        If Me.WindowState = FormWindowState.Maximized Then BeginInvoke(Sub() Me.WindowState = FormWindowState.Normal) : Exit Sub
         Me.Height = VB6.TwipsToPixelsY(10000)
         Me.Width = VB6.TwipsToPixelsX(VB6.PixelsToTwipsY(Me.Height) * 3 \ 4)
         ' Example: 667 / (667 - 23) is about 1.036. Layout multiplies Y positions by this ratio

@@ -41,10 +41,12 @@ Module modADOReport
 
     ''' <summary>
     ''' Copies the recordset references from Recordsets. Each field points at the same object as its
-    ''' Recordsets member.
+    ''' Recordsets member. Without the report database nothing is built and 53 (file not found) is
+    ''' returned.
     ''' </summary>
     Public Function InitDBReport() As Integer
         On Error Resume Next
+        If DBConnection.Connection Is Nothing Then Return 53
 
         rkCentrale = Recordsets.Centrale
         rkAree = Recordsets.Aree

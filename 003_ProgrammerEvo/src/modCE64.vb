@@ -193,6 +193,8 @@ Module modCE64
         GetCommandLineArguments()
 
         fmainform = frmMain
+        'i limiti del modello della finestra principale finché un impianto non imposta il suo
+        AggiornaModello(fmainform.Modello)
         frmVerifica.CurrOp = OperatoreCorrente
 
         If LclLanConnectionInfo.Valid And LclLanConnectionInfo.LocalUser.Length > 0 Then

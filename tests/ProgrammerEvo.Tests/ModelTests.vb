@@ -170,6 +170,13 @@ Public Class ModelTests
     End Sub
 
     <Fact>
+    Public Sub SenzaIlDatabaseDelReportLaStampaSegnalaIlFileMancanteSenzaComandiOleDb()
+        'come frmMain.BackgroundWorker1_DoWork dove manca Database\CE64TRPT.mdb: 53, file non trovato; un comando
+        'OleDb costruito senza connessione (sotto Mono OleDb non c'è) ferma il programma dal suo finalizzatore
+        Assert.Equal(53, InitDBReport())
+    End Sub
+
+    <Fact>
     Public Sub VerificaCodiceRifiutaUnCodiceGiaInUso()
         Dim c = NuovoImpianto(PanelModel.DEFENDER_64)
         Dim u2 = Utente(c, "XU02")

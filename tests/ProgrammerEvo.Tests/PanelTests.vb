@@ -232,6 +232,26 @@ Public Class PanelTests
     End Sub
 
     <Fact>
+    Public Sub EventLogAndKeypadOpenOverAMaximizedInstallationWindow()
+        ConProgramma(Sub(f)
+                         f.CaricaImpianto(True, MODELLO)
+                         f.ActiveMdiChild.WindowState = FormWindowState.Maximized
+                         Collega(f, "999999")
+                         f.mnuScaricoEventi_Click(Nothing, EventArgs.Empty)
+                         AttendiFineAzione(15)
+                         Dim ev As frmEventi = ProgrammerEvo.My.MyProject.Forms.frmEventi
+                         Assert.True(ev.Disponibile(), "event window not shown")
+                         Assert.Equal(FormWindowState.Maximized, ev.WindowState)   ' like its siblings
+                         Assert.Equal("120", CStr(ev.fgrdEventi.Rows(0).Cells(3).Value))   ' the session start, read into the grid
+                         f.mnuTastieraRemota_Click(Nothing, EventArgs.Empty)
+                         Dim k As frmTastiera = ProgrammerEvo.My.MyProject.Forms.frmTastiera
+                         ' the keypad at its own size, 10000 twips high
+                         Assert.True(Attendi(Function() k.Visible AndAlso k.WindowState = FormWindowState.Normal, 5), "keypad " & k.WindowState.ToString())
+                         Assert.Equal(CInt(Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsY(10000)), k.Height)
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SendRefusedToAnOperatorWithoutPanelRightsEndsSessionAndSendAndTheLinkCloses()
         ConProgramma(Sub(f)
                          f.CaricaImpianto(True, MODELLO)
