@@ -193,10 +193,10 @@ Public Class CE64Repository
                 If listOfPlants.Values(i).Removed Then
 
                     'directory can be deleted manually
-                    If Directory.Exists(ifolder) Then
+                    If cartella = "" And Directory.Exists(ifolder) Then
 
-                        ' Recursive delete removes the plant's folder with all its configuration
-                        ' files.
+                        ' Recursive delete removes the plant's own PSPLANT_ folder with all its
+                        ' configuration files; an explicit cartella is the caller's and is left.
                         Directory.Delete(ifolder, True)
 
                     End If

@@ -534,7 +534,7 @@ Friend Class CModuloInOut
             WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(1069)), CStr(mMod.Presente), NomeProFile)
             WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(1281)), Trim(mMod.Nome), NomeProFile)
             WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(1282)), Trim(mMod.Descrizione), NomeProFile)
-            WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(1287)), Trim(CStr(mMod.NMorsetti)), NomeProFile)
+            WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(1283)), Trim(CStr(mMod.NMorsetti)), NomeProFile)
             ' The key suffix is " : " for inputs and ": " for outputs. Importa reads with the same
             ' suffix for each kind, so the two must be changed together.
             WritePrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & CStr(1241)) & " : ", Trim(CStr(mMod.Escluso)), NomeProFile)

@@ -36,12 +36,13 @@ Partial Friend Class CTastiera
     End Sub
 
     ''' <summary>
-    ''' Marks the keypad and, while editing is enabled, resets the keypads CRC of the parent.
+    ''' Marks the keypad and, while editing is enabled, resets the keypads CRC of the parent and
+    ''' marks its fitted-modules record (ToBeSent_Modules(0)) for sending.
     ''' </summary>
     Private Sub SetToBeSent()
         mKeyPad.ToBeSend = True
         If mParent Is Nothing Then Exit Sub
-        If mParent.EditEnabled Then mParent.AzzeraCRC(21)
+        If mParent.EditEnabled Then mParent.AzzeraCRC(21) : mParent.ToBeSent_Modules(0) = True
     End Sub
 
     Public Property XNode() As XmlNode

@@ -379,8 +379,7 @@ Partial Friend Class frmDocument
             Case 5
                 Select Case fmainform.FamigliaCentrale
                     Case PanelFamily.DEFENDER
-                        ' Sensibilità takes the displayed text, not the numeric Value.
-                        LclLinea.Sensibilità = UpDownLinea(Index).Text
+                        LclLinea.Sensibilità = CShort(UpDownLinea(Index).Value)
                 End Select
         End Select
     End Sub

@@ -198,6 +198,8 @@ Partial Friend Class frmDocument
             dtpValidita(3).Value = New Date(LclUtente.AnnoScadenzaInizio, LclUtente.MeseScadenzaInizio, LclUtente.GiornoScadenzaInizio)
         End If
 
+        _UpDownUtentePartizioni_0.Value = 1
+        _UpDownUtentePartizioni_1.Value = 1
         InitUtentePartizioni()
         InitUtenteUscite()
         ImpostaOpzioniUtente()
@@ -676,12 +678,15 @@ Partial Friend Class frmDocument
     End Sub
 
     ' Frecce su/giù delle partizioni dell'utente: 0 ordine di inserimento (lista 1), 1 disinseribili (lista 2).
+    ' Il valore torna a 1, dentro 0..100, così entrambe le frecce sollevano sempre il loro evento.
     Private Sub UpDownUtentePartizioni_UpClick(ByVal sender As Object, ByVal e As EventArgs) Handles _UpDownUtentePartizioni_0.UpClick, _UpDownUtentePartizioni_1.UpClick
         SpostaPartizioneUtente(sender Is _UpDownUtentePartizioni_1, -1)
+        sender.Value = 1
     End Sub
 
     Private Sub UpDownUtentePartizioni_DownClick(ByVal sender As Object, ByVal e As EventArgs) Handles _UpDownUtentePartizioni_0.DownClick, _UpDownUtentePartizioni_1.DownClick
         SpostaPartizioneUtente(sender Is _UpDownUtentePartizioni_1, 1)
+        sender.Value = 1
     End Sub
 
     Private Sub SpostaPartizioneUtente(ByVal Disinseribili As Boolean, ByVal Verso As Integer)

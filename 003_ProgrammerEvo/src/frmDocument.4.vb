@@ -510,16 +510,13 @@ Partial Friend Class frmDocument
                             Select Case MsgBox(GetLocaleString(IDLingua, "str1123"), CType(MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question, MsgBoxStyle), Me.Text)
                                  
                                 Case MsgBoxResult.Yes
-                                    ' The close is cancelled when SalvaImpianto returns True. In
-                                    ' that case the modified flag is cleared so the next close
-                                    ' does not ask again.
-                                    eventArgs.Cancel = fmainform.SalvaImpianto(CentraleCorrente.Nuovo, True, False)
-                                    If eventArgs.Cancel Then
+                                    ' The close goes on once SalvaImpianto has saved (True); it is
+                                    ' cancelled only when the save did not happen (its dialog
+                                    ' cancelled). After a save the modified flag is cleared.
+                                    eventArgs.Cancel = Not fmainform.SalvaImpianto(CentraleCorrente.Nuovo, True, False)
+                                    If Not eventArgs.Cancel Then
                                         CentraleCorrente.Modificato = False
                                     End If
-
-                                    ' Once the user answers Yes, later closes skip this prompt.
-                                    LclOptions.ExitOnCompletion = True
                                
                                 Case MsgBoxResult.No
                                     eventArgs.Cancel = False

@@ -1,7 +1,8 @@
 Imports ProgrammerEvo
 
 ' The installation window as a user drives it: File > New opens it, a click in the tree selects an
-' element and fills its page, the page's controls write into the element, the Edit menu copies and pastes.
+' element and fills its page, the page's controls write into the element, the Edit menu copies and pastes,
+' File > Close and File > Export open the windows the user answers.
 <Collection("Programma")>
 Public Class DocumentTests
 
@@ -15,6 +16,28 @@ Public Class DocumentTests
     Private Shared Sub Seleziona(d As frmDocument, nome As String)
         d.trvwCentrale.SelectedNode = d.trvwCentrale.Nodes.Find(nome, True)(0)
         Application.DoEvents()
+    End Sub
+
+    ' runs the menu command while the user answers, in order, the modal windows it opens: a DialogResult is
+    ' the button pressed in a message box, a String the file name typed into a file dialog and accepted
+    Private Shared Sub Rispondendo(comando As ToolStripMenuItem, ParamArray risposte As Object())
+        Dim coda As New Queue(Of Object)(risposte)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim m = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
+                               If m Is Nothing OrElse coda.Count = 0 Then Return
+                               Dim r = coda.Dequeue()
+                               If TypeOf r Is String Then
+                                   m.ActiveControl.Text = CStr(r)
+                                   DirectCast(m.AcceptButton, Button).PerformClick()
+                               Else
+                                   m.DialogResult = CType(r, DialogResult)
+                               End If
+                           End Sub
+        t.Start()
+        comando.PerformClick()
+        t.Dispose()
+        Assert.Empty(coda)
     End Sub
 
     <Fact>
@@ -64,5 +87,81 @@ Public Class DocumentTests
                          d.chkUtenteAbilitato.CheckState = CheckState.Unchecked
                          Assert.Equal(0, CInt(utente.Abilitato))
                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BrowsingLinesLeavesTheirSensitivityAlone()
+        ConProgramma(Sub(f)
+                         Dim d = Nuova(f)
+                         Seleziona(d, "L0102")
+                         d.UpDownLinea(5).Value = 7
+                         For Each nodo In {"L0103", "L0102", "L0103", "L0102"} : Seleziona(d, nodo) : Next
+                         Assert.Equal(7S, CentraleCorrente.Linee("L02").Sensibilità)
+                         Assert.Equal(7D, d.UpDownLinea(5).Value)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ArrowsMoveTheSelectedPartitionOfAUserEveryTime()
+        ConProgramma(Sub(f)
+                         Dim d = Nuova(f)
+                         Dim utente As CUtente = CentraleCorrente.Utenti("XU01")
+                         utente.MaskAttivazioni = 2      ' arms its partitions in the order of the list
+                         For i = 1 To 3 : utente.OrdinePartizioni(i) = CByte(i - 1) : Next
+                         Seleziona(d, "XU01")
+                         d.tabControlUtente.SelectedTab = d.TabPage33
+                         d.lstUtentePartizioni(1).SelectedIndex = 0
+                         Dim ordine = Function() {utente.OrdinePartizioni(1), utente.OrdinePartizioni(2), utente.OrdinePartizioni(3)}
+                         d._UpDownUtentePartizioni_0.ButtonDown.PerformClick()
+                         Assert.Equal(New Byte() {1, 0, 2}, ordine())
+                         d._UpDownUtentePartizioni_0.ButtonDown.PerformClick()
+                         Assert.Equal(New Byte() {1, 2, 0}, ordine())
+                         d._UpDownUtentePartizioni_0.ButtonUp.PerformClick()
+                         Assert.Equal(New Byte() {1, 0, 2}, ordine())
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClosePromptYesSavesAndClosesNoClosesCancelKeepsAndLaterClosesStillAsk()
+        Dim dat = Path.Combine(Path.GetTempPath(), "pevo-" & Guid.NewGuid().ToString("N") & ".dat")
+        Try
+            ConProgramma(Sub(f)
+                             Dim d = Nuova(f)
+                             CentraleCorrente.NomeFile = dat : CentraleCorrente.Nuovo = False  ' as one opened from its file
+                             CentraleCorrente.Modificato = True
+                             Rispondendo(f.mnuChiudi, DialogResult.Yes)
+                             Assert.True(d.IsDisposed)
+                             Assert.True(File.Exists(dat))
+
+                             Dim seconda = Nuova(f)
+                             CentraleCorrente.Modificato = True
+                             Rispondendo(f.mnuChiudi, DialogResult.Cancel)
+                             Assert.False(seconda.IsDisposed)
+                             Rispondendo(f.mnuChiudi, DialogResult.No)
+                             Assert.True(seconda.IsDisposed)
+                         End Sub)
+        Finally
+            File.Delete(dat)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ASecondXmlExportLeavesTheOtherFilesOfTheFolder()
+        Dim cartella = Path.Combine(Path.GetTempPath(), "pevo-" & Guid.NewGuid().ToString("N"))
+        Dim nota = Path.Combine(cartella, "sotto", "nota.txt")
+        Directory.CreateDirectory(Path.GetDirectoryName(nota))
+        File.WriteAllText(nota, "dell'utente")
+        Try
+            ConProgramma(Sub(f)
+                             Nuova(f)
+                             Rispondendo(f.mnuEsporta, Path.Combine(cartella, "a.xml"))
+                             Rispondendo(f.mnuEsporta, Path.Combine(cartella, "b.xml"))
+                             For Each nome In {"a.xml", "a.dat", "b.xml", "b.dat", Path.Combine("sotto", "nota.txt")}
+                                 Assert.True(File.Exists(Path.Combine(cartella, nome)), nome)
+                             Next
+                         End Sub)
+        Finally
+            Directory.Delete(cartella, True)
+        End Try
     End Sub
 End Class

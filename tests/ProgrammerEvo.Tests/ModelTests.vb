@@ -68,6 +68,7 @@ Public Class ModelTests
         Tastiera(c, 2).Presente = True
         Tastiera(c, 2).AreeTastiera = 3
         Utente(c, "XM1").Codice = StringToBytesArray("135790" & Chr(255))
+        c.ModuliInput(2).NMorsetti = 4
     End Sub
 
     Private Shared Sub Verifica(c As CCentrale)
@@ -82,6 +83,7 @@ Public Class ModelTests
         Assert.Equal("135790", BytesArrayToString(Utente(c, "XM1").Codice).TrimEnd(Chr(255)))
         Assert.True(Tastiera(c, 2).Presente)
         Assert.Equal(3, Tastiera(c, 2).AreeTastiera)
+        Assert.Equal(4S, c.ModuliInput(2).NMorsetti)
     End Sub
 
     <Fact>

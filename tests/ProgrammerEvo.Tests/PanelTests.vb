@@ -246,4 +246,27 @@ Public Class PanelTests
                          Assert.True(Attendi(Function() Not f.LclCE64DRv.CE64TDrvConnessioneAbilitata, 5), "the link does not close")
                      End Sub)
     End Sub
+
+    <Fact>
+    Public Sub AKeypadFittedAfterAReadIsSentAndReadBackFitted()
+        ConProgramma(Sub(f)
+                         f.CaricaImpianto(True, MODELLO)
+                         Collega(f, "999999")
+                         f.mnuUpload_Click(Nothing, EventArgs.Empty)
+                         AttendiFineAzione(20)
+                         Assert.False(CentraleCorrente.Tastiere("T01").Presente)
+                         CentraleCorrente.Tastiere("T01").Presente = True   ' what adding it from the Organi di comando list sets
+                         f.mnuDownLoad_Click(Nothing, EventArgs.Empty)
+                         AttendiFineAzione(20)
+
+                         ' read again into a fresh installation, where T01 is not fitted
+                         f.cmdMainConnect.PerformClick()
+                         Attendi(Function() Not f.LclCE64DRv.CE64TDrvConnessioneAbilitata, 5)
+                         f.CaricaImpianto(True, MODELLO)
+                         Collega(f, "999999")
+                         f.mnuUpload_Click(Nothing, EventArgs.Empty)
+                         AttendiFineAzione(20)
+                         Assert.True(CentraleCorrente.Tastiere("T01").Presente)
+                     End Sub)
+    End Sub
 End Class
