@@ -239,15 +239,19 @@ Namespace CE64TDriver
 
         ' ---- areas: 0 off, 1..32 partial, 33 total; bit 7 alarm memory ----
         ' commands as the monitor's buttons send them: 97 arm total, 225 arm partial, 33 disarm
+        ' the event logs the partitions the command acted on: the area's, as the area record sent holds them
         Public Sub ComandoArea(Area As Integer, Comando As Byte, Utente As Byte)
             If Area < 0 OrElse Area >= NAree Then Return
+            Dim r() As Byte = Leggi(MODULO_CENTRALE, &H74, {CByte(Area)})
+            Dim p As Integer = 2 + Dimensione("NBYTE_LINEE") + Dimensione("NBYTE_USCITE")
+            Dim b = Function(i As Integer) CByte(If(i < Dimensione("NBYTE_PARTIZIONI") AndAlso p + i < r.Length, r(p + i), 0))
             Select Case Comando
                 Case 97
-                    StatoAree(Area) = 33 : RegistraEvento(52, CByte(Area), Utente, Utente, 0)
+                    StatoAree(Area) = 33 : RegistraEvento(52, CByte(Area), Utente, b(0), b(1))
                 Case 225
-                    StatoAree(Area) = 1 : RegistraEvento(53, CByte(Area), Utente, Utente, 0)
+                    StatoAree(Area) = 1 : RegistraEvento(53, CByte(Area), Utente, b(0), b(1))
                 Case Else
-                    StatoAree(Area) = 0 : RegistraEvento(54, CByte(Area), Utente, Utente, 0)
+                    StatoAree(Area) = 0 : RegistraEvento(54, CByte(Area), Utente, b(0), b(1))
             End Select
         End Sub
 

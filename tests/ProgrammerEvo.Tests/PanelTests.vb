@@ -246,6 +246,25 @@ Public Class PanelTests
     End Sub
 
     <Fact>
+    Public Sub AnArmingEventExportsThePartitionsOfTheAreaAsSent()
+        ConProgramma(Sub(f)
+                         f.CaricaImpianto(True, MODELLO)   ' a new installation: area 1 holds P01 and P02
+                         Collega(f, "999999")
+                         f.mnuDownLoad_Click(Nothing, EventArgs.Empty)
+                         AttendiFineAzione(20)
+                         CentraleCorrente.ScriviComandoArea(0, 0)
+                         f.InviaCmdArea(0, NEW_DRV_PATH & "ComArea.dat")
+                         f.mnuScaricoEventi_Click(Nothing, EventArgs.Empty)
+                         AttendiFineAzione(15)
+                         Dim csv As String = Path.Combine(Path.GetTempPath(), "pevo-eventi-" & Guid.NewGuid().ToString("N") & ".csv")
+                         ProgrammerEvo.My.MyProject.Forms.frmEventi.EsportaEventiNP(csv)
+                         Dim righe = File.ReadAllLines(csv).Where(Function(r) r.Contains(GetLocaleString(0, "str7052") & " : P"))
+                         File.Delete(csv)
+                         Assert.Equal({"P1 -", "P2 -"}, righe.Select(Function(r) Mid(r, InStr(r, " : P") + 3, 4)))
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EventLogAndKeypadOpenOverAMaximizedInstallationWindow()
         ConProgramma(Sub(f)
                          f.CaricaImpianto(True, MODELLO)
