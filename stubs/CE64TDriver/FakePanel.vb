@@ -243,16 +243,15 @@ Namespace CE64TDriver
         Public Sub ComandoArea(Area As Integer, Comando As Byte, Utente As Byte)
             If Area < 0 OrElse Area >= NAree Then Return
             Dim r() As Byte = Leggi(MODULO_CENTRALE, &H74, {CByte(Area)})
-            Dim p As Integer = 2 + Dimensione("NBYTE_LINEE") + Dimensione("NBYTE_USCITE")
-            Dim b = Function(i As Integer) CByte(If(i < Dimensione("NBYTE_PARTIZIONI") AndAlso p + i < r.Length, r(p + i), 0))
+            Dim p As Integer = 2 + Dimensione("NBYTE_LINEE") + Dimensione("NBYTE_USCITE"), n As Integer = Dimensione("NBYTE_PARTIZIONI")
+            Dim b = Function(i As Integer) CByte(If(i < n AndAlso p + i < r.Length, r(p + i), 0))
+            Dim codice As Byte
             Select Case Comando
-                Case 97
-                    StatoAree(Area) = 33 : RegistraEvento(52, CByte(Area), Utente, b(0), b(1))
-                Case 225
-                    StatoAree(Area) = 1 : RegistraEvento(53, CByte(Area), Utente, b(0), b(1))
-                Case Else
-                    StatoAree(Area) = 0 : RegistraEvento(54, CByte(Area), Utente, b(0), b(1))
+                Case 97 : StatoAree(Area) = 33 : codice = 52
+                Case 225 : StatoAree(Area) = 1 : codice = 53
+                Case Else : StatoAree(Area) = 0 : codice = 54
             End Select
+            RegistraEvento(codice, CByte(Area), Utente, b(0), b(1))
         End Sub
 
         Public Function AreeInserite() As Boolean
