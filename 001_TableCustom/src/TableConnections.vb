@@ -72,6 +72,7 @@ Public Class TableConnections
         connessioniPars.Clear()
         eventi.Clear()
         eventiPars.Clear()
+        disposeCells()
         panelTable.Controls.Clear()
         ControlsMatch.Clear()
 
@@ -83,12 +84,20 @@ Public Class TableConnections
 
     End Sub
 
+    Private Sub disposeCells()
+        For i As Integer = panelTable.Controls.Count - 1 To 0 Step -1
+            panelTable.Controls(i).Dispose()
+        Next
+    End Sub
+
     Public Sub createFramework()
         SizeCell = txtboxCell.Size
 
         offsetColoumn = lLeft
 
+        disposeCells()
         panelTable.Controls.Clear()
+        ControlsMatch.Clear()
 
         ' Connection columns come first, one per entry of the last added pars array;
         ' headerConnessioni needs at least colsType1 entries. Byte counters overflow past 255
