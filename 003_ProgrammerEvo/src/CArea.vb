@@ -1454,8 +1454,8 @@ Friend Class CArea
 
             newRow("KeyNumeroTentativi") = mArea.KeyNumTentativi
             newRow("KeyTempoBlocco") = mArea.KeyLockTime
-            newRow("RemNumeroTentativi") = mArea.TempoISF
-            newRow("RemTempoBlocco") = mArea.TempoRSF
+            newRow("RemNumeroTentativi") = mArea.RemNumTentativi
+            newRow("RemTempoBlocco") = mArea.RemLockTime
 
             newRow("CodiceConferma") = mArea.CodiceConferma
             newRow("Dipendenza") = mArea.Dipendenza
