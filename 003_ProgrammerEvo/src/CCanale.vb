@@ -664,7 +664,7 @@ Friend Class CCanale
             Aggiungi = True
         Else
             'Ricerca il record da modificare
-            r = rsCanali.Rows.Find(mCanale.Numero + (mCanale.ModuloAssociato * 40))
+            r = rsCanali.Rows.Find(mCanale.Numero)
             'Se non lo trova allora lo crea
             If r Is Nothing Then
                 r = rsCanali.NewRow
@@ -845,6 +845,7 @@ Friend Class CCanale
                 For indice = 0 To Nev - 1
                     If mCanale.EventoAssociato(indice) > 0 Then
                         Dim q As DataRow
+                        Aggiungi = False
                         If rsEventiCanale.Rows.Count = 0 Then
                             q = rsEventiCanale.NewRow
                             Aggiungi = True
@@ -888,6 +889,7 @@ Friend Class CCanale
 
                 For indice = 0 To Nev - 1
                     Dim q As DataRow
+                    Aggiungi = False
                     If rsEventiCanale.Rows.Count = 0 Then
                         q = rsEventiCanale.NewRow
                         Aggiungi = True
@@ -1279,6 +1281,7 @@ Friend Class CCanale
                 ' reduced count, so copying the first indice entries drops it. Example:
                 ' removing C from A,B,C leaves count 2 and indice 2, giving A,B.
                 If indice = mCanale.EventoAssociato(0) Then 'Evento non trovato --> uscita dalla procedura
+                    If EvNew Is Nothing Then Exit Sub
                     For indc1 = 0 To indice - 1
                         EvNew(indc1) = EvCanale(indc1)
                     Next
