@@ -292,6 +292,7 @@ Partial Friend Class CCentrale
         nfile = FreeFile()
         nf = NEW_DRV_PATH & "ModPres.dat"
         FileOpen(nfile, nf, OpenMode.Binary, OpenAccess.Default, OpenShare.Default, -1)
+        Try
 
         FileGet(nfile, NumRK, 1)
         FileGet(nfile, CodOp, 3)
@@ -361,9 +362,8 @@ Partial Friend Class CCentrale
                 Case 7
                 Case 8
                 Case 9
-                    ' Here bit k drives item k+1 for k starting at 1. Bit 0 is ignored, item 1 is
-                    ' left untouched, and the collection must hold NMAX_AUDIO + 1 items.
-                    For k = 1 To NMAX_AUDIO
+                    ' Bit k drives item k+1, because Collection is indexed from 1.
+                    For k = 0 To NMAX_AUDIO - 1
                         LclModuloAudio = mModuliAudio.Item(k + 1)
                         LclModuloAudio.Escluso = IIf((ModuliEscTast And 2 ^ k) = 2 ^ k, True, False)
                         LclModuloAudio.Presente = IIf((ModuliPresTast And 2 ^ k) = 2 ^ k, True, False)
@@ -372,7 +372,9 @@ Partial Friend Class CCentrale
             End Select
         Next
 
-        FileClose({nfile})
+        Finally
+            FileClose({nfile})
+        End Try
     End Sub
 
 End Class
