@@ -582,7 +582,7 @@ Partial Friend Class CCentrale
                             LclLinea = Nothing
                         Else
                             LclLinea = Nothing
-                            If CByte(ll + baseLinea) + 1 < Costanti.NMAX_LINEE Then
+                            If CByte(ll + baseLinea) + 1 <= Costanti.NMAX_LINEE Then
                                 Try
                                     LclLinea = mLinee.Item(CByte(ll + baseLinea) + 1)
                                 Catch ex As Exception
