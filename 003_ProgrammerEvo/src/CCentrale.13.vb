@@ -19,6 +19,7 @@ Partial Friend Class CCentrale
         hNewFile = FreeFile()
         nomefile = NEW_DRV_PATH & "ModPro.dat"
         FileOpen(hNewFile, nomefile, OpenMode.Binary, OpenAccess.Default)
+        Try
         If Err.Number = 0 Then
             ' The layout is: keypad at 4, key at 5, packed actions at 6, two 2-byte area values at
             ' 7 and 9, then NBYTE_UTENTI enable bytes from 11.
@@ -98,7 +99,9 @@ Partial Friend Class CCentrale
                                                                 Not (2 ^ NMAX_UTENTI_PROTOCOLLO)
             End If
         End If
-        FileClose(hNewFile)
+        Finally
+            FileClose(hNewFile)
+        End Try
     End Sub
 
     ''' <summary>
