@@ -455,15 +455,15 @@ Partial Friend Class CCentrale
                                     ' 228 and x = 2 the mask is 12, 228 And 12 = 4, and 4 / 4
                                     ' gives type 1.
                                     LclCanale.Tipo = ((b2 And (3 * (4 ^ (x - 1)))) / (4 ^ (x - 1))) '0=statico;1=libero;2=allarme entrante;3=ronda-
+                                    ' Decoded Statico and Libero values are exchanged; the other types
+                                    ' stay as decoded.
+                                    Select Case LclCanale.Tipo
+                                        Case eModoCanale.Statico
+                                            LclCanale.Tipo = eModoCanale.Libero
+                                        Case eModoCanale.Libero
+                                            LclCanale.Tipo = eModoCanale.Statico
+                                    End Select
                                 End If
-                                ' Decoded Statico and Libero values are exchanged; the other types
-                                ' stay as decoded.
-                                Select Case LclCanale.Tipo
-                                    Case eModoCanale.Statico
-                                        LclCanale.Tipo = eModoCanale.Libero
-                                    Case eModoCanale.Libero
-                                        LclCanale.Tipo = eModoCanale.Statico
-                                End Select
                                 LclCanale = Nothing
                             End If
                         Next
@@ -482,6 +482,8 @@ Partial Friend Class CCentrale
                                     val = 4
                                 Case 1, 2, 4, 6
                                     val = bit + 1
+                                Case 3, 5
+                                    Continue For
                             End Select
 
                             If (b2 And (2 ^ bit)) = (2 ^ bit) Then
