@@ -30,9 +30,9 @@ Partial Friend Class CCentrale
 
         If IsNumeric(NewCode) Then
 
-            ' IsNumeric accepts signs, separators and spaces, so these are rejected here to leave
-            ' only plain digits.
-            If InStr(1, NewCode, ",") Or InStr(1, NewCode, ".") Or InStr(1, NewCode, "+") Or InStr(1, NewCode, "-") Or InStr(1, NewCode, " ") Then
+            ' IsNumeric accepts signs, separators, spaces, exponents and hex prefixes, so any
+            ' character other than a digit is rejected here to leave only plain digits.
+            If InStr(1, NewCode, ",") Or InStr(1, NewCode, ".") Or InStr(1, NewCode, "+") Or InStr(1, NewCode, "-") Or InStr(1, NewCode, " ") Or (NewCode Like "*[!0-9]*") Then
                 VerificaCodice = 2
                 Exit Function
             End If
