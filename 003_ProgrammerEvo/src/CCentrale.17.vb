@@ -579,6 +579,7 @@ Partial Friend Class CCentrale
             '
             CodOp = 125
             FileOpen(hdlFile, filename, OpenMode.Binary, OpenAccess.Default, OpenShare.Default, -1)
+            Try
             FilePut(hdlFile, CodOp, 1) 'codice operazione
 
             ' Layout: 1 opcode, 2 keypad, 3 super key, 4 action byte, 5-6 first target, 7-8 second
@@ -696,7 +697,9 @@ Partial Friend Class CCentrale
             End If
             FilePut(hdlFile, X, j)
             '
-            FileClose(hdlFile)
+            Finally
+                FileClose(hdlFile)
+            End Try
             ScriviSuperTasti = True
             '
             LenFileAttesa = CShort(FileLen(filename) - 1)
