@@ -195,10 +195,12 @@ Partial Friend Class CCentrale
 			FilePut(nfile, app, 8)
 			
 			FileClose(nfile)
+			ScriviTastieraNP = True
+		Else
+			ScriviTastieraNP = False
 		End If
 		key = Nothing
-		' True is returned even when the keypad is not in the collection and no file is written.
-		ScriviTastieraNP = True
+		' True is returned only when the keypad is in the collection and the file is written.
 	End Function
 	
 	Public Sub ScriviModuliIO(ByVal NModulo As Byte, ByVal TipoMod As Short)
@@ -418,8 +420,10 @@ Partial Friend Class CCentrale
 			End If
 			canale = Nothing
 		End If
-		LenFileAttesa = FileLen(path) - 1
-		fmainform.LenDatiInvio = LenFileAttesa
+		If path <> "" Then
+			LenFileAttesa = FileLen(path) - 1
+			fmainform.LenDatiInvio = LenFileAttesa
+		End If
 	End Function
 	
 	
