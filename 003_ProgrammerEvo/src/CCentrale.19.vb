@@ -392,6 +392,10 @@ Partial Friend Class CCentrale
                     m_Lrk.Anno = 0
 
                 End If
+            Else
+                m_Lrk.Giorno = 255
+                m_Lrk.Mese = 0
+                m_Lrk.Anno = 0
             End If
 
             ' Each lrkFesta takes 3 bytes after the opcode: holiday 1 at bytes 2-4, holiday 2 at
