@@ -42,15 +42,15 @@ Partial Friend Class CCentrale
         Appo = 1 'Versione dati
         FilePut(FileNumber, Appo, 2)
 
-        ' Ten bytes cover channels N00 to N39. Each byte holds four channels with 2 bits each, and
-        ' channel I2 + I1 * 4 sits at bits 2*I2.
+        ' Ten bytes cover channels N01 to N40. Each byte holds four channels with 2 bits each, and
+        ' channel I2 + I1 * 4 + 1 sits at bits 2*I2.
         For I1 = 0 To 9
             Appo = 0
             For I2 = 0 To 3
                 Try
                     ' A missing key throws and is caught, so an absent channel leaves its two bits
                     ' at 0, the same code as Tipo 1.
-                    cs = CType(Canali.Item(IndMod).Item("N" & (I2 + I1 * 4).ToString("00")), CCanale)
+                    cs = CType(Canali.Item("N" & (I2 + I1 * 4 + 1).ToString("00")), CCanale)
                 Catch ex As Exception
                     cs = Nothing
                 End Try
@@ -386,7 +386,8 @@ Partial Friend Class CCentrale
             Appo = cs.CodiceRapporto(5)
             FilePut(FileNumber, Appo, 7)
 
-            ' Unlike the dialler number, unused positions here are padded with 0, not spaces.
+            ' d pads an empty character to a space, so unused positions go out as &H20, as in the
+            ' dialler number; the NumeroTelefonico getter trims them when the number is read back.
             For I = 0 To 29
                 d.Value = Mid(cs.NumeroTelefonico, I + 1, 1)
                 If d.Value = "" Then
