@@ -202,6 +202,7 @@ Partial Friend Class CCentrale
                 LNumSeriali = NMAX_MPE
         End Select
         If LNumSeriali = 0 Then
+            FileClose(LChFile)
             Return False
         End If
         For i = 0 To LNumSeriali - 1
@@ -287,6 +288,7 @@ Partial Friend Class CCentrale
             Return -1
 
         Catch ex As Exception
+            FileClose(lChanFile)
             Return False
         End Try
 
@@ -356,10 +358,11 @@ Partial Friend Class CCentrale
             For NumPart = 1 To NMAX_PARTIZIONI
                 ' With 9 bytes per partition, partition 3 starts at byte 4 + 2 * 9 = 22.
                 LofSet = 4 + (NumPart - 1) * NumPartPerTipo
+                BitPart = CLng(2 ^ (NumPart - 1))
 
                 LblPartizione = mPartizioni("P" & Format(NumPart, "00"))
                 If LblPartizione IsNot Nothing Then
-                    For RkPart = 0 To NumRK - 2
+                    For RkPart = 0 To NumPartPerTipo - 1
 
                         FileGet(LChFile, ByteTmp, RkPart + LofSet)
 
