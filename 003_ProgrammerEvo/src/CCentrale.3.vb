@@ -38,6 +38,7 @@ Partial Friend Class CCentrale
         'Apre in lettura il file specificato dalla proprietà NomeFile
         FileNumber = VB.FreeFile
         FileOpen(FileNumber, mNomeFile, OpenMode.Binary)
+        Try
 
         ' The first byte selects the format: 243 is the older layout and 245 is the newer one. Any
         ' other value aborts before anything is changed.
@@ -416,7 +417,7 @@ Partial Friend Class CCentrale
                             FileGet(FileNumber, EvEccezioneSoggetto, posizione + 7)
                             If Chr(SubTask) = "d" Then
                                 Dim MPE As CModuloEsterno = GetMPE(EvEccezioneSoggetto)
-                                If MPE.IsCombinatore Then
+                                If MPE IsNot Nothing AndAlso MPE.IsCombinatore Then
                                     Dim lclCanaleEv As CCanale = CType(CType(MPE, CCTBUS).Canali.Item("N" & TagNumber.ToString("00")), CCanale)
                                     If lclCanaleEv IsNot Nothing Then
                                         posizione += lclCanaleEv.CaricaEvento(FileNumber, posizione)
@@ -427,6 +428,8 @@ Partial Friend Class CCentrale
                                         posizione += 11
                                         fmainform.ADebug("Letto Evento per canale inesistente")
                                     End If
+                                Else
+                                    posizione += 11
                                 End If
                             Else
                                 posizione += 11
@@ -434,6 +437,7 @@ Partial Friend Class CCentrale
                             End If
                         Case Else
                             fmainform.ADebug("Letto Evento sconosciuto " & SubTask)
+                            posizione = posizione + 1
                     End Select
                 Case SMS
                     Dim EvEccezioneSoggetto As Short
@@ -447,7 +451,7 @@ Partial Friend Class CCentrale
                         FileGet(FileNumber, EvEccezioneSoggetto, posizione + 5)
                         If Chr(SubTask) = "d" Then
                             Dim MPE As CModuloEsterno = GetMPE(EvEccezioneSoggetto)
-                            If MPE.IsCombinatore Then
+                            If MPE IsNot Nothing AndAlso MPE.IsCombinatore Then
                                 Dim lclCanaleEv As CCanale = CType(CType(MPE, CCTBUS).Canali.Item("N" & ixModulo.ToString("00")), CCanale)
                                 If lclCanaleEv IsNot Nothing Then
                                     posizione += lclCanaleEv.caricaTestoSMS(FileNumber, posizione)
@@ -466,6 +470,8 @@ Partial Friend Class CCentrale
                             posizione += 167
                             fmainform.ADebug("Letto SMS per canale di un modulo non CT-BUS")
                         End If
+                    Else
+                        posizione += 167
                     End If
                 Case Else
                     posizione = posizione + 1
@@ -516,9 +522,10 @@ Partial Friend Class CCentrale
                 End If
             Next
 
-            ' This counts from the size after the on-board module was removed, so the placeholders
-            ' fill up to NMAX_MODULI_OUTPUT - 1.
-            For i = mModuliOutput.Count To NMAX_MODULI_OUTPUT - 1
+            ' Every slot from 0 to NMAX_MODULI_OUTPUT - 1 still empty after the on-board module
+            ' was removed gets a placeholder.
+            For i = 0 To NMAX_MODULI_OUTPUT - 1
+                If Not mModuliOutput.Contains("O" & VB6.Format(i, "00")) Then
                 LclModuloOUT = New CModuloInOut(CModuloInOut.OUTPUT_MODULE_ON_MPE, Me)
                 With LclModuloOUT
                     .Numero = CByte(i)
@@ -530,6 +537,7 @@ Partial Friend Class CCentrale
                 End With
                 mModuliOutput.Add(LclModuloOUT, "O" & VB6.Format(LclModuloOUT.Numero, "00"), Nothing, Nothing)
                 LclModuloOUT = Nothing
+                End If
             Next
 
             If lclOnBoard IsNot Nothing Then
@@ -600,11 +608,13 @@ Partial Friend Class CCentrale
 
         ' The format flag is only set after a complete load. The early exits leave it unchanged.
         bIsEvoPlant = bEvo
+        Finally
         ' FreeFile returns 1 or higher, so a positive number means the file was opened.
         If FileNumber > 0 Then FileClose(FileNumber)
 
 
         Cursor.Current = Cursors.Default
+        End Try
     End Sub
 
 End Class
