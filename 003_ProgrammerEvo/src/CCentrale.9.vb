@@ -325,9 +325,11 @@ Friend Partial Class CCentrale
                     ' gives "A0103".
                     NodeChiave = "A" & VB6.Format(nodeIdx, "00") & VB6.Format(AreaComune.Numero, "00")
 
-                    tvwNode = FindNode(subNode.Nodes, NodeChiave, True)
+                    If Not subNode Is Nothing Then
+                        tvwNode = FindNode(subNode.Nodes, NodeChiave, True)
 
-                    If tvwNode Is Nothing Then subNode.Nodes.Add(NodeChiave, AreaComune.IDChar & VB6.Format(AreaComune.Numero, "00") & ": " & AreaComune.Nome, 26)
+                        If tvwNode Is Nothing Then subNode.Nodes.Add(NodeChiave, AreaComune.IDChar & VB6.Format(AreaComune.Numero, "00") & ": " & AreaComune.Nome, 26)
+                    End If
 
                     For i = 1 To NMAX_PARTIZIONI
 
