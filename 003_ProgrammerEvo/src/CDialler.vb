@@ -445,9 +445,8 @@ Friend Class CDialler
                     rk("VocePresente") = IIf((mDialler.Opzioni(1) And &H10) = &H10, "x", "")
                     ' A first character of &HFF leaves the field blank. Otherwise its code is a
                     ' 0-based entry shown 1-based, so code 0 prints "Rubrica N. 1".
-                    ' NumeroSicurezza must not be empty here, because Asc of an empty string
-                    ' throws ArgumentException.
-                    If Asc(Left(mDialler.NumeroSicurezza, 1)) = &HFF Then
+                    ' An empty NumeroSicurezza also leaves the field blank.
+                    If mDialler.NumeroSicurezza = "" OrElse Asc(Left(mDialler.NumeroSicurezza, 1)) = &HFF Then
                         rk("CodiceSicurezza") = ""
                     Else
                         rk("CodiceSicurezza") = "Rubrica N. " & Asc(mDialler.NumeroSicurezza) + 1
