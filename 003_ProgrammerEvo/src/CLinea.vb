@@ -1356,9 +1356,9 @@ Friend Class CLinea
         'NOTA: SE esistono due partizioni (la A e la B per DART,la D e la M per SmartLine).
         'la Lettera identificativa deve essere messa nella "sezione"
         Call GetPrivateProfileString(strSezione, GetLocaleString(IDLingua, "str" & 1156), "", Retname.Value, Len(Retname.Value) + 1, NomeProFile)
-        ' Partizione is read as text of up to 15 characters and converted with CInt, not with
+        ' Partizione is read as text of up to 15 characters and converted with Val, not with
         ' GetPrivateProfileInt.
-        mLinea.Partizione = CInt(Trim$(Retname.Value))
+        mLinea.Partizione = CLng(Val(Trim$(Retname.Value)))
 
         'Area
         mLinea.Area = GetPrivateProfileInt(strSezione, GetLocaleString(IDLingua, "str" & 1051), 1, NomeProFile)
@@ -1579,6 +1579,7 @@ Friend Class CLinea
                     'con la Lettera, MA PURTROPPO ca va Sa va bloccato per renderlo stabile
                     pos = mLinea.Numero
                     pos = pos * 1000 + cnt
+                    bNew = False
                     If .Rows.Count = 0 Then
                         oRowLineePartizioni = .NewRow
                         bNew = True
