@@ -421,10 +421,13 @@ Friend Class CModuloEsterno
         mModPro.Escluso = m.Escluso
 
         bEditEnabled = m.bEditEnabled
-        mCRCModificato = m.mCRCModificato
-        ' Arrays are references, so this module and m share one Serial array. The Serial setter of
-        ' either writes into it in place.
-        mModPro.Serial = m.Serial
+        mCRCModificato = New BitVar(27 * 4 - 2)
+        For i As Integer = 0 To 27 * 4 - 3
+            If m.mCRCModificato.IsBitSet(i) Then mCRCModificato.SetBit(i)
+        Next
+        ' The Serial array is copied, so the Serial setter of either module writes only into its
+        ' own array.
+        mModPro.Serial = CType(m.Serial.Clone(), Byte())
         bHasBeenRead = m.bHasBeenRead
 
     End Sub
