@@ -425,7 +425,7 @@ Friend Class CModuloLAN
         rsR.Item("IP1") = CStr(mModProLAN.IPaddress(0)) & "." & CStr(mModProLAN.IPaddress(1)) & "." & CStr(mModProLAN.IPaddress(2)) & "." & CStr(mModProLAN.IPaddress(3))
         rsR.Item("IP2") = CStr(mModProLAN.netMask(0)) & "." & CStr(mModProLAN.netMask(1)) & "." & CStr(mModProLAN.netMask(2)) & "." & CStr(mModProLAN.netMask(3))
         rsR.Item("IP3") = CStr(mModProLAN.gateWay(0)) & "." & CStr(mModProLAN.gateWay(1)) & "." & CStr(mModProLAN.gateWay(2)) & "." & CStr(mModProLAN.gateWay(3))
-        rsR.Item("IP3") = CStr(mModProLAN.dns(0)) & "." & CStr(mModProLAN.dns(1)) & "." & CStr(mModProLAN.dns(2)) & "." & CStr(mModProLAN.dns(3))
+        rsR.Item("IP4") = CStr(mModProLAN.dns(0)) & "." & CStr(mModProLAN.dns(1)) & "." & CStr(mModProLAN.dns(2)) & "." & CStr(mModProLAN.dns(3))
         rsR.Item("DHCP") = mModProLAN.DHCPenabled
         rsR.Item("Port1") = mModProLAN.appPort
 
