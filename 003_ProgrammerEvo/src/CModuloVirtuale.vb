@@ -335,9 +335,9 @@ Friend Class CModuloVirtuale
     Public Function addToModule() As Byte
         Dim i As Integer
         Dim found As Boolean = False
-        ' Both IIf branches give 8, so bits 0-7 are scanned whatever InOut is. Finds the lowest
+        ' Only bits below the terminal count are scanned. Finds the lowest
         ' free terminal: occupied &B00000101 gives 1.
-        For i = 0 To IIf(Me.mModulo.InOut, 8, 8) - 1
+        For i = 0 To bInputNum - 1
             If (Me.mModulo.MorsettiOccupati And (1 << i)) = 0 Then
                 addToModule = i
                 found = True
