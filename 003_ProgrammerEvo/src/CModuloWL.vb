@@ -1260,6 +1260,7 @@ Friend Class CModuloWL
                     dev.Parent = Me
                     wldevs.Remove(mdev.LKey)
                     wldevs.Add(dev, dev.LKey)
+                    Exit For
                 End If
             Next mdev
         End If
@@ -1496,7 +1497,7 @@ Friend Class CModuloWL
         For i As Integer = 0 To 7
             FileGet(FileNr, filebyte, &H2AS + i)
             For indice = 0 To 7
-                If filebyte And (1 << indice) Then SM_Scarico.AddScaricoStep(&H92S, 0, i * 8 + indice, 0, Me.Numero)
+                If filebyte And (1 << indice) Then SM_Scarico.AddScaricoStep(&H92S, 3, i * 8 + indice, 0, Me.Numero)
             Next
         Next
         FileClose(FileNr)
@@ -1927,6 +1928,7 @@ Friend Class CModuloWL
         numericbuffer = 0 'delete previous used buffer
         If NumeroTastiere <> 0 Then
             For i = 0 To NumeroTastiere - 1
+                current = GetDevice(3, i)
                 If current IsNot Nothing Then
                     If current.Definito Then numericbuffer = CByte(numericbuffer Or 1 << ((current.Numero - 1) Mod 8))
                     If ((current.Numero Mod 8) = 0) Or current.Numero = NumeroTastiere Then
@@ -1978,7 +1980,6 @@ Friend Class CModuloWL
                 Devices = mTelecomandi
             Case 3
                 Devices = mTastiere
-                Devices.Clear()
         End Select
         For Each current In Devices
             If current.Numero = (index + 1) Then
