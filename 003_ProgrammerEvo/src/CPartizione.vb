@@ -463,7 +463,7 @@ Friend Class CPartizione
             Else
                 Dim i As Integer = Radice.Index
                 If Relazione = Relationship.Previous Then
-                    i -= 1
+                    i = Radice.Index
                 ElseIf Relazione = Relationship.Following Then
                     i += 1
                 ElseIf Relazione = Relationship.Last Then
@@ -484,7 +484,7 @@ Friend Class CPartizione
     Public Sub EliminaNodo(ByRef tvwCorr As TreeView, ByRef Radice As TreeNode)
 
         ' The selection is cleared first if it is the node about to be removed.
-        If tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
+        If tvwCorr.SelectedNode IsNot Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
             tvwCorr.SelectedNode = Nothing
         End If
 
