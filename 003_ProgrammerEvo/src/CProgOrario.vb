@@ -117,7 +117,7 @@ Friend Class CProgOrario
                         Case "Opzioni"
                             Me.Opzioni = Convert.ToByte(xdns.InnerText)
                         Case "SincronizzaOra"
-                            Me.SincronizzaOra = Convert.ToByte(xdns.InnerText) <> 0
+                            Me.SincronizzaOra = CBool(xdns.InnerText)
                     End Select
                 Next
                 res = True
