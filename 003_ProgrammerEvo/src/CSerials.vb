@@ -234,6 +234,7 @@ Friend Class CSerials
         End Get
         Set(ByVal Value As Byte)
             If mSerials.Byte2 <> Value Then
+                AzzeraCRC()
             End If
             mSerials.Byte2 = Value
         End Set
