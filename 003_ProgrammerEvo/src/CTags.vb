@@ -128,7 +128,7 @@ Friend Class CTags
         mTag.Codice = ""
 
         For dummySize = 1 To 4
-            mTag.Codice = mTag.Codice & &HFF
+            mTag.Codice = mTag.Codice & Chr(&HFF)
         Next
     End Sub
 
@@ -192,7 +192,7 @@ Friend Class CTags
         End Get
         Set(ByVal Value As String)
             If StrComp(mTag.Codice, Value) <> 0 Then
-
+                AzzeraCRC()
             End If
             mTag.Codice = Value
         End Set
