@@ -199,7 +199,7 @@ Partial Friend Class CTastiera
                             For a = 0 To NMAX_PARTIZIONI
                                 If (mKeyPad.UscitaTasto(1) And 2 ^ a) = 2 ^ a Then
                                     If StrComp(mRecord.Item("UscitaTasto2"), "") <> 0 Then
-                                        mRecord("UscitaTasto2") = GetLocaleString(IDLingua, "str" & (8060))
+                                        mRecord("UscitaTasto2") = GetLocaleString(IDLingua, "str" & (8059))
                                     Else
                                         If Not mParent Is Nothing Then
                                             mRecord.Item("UscitaTasto2") = mParent.Partizioni("P" & VB6.Format(a + 1, "00")).Nome
