@@ -259,7 +259,7 @@ Partial Friend Class CTastiera
 
             ' Each element becomes a child named after the group plus its index, for example
             ' AzioneTasto0 through AzioneTasto11. LoadFromXml reads these back by position.
-            If Me.AzioneTasto IsNot Nothing And Me.AzioneTasto.Length > 0 Then
+            If Me.AzioneTasto IsNot Nothing AndAlso Me.AzioneTasto.Length > 0 Then
                 figlio = NodoRoot.OwnerDocument.CreateNode(XmlNodeType.Element, "AzioneTasto", "")
                 NodoRoot.AppendChild(figlio)
                 For t As Integer = 0 To Me.AzioneTasto.Length - 1
@@ -270,7 +270,7 @@ Partial Friend Class CTastiera
                 Next
             End If
 
-            If Me.UscitaTasto IsNot Nothing And Me.UscitaTasto.Length > 0 Then
+            If Me.UscitaTasto IsNot Nothing AndAlso Me.UscitaTasto.Length > 0 Then
                 figlio = NodoRoot.OwnerDocument.CreateNode(XmlNodeType.Element, "UscitaTasto", "")
                 NodoRoot.AppendChild(figlio)
                 For t As Integer = 0 To Me.UscitaTasto.Length - 1
@@ -281,7 +281,7 @@ Partial Friend Class CTastiera
                 Next
             End If
 
-            If Me.SecondaAzioneTasto IsNot Nothing And Me.SecondaAzioneTasto.Length > 0 Then
+            If Me.SecondaAzioneTasto IsNot Nothing AndAlso Me.SecondaAzioneTasto.Length > 0 Then
                 figlio = NodoRoot.OwnerDocument.CreateNode(XmlNodeType.Element, "SecondaAzioneTasto", "")
                 NodoRoot.AppendChild(figlio)
                 For t As Integer = 0 To Me.SecondaAzioneTasto.Length - 1
@@ -292,7 +292,7 @@ Partial Friend Class CTastiera
                 Next
             End If
 
-            If Me.UscitaTasto IsNot Nothing And Me.SecondaUscitaTasto.Length > 0 Then
+            If Me.SecondaUscitaTasto IsNot Nothing AndAlso Me.SecondaUscitaTasto.Length > 0 Then
                 figlio = NodoRoot.OwnerDocument.CreateNode(XmlNodeType.Element, "SecondaUscitaTasto", "")
                 NodoRoot.AppendChild(figlio)
                 For t As Integer = 0 To Me.SecondaUscitaTasto.Length - 1
@@ -303,7 +303,7 @@ Partial Friend Class CTastiera
                 Next
             End If
 
-            If Me.AbilitazioneSuperTasti IsNot Nothing And Me.AbilitazioneSuperTasti.Length > 0 Then
+            If Me.AbilitazioneSuperTasti IsNot Nothing AndAlso Me.AbilitazioneSuperTasti.Length > 0 Then
                 figlio = NodoRoot.OwnerDocument.CreateNode(XmlNodeType.Element, "AbilitazioneSuperTasti", "")
                 NodoRoot.AppendChild(figlio)
                 For t As Integer = 0 To Me.AbilitazioneSuperTasti.Length - 1
@@ -370,31 +370,31 @@ Partial Friend Class CTastiera
                             ' Children of a group are taken by position, not by their indexed
                             ' names. Children beyond the array length are skipped by the check
                             ' below.
-                            For f As Integer = 0 To CurrentLeaf.ChildNodes.Count
+                            For f As Integer = 0 To CurrentLeaf.ChildNodes.Count - 1
                                 ' The arrays must already be sized by Initialize. If one is
                                 ' Nothing, this throws and the whole load returns False.
                                 If f > Me.AzioneTasto.Length - 1 Then Exit For
                                 AzioneTasto(f) = Convert.ToByte(CurrentLeaf.ChildNodes(f).InnerText)
                             Next
                         Case "UscitaTasto"
-                            For f As Integer = 0 To CurrentLeaf.ChildNodes.Count
+                            For f As Integer = 0 To CurrentLeaf.ChildNodes.Count - 1
                                 If f > Me.UscitaTasto.Length - 1 Then Exit For
                                 UscitaTasto(f) = CShort(Convert.ToInt32(CurrentLeaf.ChildNodes(f).InnerText))
                             Next
 
                         Case "SecondaAzioneTasto"
-                            For f As Integer = 0 To CurrentLeaf.ChildNodes.Count
+                            For f As Integer = 0 To CurrentLeaf.ChildNodes.Count - 1
                                 If f > Me.SecondaAzioneTasto.Length - 1 Then Exit For
                                 SecondaAzioneTasto(f) = Convert.ToByte(CurrentLeaf.ChildNodes(f).InnerText)
                             Next
                         Case "SecondaUscitaTasto"
-                            For f As Integer = 0 To CurrentLeaf.ChildNodes.Count
+                            For f As Integer = 0 To CurrentLeaf.ChildNodes.Count - 1
                                 If f > Me.SecondaUscitaTasto.Length - 1 Then Exit For
                                 SecondaUscitaTasto(f) = CShort(Convert.ToInt32(CurrentLeaf.ChildNodes(f).InnerText))
                             Next
 
                         Case "AbilitazioneSuperTasti"
-                            For f As Integer = 0 To CurrentLeaf.ChildNodes.Count
+                            For f As Integer = 0 To CurrentLeaf.ChildNodes.Count - 1
                                 If f > Me.AbilitazioneSuperTasti.Length - 1 Then Exit For
                                 AbilitazioneSuperTasti(f) = Convert.ToInt32(CurrentLeaf.ChildNodes(f).InnerText)
                             Next
