@@ -729,7 +729,7 @@ Friend Class CWLDevice
             Case TipoDispositivoEn.Sirena
                 cTipoS = "SIR"
             Case TipoDispositivoEn.Tastiera
-                cTipoS = cTipoS = "KBD"
+                cTipoS = "KBD"
             Case TipoDispositivoEn.Tel1
                 cTipoS = "RC1"
             Case TipoDispositivoEn.Tel4
@@ -1295,7 +1295,7 @@ Exit1:
     End Function
 
     Public Sub EliminaNodo(ByRef tvwCorr As System.Windows.Forms.TreeView, ByRef Radice As System.Windows.Forms.TreeNode)
-        If tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
+        If tvwCorr.SelectedNode IsNot Nothing AndAlso tvwCorr.SelectedNode.Name.Equals(Radice.Name) Then
             tvwCorr.SelectedNode = Nothing
         End If
         ' The node is removed only for a defined device, matching AggiungiNodo, which adds nodes
