@@ -64,9 +64,10 @@ Friend Class DBConnection
             Try
                 If Not openState.Equals(ConnectionState.Open) Then Connection.Open()
                 adapter.Fill(Table)
-                If Not openState.Equals(ConnectionState.Open) Then Connection.Close()
             Catch ex As System.Exception
                 MessageBox.Show(ex.Message, "GetDataView", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Finally
+                If Not openState.Equals(ConnectionState.Open) Then Connection.Close()
             End Try
         End If
         Return Table
@@ -199,9 +200,10 @@ Public Class DbRecordset
             Try
                 If Not openState.Equals(ConnectionState.Open) Then DBConnection.Connection.Open()
                 m_Adapter.Fill(m_Table)
-                If Not openState.Equals(ConnectionState.Open) Then DBConnection.Connection.Close()
             Catch ex As System.Exception
                 MessageBox.Show(ex.Message, "DbRecordset.FillTable <" & m_SqlSelect & ">", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Finally
+                If Not openState.Equals(ConnectionState.Open) Then DBConnection.Connection.Close()
             End Try
         End If
     End Sub
