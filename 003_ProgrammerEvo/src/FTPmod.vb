@@ -122,6 +122,7 @@ Public Class FTPmod
             setCurrentState(States.WRITING_ARRAY_OK)
             Return True
         Catch ex As Exception
+            clsRequest.Abort()
             setCurrentState(States.WRITING_ARRAY_ERROR)
             Return False
         End Try
