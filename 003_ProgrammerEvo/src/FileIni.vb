@@ -41,7 +41,7 @@ Public Class FileIni
     End Sub
     Public Sub Load()
         Me.Clear()
-        Using Tr As StreamReader = New StreamReader(m_nomeFileCompleto, System.Text.Encoding.Default, True)
+        Using Tr As StreamReader = New StreamReader(m_nomeFileCompleto, System.Text.Encoding.UTF8, True)
             Dim line, chiave As String
             Dim keyValue() As String
             line = ""
@@ -60,7 +60,7 @@ Public Class FileIni
                 End If
                 ' A line with no "=", or a key line before any section header, raises an exception
                 ' here or on the Add below. A repeated key in one section also throws.
-                keyValue = line.Split("="c)
+                keyValue = line.Split(New Char() {"="c}, 2)
                 chiave = keyValue(0)
                 value = keyValue(1)
                 aGruppo.Add(chiave, value)
