@@ -398,7 +398,7 @@ Module SM_Scarico
                     Return ResCode.GoNext
                 End If
             End If
-            Dim n As Integer = (IIf(GetNMAXValue(.max) > 0, GetNMAXValue(.max), 1) * IIf(.Group > 0, .Group, 1))
+            Dim n As Integer = (IIf(GetNMAXValue(.max) > 0, GetNMAXValue(.max), 1) * IIf(GetNMAXValue(.Group) > 0, GetNMAXValue(.Group), 1))
             Dim j As Integer
             If .Group = 0 Then
                 j = IIf(GetNMAXValue(.max) > 0, SCSM.CurrentStep.Index, 1)
