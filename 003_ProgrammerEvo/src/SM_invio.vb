@@ -876,7 +876,7 @@ Friend Module SM_invio
                                     ' to send the whole packet.
                                     For n = 1 To 20
                                         Dim xconf As CAzione
-                                        xconf = CType(CentraleCorrente.Azioni.Item("Z" & Format(1, "0") & Format(Index + n, "00")), CAzione)
+                                        xconf = CType(CentraleCorrente.Azioni.Item("Z" & Format(1, "0") & Format(Index * 20 + n, "00")), CAzione)
                                         If xconf IsNot Nothing AndAlso xconf.ToBeSend = True Then
                                             SendIt = True
                                             ICSM.ProgressStr = ""
@@ -1221,7 +1221,7 @@ Friend Module SM_invio
                     ' the keypad first.
                     If ICSM.Par2 = .Par2 Then
                         Dim xtastiera As CTastiera
-                        xtastiera = CType(CentraleCorrente.Tastiere.Item("T" & Format(Math.Floor(index / Costanti.NMAX_SUPERTASTI), "00")), CTastiera)
+                        xtastiera = CType(CentraleCorrente.Tastiere.Item("T" & Format(index, "00")), CTastiera)
                         If Not (IsNothing(xtastiera)) Then xtastiera.ToBeSend = False
                         xtastiera = Nothing
                     End If
@@ -1240,7 +1240,7 @@ Friend Module SM_invio
                     ' Name flags are cleared only after the last packet of the family.
                     If index = .max Then
                         Select Case .Par1
-                            Case 0, 2, 6, 7, 8, 9, 10, 16, 17, 18
+                            Case 0, 1, 2, 6, 7, 8, 9, 10, 16, 17, 18
                                 CentraleCorrente.ToBeSent_Nomi(.Par1) = False
                             Case 4, 5
                                 Dim md As CModuloEsterno = CentraleCorrente.GetMPE(ICSM.CurrentModule)
@@ -1318,7 +1318,7 @@ Friend Module SM_invio
                 Case 139
                     For n = 1 To 20
                         Dim xconf As CAzione
-                        xconf = CType(CentraleCorrente.Azioni.Item("Z" & Format(1, "0") & Format(index + n, "00")), CAzione)
+                        xconf = CType(CentraleCorrente.Azioni.Item("Z" & Format(1, "0") & Format(index * 20 + n, "00")), CAzione)
                         If xconf IsNot Nothing Then xconf.ToBeSend = False
                     Next
 
@@ -1745,13 +1745,16 @@ Friend Module SM_invio
         frmMain.ScaricaCRC_B(filename, p1, p2, 0)
     End Sub
     ''' <summary>
-    ''' Runs for each 4096 row, and each call replaces CentraleXVerifica with a fresh panel of the
-    ''' same model. p2 receives ICSM.Par1 (10 or 1) and selects which module family is read.
+    ''' Runs for each 4096 row. The Par1 10 row replaces CentraleXVerifica with a fresh panel of the
+    ''' same model, and the later row keeps it. p2 receives ICSM.Par1 (10 or 1) and selects which
+    ''' module family is read.
     ''' </summary>
     Private Sub PreparaLetturaModuliStruct(ByRef filename As String, p1 As Integer, p2 As Integer)
-        CentraleXVerifica = New CCentrale
-        CentraleXVerifica.ModelloCentrale = CentraleCorrente.ModelloCentrale
-        CentraleXVerifica.CreaStruttura()
+        If p2 = 10 OrElse CentraleXVerifica Is Nothing Then
+            CentraleXVerifica = New CCentrale
+            CentraleXVerifica.ModelloCentrale = CentraleCorrente.ModelloCentrale
+            CentraleXVerifica.CreaStruttura()
+        End If
         ' genera il File per il modulo p2
         fmainform.ScaricaInfoModuli(ICSM.Filename, 0, p2, 0)
 
