@@ -10,6 +10,7 @@
 	<System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
 		If Disposing Then
 			If Not components Is Nothing Then
+				components.Dispose()
 				components = Nothing
 				If Not (Me.ShapeContainer1 Is Nothing) Then
 					Dim shapes(Me.ShapeContainer1.Shapes.Count - 1) As Microsoft.VisualBasic.PowerPacks.Shape
