@@ -106,7 +106,7 @@ Partial Friend Class frmDocument
               Partizione.Assegnata = False
               'Elimina le linee assegnatele
               For Each LclLinea In CentraleCorrente.Linee
-                If (LclLinea.Partizione And Partizione.Numero) <> 0 Then LclLinea.Partizione = 0 : LclLinea.Assegnata = False
+                If (LclLinea.Partizione And Math.Pow(2, Partizione.Numero - 1)) <> 0 Then LclLinea.Partizione = 0 : LclLinea.Assegnata = False
               Next
             End If
           Next
