@@ -550,8 +550,10 @@ Partial Class frmDocument
                 If Len(NodoCorrente.Name) = 6 Then
                     If Mid(NodoCorrente.Name, 5, 1) = "w" Then
                         Dim LclMPE As CModuloEsterno = modCE64.CentraleCorrente.GetMPE(Microsoft.VisualBasic.Val(Microsoft.VisualBasic.Mid(NodoCorrente.Name, 6, 1)))
-                        If LclMPE.Presente And LclMPE.Tipo = TipoMOD.Z16 Then
-                            DirectCast(LclMPE, CModuloWL).PreparaPozzoTastiere(lsvwDocument)
+                        If Not IsNothing(LclMPE) Then
+                            If LclMPE.Presente And LclMPE.Tipo = TipoMOD.Z16 Then
+                                DirectCast(LclMPE, CModuloWL).PreparaPozzoTastiere(lsvwDocument)
+                            End If
                         End If
                     End If
                 End If
