@@ -189,7 +189,11 @@ Partial Friend Class frmDocument
                                         Linea.Partizione = Linea.Partizione Or 2 ^ (CShort(VB.Right(TargetKey, 2)) - 1)
                                     End If
                                     Linea.AggiungiNodo(SourceTree, FindNode(SourceTree.Nodes, TargetKey, True))
+                                Else
+                                    Exit Function
                                 End If
+                            Else
+                                Exit Function
                             End If
 
                     End Select
