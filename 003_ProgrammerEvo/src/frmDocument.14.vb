@@ -186,7 +186,7 @@ Partial Friend Class frmDocument
             Else
                 Dim wrkModulo As CModuloInOut
                 wrkModulo = LclUscita.Parent.ModuliOutput.Item("O" & LclUscita.ModuloUscite.ToString("00"))
-                If wrkModulo.Wireless Then
+                If Not wrkModulo Is Nothing AndAlso wrkModulo.Wireless Then
                     lblUscita(3).Text = GetLocaleString(IDLingua, "str" & CStr(1135))
                 Else
                     Select Case LclUscita.Tipo
