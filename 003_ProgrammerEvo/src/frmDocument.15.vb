@@ -39,7 +39,7 @@ Partial Friend Class frmDocument
 				Thread.CurrentThread.CurrentCulture = CultureInfo.CreateSpecificCulture("it")
 				Thread.CurrentThread.CurrentUICulture = Thread.CurrentThread.CurrentCulture
 			Case 30000
-				Thread.CurrentThread.CurrentCulture = CultureInfo.CreateSpecificCulture("gr")
+				Thread.CurrentThread.CurrentCulture = CultureInfo.CreateSpecificCulture("el")
 				Thread.CurrentThread.CurrentUICulture = Thread.CurrentThread.CurrentCulture
             Case 21000
                 Thread.CurrentThread.CurrentCulture = CultureInfo.CreateSpecificCulture("pt")
@@ -157,7 +157,7 @@ Partial Friend Class frmDocument
 
                                 R = cmbPartArea.Items.Count
                                 I = 0
-                                Do While I <= R
+                                Do While I < R
                                     If VB6.GetItemData(cmbPartArea, I) = LclPartizione.Area Then
                                         cmbPartArea.SelectedIndex = I
                                         Exit Do
@@ -414,8 +414,8 @@ Partial Friend Class frmDocument
 							chkAreeInseritore(I).CheckState = System.Windows.Forms.CheckState.Unchecked
 						End If
 					Next
+					chkEscluso(7).CheckState = VB.IIf(LclInseritore.Escluso, System.Windows.Forms.CheckState.Checked, System.Windows.Forms.CheckState.Unchecked)
 				End If
-				chkEscluso(7).CheckState = VB.IIf(LclInseritore.Escluso, System.Windows.Forms.CheckState.Checked, System.Windows.Forms.CheckState.Unchecked)
 				
 			Case "H"
 				LclModuloAudio = CentraleCorrente.ModuliAudio(NodoCorrente.Name)
@@ -424,8 +424,8 @@ Partial Friend Class frmDocument
 					txtModAscolto(1).Text = LclModuloAudio.Nome
 					txtModAscolto(2).Text = LclModuloAudio.Descrizione
 					optAreeModAudio(LclModuloAudio.Area).Checked = True
+					DipSwitch(CIndice).Indirizzo = LclModuloAudio.Numero
 				End If
-                DipSwitch(CIndice).Indirizzo = LclModuloAudio.Numero
                 
 			Case "X"
 				RiempiCampiUtenti()
