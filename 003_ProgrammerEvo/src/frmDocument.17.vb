@@ -214,8 +214,10 @@ Partial Friend Class frmDocument
         fraPorts.Width = VB6.TwipsToPixelsY(5000)
 
         'inserimento nota informativa in fondo al frame porte di ascolto
-        portNote = New Label
-        Me.fraPorts.Controls.Add(Me.portNote)
+        If portNote Is Nothing Then
+            portNote = New Label
+            Me.fraPorts.Controls.Add(Me.portNote)
+        End If
         portNote.AutoSize = True
         portNote.Text = GetLocaleString(modMain.IDLingua, "str9039")
         ' The width cap makes the note wrap inside the frame. AutoSize then computes its height,
@@ -230,8 +232,10 @@ Partial Friend Class frmDocument
         grpLan.Height = fraPorts.Top + fraPorts.Height + VB6.TwipsToPixelsY(100)
 
         'inserimento nota informativa alla fine del riepilogo parametri lan
-        lanNote = New Label
-        Me.grpLan.Controls.Add(Me.lanNote)
+        If lanNote Is Nothing Then
+            lanNote = New Label
+            Me.grpLan.Controls.Add(Me.lanNote)
+        End If
         lanNote.AutoSize = True
         lanNote.Text = GetLocaleString(modMain.IDLingua, "str9040")
         lanNote.Top = fraNetSett.Top + fraNetSett.Height + 2
