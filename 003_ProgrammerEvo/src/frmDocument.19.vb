@@ -46,7 +46,7 @@ Partial Friend Class frmDocument
                     CntPart = CntPart + 1
                 End If
                 cmbLineaArea.Items.Add("A" & LclArea.Numero.ToString("00") & ": " & LclArea.Nome)
-                Call VB6.SetItemData(cmbLineaArea, CInt(CntArea), CInt(LclArea.Numero))
+                Call VB6.SetItemData(cmbLineaArea, CInt(CntArea) + 1, CInt(LclArea.Numero))
                 CntArea = CntArea + 1
             End If
         Next LclArea
