@@ -110,7 +110,7 @@ Partial Friend Class frmDocument
                 LclDialler.SogliaSIM = 250
                 txtCreditoSIM.Text = LclDialler.SogliaSIM
             ElseIf CShort(txtCreditoSIM.Text) < 0 Then
-                LclDialler.SogliaSIM = 1
+                LclDialler.SogliaSIM = 0
                 txtCreditoSIM.Text = LclDialler.SogliaSIM
             End If
         Else
