@@ -94,7 +94,7 @@ Partial Friend Class frmDocument
                 End If
                 Select Case Index
                     Case 1
-                        txtRitAtt(Index).Text = VB6.Format(LclUscita.RitardoAttivazione Mod 3600 \ 60, "00")
+                        txtRitAtt(Index).Text = VB6.Format((LclUscita.RitardoAttivazione Mod 3600) \ 60, "00")
                     Case 2
                         txtRitAtt(Index).Text = VB6.Format(LclUscita.RitardoAttivazione Mod 60, "00")
                 End Select
@@ -131,7 +131,7 @@ Partial Friend Class frmDocument
                                 If LclUscita.Durata < 3 Then
                                     LclUscita.Durata = 3
                                     txtRitAtt(5).Text = VB6.Format(LclUscita.Durata \ 3600, "00")
-                                    txtRitAtt(4).Text = VB6.Format(LclUscita.Durata Mod 3600 \ 60, "00")
+                                    txtRitAtt(4).Text = VB6.Format((LclUscita.Durata Mod 3600) \ 60, "00")
                                     txtRitAtt(3).Text = VB6.Format(LclUscita.Durata Mod 60, "00")
                                 End If
                                 txtRitAtt(Index).SelectionStart = 2
@@ -170,7 +170,7 @@ Partial Friend Class frmDocument
                                 If LclUscita.Durata < 3 Then
                                     LclUscita.Durata = 3
                                     txtRitAtt(5).Text = VB6.Format(LclUscita.Durata \ 3600, "00")
-                                    txtRitAtt(4).Text = VB6.Format(LclUscita.Durata Mod 3600 \ 60, "00")
+                                    txtRitAtt(4).Text = VB6.Format((LclUscita.Durata Mod 3600) \ 60, "00")
                                     txtRitAtt(3).Text = VB6.Format(LclUscita.Durata Mod 60, "00")
                                 End If
                                 txtRitAtt(Index).SelectionStart = 2
@@ -183,7 +183,7 @@ Partial Friend Class frmDocument
                     Case 3
                         txtRitAtt(Index).Text = VB6.Format(LclUscita.Durata Mod 60, "00")
                     Case 4
-                        txtRitAtt(Index).Text = VB6.Format(LclUscita.Durata Mod 3600 \ 60, "00")
+                        txtRitAtt(Index).Text = VB6.Format((LclUscita.Durata Mod 3600) \ 60, "00")
                 End Select
                 txtRitAtt(Index).Focus()
         End Select
