@@ -89,11 +89,11 @@ Partial Friend Class frmDocument
                             If IsNumeric(txtUscita(Index).Text) Then
                                 ' Same rule as 54, applied to the LED output with the limits of
                                 ' UpDownUscita(2).
-                                If CShort(txtUscita(Index).Text) >= UpDownUscita(2).Minimum And CShort(txtUscita(Index).Text) <= UpDownUscita(2).Maximum Then
+                                If CDbl(txtUscita(Index).Text) >= UpDownUscita(2).Minimum And CDbl(txtUscita(Index).Text) <= UpDownUscita(2).Maximum Then
                                     LclUsc.RitardoAttivazione = CShort(txtUscita(Index).Text)
                                     txtUscita(Index).Text = LclUsc.RitardoAttivazione
                                     Exit Sub
-                                ElseIf CShort(txtUscita(Index).Text) > UpDownUscita(2).Maximum Then
+                                ElseIf CDbl(txtUscita(Index).Text) > UpDownUscita(2).Maximum Then
                                     LclUsc.RitardoAttivazione = UpDownUscita(2).Maximum
                                     txtUscita(Index).Text = LclUsc.RitardoAttivazione
                                     Exit Sub
@@ -110,11 +110,11 @@ Partial Friend Class frmDocument
                             If IsNumeric(txtUscita(Index).Text) Then
                                 ' Same rule as 54, applied to the LED output with the limits of
                                 ' UpDownUscita(3).
-                                If CShort(txtUscita(Index).Text) >= UpDownUscita(3).Minimum And CShort(txtUscita(Index).Text) <= UpDownUscita(3).Maximum Then
+                                If CDbl(txtUscita(Index).Text) >= UpDownUscita(3).Minimum And CDbl(txtUscita(Index).Text) <= UpDownUscita(3).Maximum Then
                                     LclUsc.Durata = CShort(txtUscita(Index).Text)
                                     txtUscita(Index).Text = LclUsc.Durata
                                     Exit Sub
-                                ElseIf CShort(txtUscita(Index).Text) > UpDownUscita(3).Maximum Then
+                                ElseIf CDbl(txtUscita(Index).Text) > UpDownUscita(3).Maximum Then
                                     LclUsc.Durata = UpDownUscita(3).Maximum
                                     txtUscita(Index).Text = LclUsc.Durata
                                     Exit Sub
