@@ -426,7 +426,7 @@ Partial Friend Class frmDocument
                                     i = i + 1
                                 End If
                             Next
-                            MnuItem.Enabled = True
+                            MnuItem.Enabled = (i > 1)
                         End If
 
                         i = CShort(Strings.Right(Node.Name, 2))
@@ -705,7 +705,7 @@ Partial Friend Class frmDocument
                             CopiaMnuItem.Enabled = True
                             IncollaMnuItem.Enabled = False
                             If CopiaDiWLDevice IsNot Nothing Then 'verifico se cinque canestrello
-                                If CopiaDiWLDevice.Famiglia = DeviceFamily.KEY Then
+                                If CopiaDiWLDevice.Famiglia <> DeviceFamily.KEY Then
                                     lstrTesto(4) = GetLocaleString(IDLingua, "str" & 9126) & " " & CopiaDiWLDevice.Numero.ToString("00")
                                     IncollaMnuItem.Enabled = True
                                 End If
