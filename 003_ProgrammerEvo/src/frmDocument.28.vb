@@ -40,13 +40,15 @@ Partial Friend Class frmDocument
                         ' always shown as XM01.
                         cmbUtenteChiave.Items.Add("XM" & VB6.Format(LclUtente.Numero - Costanti.NMAX_UTENTI_PROTOCOLLO, "00") & " : " & LclUtente.Nome)
                     End If
-                    Try
-                        ' The index advances for every active user of the area, even when no item
-                        ' was added above; any error from SetItemData is ignored.
-                        VB6.SetItemData(cmbUtenteChiave, i, LclUtente.Numero)
-                    Catch ex As Exception
-                    End Try
-                    i = i + 1
+                    If i < cmbUtenteChiave.Items.Count Then
+                        Try
+                            ' The index advances only when an item was added above; any error
+                            ' from SetItemData is ignored.
+                            VB6.SetItemData(cmbUtenteChiave, i, LclUtente.Numero)
+                        Catch ex As Exception
+                        End Try
+                        i = i + 1
+                    End If
                 End If
             End If
         Next LclUtente
@@ -115,6 +117,7 @@ Partial Friend Class frmDocument
         cmbInAndCon.Items.Add("")
 
         For i = 1 To Costanti.NMAX_LINEE Step 1
+            LclLinea2 = Nothing
             If Not CentraleCorrente Is Nothing Then
                 If i <= CentraleCorrente.Linee.Count Then LclLinea2 = _
                     CentraleCorrente.Linee("L" & VB6.Format(i, "00"))
