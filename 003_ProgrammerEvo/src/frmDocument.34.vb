@@ -173,7 +173,7 @@ Partial Friend Class frmDocument
             ' The group is sized to the top strip, plus the taller of the left stack
             ' (fraOptArea(1) and (4)) and the sum of the right-hand heights listed here, plus a
             ' 200-twip margin.
-            grpCen.Height = (fraOptArea(5).Height + Math.Max(fraOptArea(1).Height + fraOptArea(4).Height, VariabileDiSpostamento + lblProgOr(0).Height + dtpProgOr(0).Height + fraOptArea(2).Height + fraSF.Height) + VB6.TwipsToPixelsY(200))
+            grpCen.Height = (fraOptArea(5).Height + Math.Max(fraOptArea(1).Height + fraOptArea(4).Height, VariabileDiSpostamento + lblProgOr(0).Height + dtpProgOr(0).Height + fraProgOr.Height + fraOptArea(2).Height + fraSF.Height) + VB6.TwipsToPixelsY(200))
             grpCen.Width = (fraOptArea(5).Width + VB6.TwipsToPixelsY(100))
 
 
@@ -328,9 +328,7 @@ Partial Friend Class frmDocument
                 chkOptDialler(1).Visible = False
 
                 chkOptDialler(13).Visible = True
-                ' The checkbox's current state is copied into the model first and then written
-                ' back, so the stored SincronizzaOra is replaced by what the screen shows.
-                LclProgOr.SincronizzaOra = IIf(chkOptDialler(13).CheckState = System.Windows.Forms.CheckState.Checked, True, False)
+                ' The checkbox shows the stored SincronizzaOra.
                 chkOptDialler(13).CheckState = IIf(LclProgOr.SincronizzaOra, 1, 0)
             End If
 
