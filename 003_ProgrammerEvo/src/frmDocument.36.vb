@@ -179,7 +179,8 @@ Partial Friend Class frmDocument
                         lblOptDialler(1).Enabled = True
                         lblOptDialler(0).Visible = True
                     End If
-                    cmbOptDialler(1).Visible = True
+                    cmbOptDialler(0).Visible = True
+                    lblOptDialler(1).Visible = True
                     ' Bit 7 of Config(3) turns the country prefix on, and the low seven bits
                     ' are the list index. For example, &H9F gives index 31, which is "ITA".
                     J = CByte(LclDialler.Config(3) And Not 128)
