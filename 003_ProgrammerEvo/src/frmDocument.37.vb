@@ -111,7 +111,7 @@ Partial Friend Class frmDocument
         Dim mWLDevice As CWLDevice = GetWLDeviceFromNodoCorrente(NodoCorrente.Name)
         If IsNothing(mWLDevice) Then Exit Sub
         Dim mOldFiltro As Byte = mWLDevice.Filtro
-        Dim NewImpulsi As Byte = Val(IFR_Sen_Filtro_impulsi.Text)
+        Dim NewImpulsi As Byte = Math.Max(0, Math.Min(255, Val(IFR_Sen_Filtro_impulsi.Text)))
         ' With filter 2, an empty box or 0 stores 2 and anything above 12 stores 12, e.g. "15"
         ' stores 12. Filter 1 always stores 1 and filter 0 always stores 0. Any other filter value
         ' keeps the typed number.
@@ -127,7 +127,7 @@ Partial Friend Class frmDocument
 
         ' The box is rewritten only when it differs from the stored count. The TextChanged this
         ' raises then finds them equal, so the handler does not loop.
-        If CByte(Val(IFR_Sen_Filtro_impulsi.Text)) <> mWLDevice.Impulsi Then
+        If Val(IFR_Sen_Filtro_impulsi.Text) <> mWLDevice.Impulsi Then
             IFR_Sen_Filtro_impulsi.Text = mWLDevice.Impulsi.ToString
         End If
     End Sub
@@ -350,7 +350,7 @@ Partial Friend Class frmDocument
                 mWLModule = mmod
 
                 Dim mWLDevice As CWLDevice
-                mWLDevice = mWLModule.GetDevice(UCase(Microsoft.VisualBasic.Left(Me.Name, 3)))
+                mWLDevice = GetWLDeviceFromNodoCorrente(NodoCorrente.Name)
                 If Not IsNothing(mWLDevice) Then
 
                     mWLDevice.Tipo = IFR_Usc_tipo.SelectedValue.ToString()
