@@ -112,7 +112,7 @@ Partial Friend Class frmDocument
                                 LclProgOr.DataOraLegale = dtpProgOr(Index).Value
                             ElseIf dtpProgOr(Index).Value.Year > 2062 Then
                                 MsgBox(GetLocaleString(IDLingua, "str8098"))
-                                dtpProgOr(Index).Value = New Date(2062, dtpProgOr(Index).Value.Month, dtpProgOr(Index).Value.Day)
+                                dtpProgOr(Index).Value = New Date(2062, dtpProgOr(Index).Value.Month, Math.Min(dtpProgOr(Index).Value.Day, Date.DaysInMonth(2062, dtpProgOr(Index).Value.Month)))
                                 LclProgOr.DataOraLegale = dtpProgOr(Index).Value
                             Else
                                 LclProgOr.DataOraLegale = dtpProgOr(Index).Value
@@ -132,7 +132,7 @@ Partial Friend Class frmDocument
                                 LclProgOr.DataOraSolare = dtpProgOr(Index).Value
                             ElseIf dtpProgOr(Index).Value.Year > 2062 Then
                                 MsgBox(GetLocaleString(IDLingua, "str8098"))
-                                dtpProgOr(Index).Value = New Date(2062, dtpProgOr(Index).Value.Month, dtpProgOr(Index).Value.Day)
+                                dtpProgOr(Index).Value = New Date(2062, dtpProgOr(Index).Value.Month, Math.Min(dtpProgOr(Index).Value.Day, Date.DaysInMonth(2062, dtpProgOr(Index).Value.Month)))
                                 LclProgOr.DataOraSolare = dtpProgOr(Index).Value
                             Else
                                 LclProgOr.DataOraSolare = dtpProgOr(Index).Value
@@ -187,7 +187,7 @@ Partial Friend Class frmDocument
                         dtpValidita(Index).Value = New Date(2008, dtpValidita(Index).Value.Month, dtpValidita(Index).Value.Day)
                     ElseIf dtpValidita(Index).Value.Year > 2062 Then
                         MsgBox(GetLocaleString(IDLingua, "str8098"))
-                        dtpValidita(Index).Value = New Date(2062, dtpValidita(Index).Value.Month, dtpValidita(Index).Value.Day)
+                        dtpValidita(Index).Value = New Date(2062, dtpValidita(Index).Value.Month, Math.Min(dtpValidita(Index).Value.Day, Date.DaysInMonth(2062, dtpValidita(Index).Value.Month)))
                     End If
 
                     LclUtente.AnnoScadenza = dtpValidita(Index).Value.Year
@@ -204,7 +204,7 @@ Partial Friend Class frmDocument
                         dtpValidita(Index).Value = New Date(2008, dtpValidita(Index).Value.Month, dtpValidita(Index).Value.Day)
                     ElseIf dtpValidita(Index).Value.Year > 2062 Then
                         MsgBox(GetLocaleString(IDLingua, "str8098"))
-                        dtpValidita(Index).Value = New Date(2062, dtpValidita(Index).Value.Month, dtpValidita(Index).Value.Day)
+                        dtpValidita(Index).Value = New Date(2062, dtpValidita(Index).Value.Month, Math.Min(dtpValidita(Index).Value.Day, Date.DaysInMonth(2062, dtpValidita(Index).Value.Month)))
                     End If
 
                     LclUtente.AnnoScadenzaInizio = dtpValidita(Index).Value.Year
