@@ -529,7 +529,13 @@ Partial Friend Class frmDocument
 
             LclLinea.Area = cmbLineaArea.SelectedIndex
             LclLinea.Assegnata = True
-            ' Changing the area drops this line's AND link.
+            ' Changing the area drops the AND link on both lines.
+            If LclLinea.InAndCon <> 0 AndAlso CentraleCorrente IsNot Nothing Then
+                Try
+                    CentraleCorrente.Linee("L" & VB6.Format(LclLinea.InAndCon, "00")).InAndCon = 0
+                Catch ex As Exception
+                End Try
+            End If
             LclLinea.InAndCon = 0
             AggiornaNodoLinea(LclLinea)
             ' The node is updated while the line is still marked assigned. Only lines up to
