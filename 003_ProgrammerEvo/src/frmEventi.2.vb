@@ -209,12 +209,13 @@ Partial Friend Class frmEventi
         NumeroFile = FreeFile()
         NomeFile = DRV_EVNT_FILE(NEW_DRV_PATH, mEvArea + 1)
         FileOpen(NumeroFile, NomeFile, OpenMode.Binary)
+        Try
 
 
         Dim I As Short
         Dim K1 As Short
-        Dim NumBlocchi As Byte
-        Dim Deb As Byte
+        Dim NumBlocchi As Integer
+        Dim Deb As Integer
         Dim DataEvento As Date
         Dim g As Short
         Dim DataPars As Boolean
@@ -259,8 +260,8 @@ Partial Friend Class frmEventi
             ' 1-based.
             If mEvento.Area = 15 Or mEvento.Area = mEvArea Then
                 Dim Conta As String = ""
-                ' CDate reads this day/month/year text using the current culture.
-                DataEvento = CDate(Giorno1 & "/" & Mese1 & "/" & Anno1 & " " & Ora1 & ":" & Minuto1)
+                ' The date is built from its numeric parts, so the current culture does not affect it.
+                DataEvento = New Date(mEvento.Anno_Offset + 2004, mEvento.Mese, mEvento.Giorno, mEvento.Ora, mEvento.Minuto, 0)
 
                 add_events(fgrdEventi, Deb, VB6.Format(DataEvento, "dd/mm/yyyy hh:mm"),
                         IIf(mEvento.Area = 15, "S", mEvento.Area + 1),
@@ -271,7 +272,9 @@ Partial Friend Class frmEventi
         Next
 
         cmdEsportaEventi.Enabled = True
-        FileClose(NumeroFile)
+        Finally
+            FileClose(NumeroFile)
+        End Try
     End Sub
 
     ''' <summary>
