@@ -34,6 +34,7 @@ Partial Friend Class frmEventi
 		Dim ModuloInOut As CModuloInOut
 		Dim ModuloEsterno As CModuloEsterno
 		Dim MAX_PAC_EV As Short
+		Dim ErroreFile As Exception
 		' The loop index is zero-based, but page files are numbered from 1 (i + 1).
 		MAX_PAC_EV = Costanti.NMAX_PAC_EV - 1
 
@@ -41,9 +42,14 @@ Partial Friend Class frmEventi
             'Apre il file del pacchetto eventi
             NumeroFile = FreeFile()
             NomeFile = DRV_EVNT_FILE(NEW_DRV_PATH, i + 1)
-            FileOpen(NumeroFile, NomeFile, OpenMode.Binary, OpenAccess.Default)
+            ErroreFile = Nothing
+            Try
+                FileOpen(NumeroFile, NomeFile, OpenMode.Binary, OpenAccess.Default)
+            Catch ex As Exception
+                ErroreFile = ex
+            End Try
 
-            If Err.Number = 0 Then
+            If ErroreFile Is Nothing Then
                 'Legge l'intestazione del pacchetto
                 SafeFGet(NumeroFile, Versione, 1)
                 SafeFGet(NumeroFile, TipoPacchetto, 3)
@@ -77,9 +83,13 @@ Partial Friend Class frmEventi
 
                 ' File number 12 is fixed, and it is opened and closed once per page so that each
                 ' page appends to the same report.
-                FileOpen(12, NomeCSV, OpenMode.Append, OpenAccess.Default)
+                Try
+                    FileOpen(12, NomeCSV, OpenMode.Append, OpenAccess.Default)
+                Catch ex As Exception
+                    ErroreFile = ex
+                End Try
 
-                If Err.Number = 0 Then
+                If ErroreFile Is Nothing Then
                     'Scrive titoli
                     If i = 0 Then
                         ' The heading is written once, at the top of the report. The TAB columns
@@ -161,7 +171,7 @@ Partial Friend Class frmEventi
                         ' can still be converted by CDate.
                         If VB6.Format(MeseEvento, "00") = "00" Then MeseEvento = "01"
                         'Ritorna date in formato Europeo
-                        DataEvento = CDate(GiornoEvento & "/" & MeseEvento & "/" & AnnoEvento & " " & OraEvento & ":" & MinutoEvento)
+                        DataEvento = Date.ParseExact(GiornoEvento & "/" & MeseEvento & "/" & AnnoEvento & " " & OraEvento & ":" & MinutoEvento, "dd/MM/yyyy HH:mm", System.Globalization.CultureInfo.InvariantCulture)
 
                         'Scrive su file numero-data-evento-codice-subcodice-tipo
                         PrintLine(12, VB6.Format(CStr(IndiceOrario), "000") & " , ", TAB(7), VB6.Format(DataEvento, "DD/MM/YYYY HH:mm"), TAB(25), " , " & StringaEventoNP(), TAB(95), " , " & CStr(mEventoNP.Codice), TAB(105), " , " & CStr(mEventoNP.SubCodice), TAB(115), " , " & evtTipo2String(mEventoNP.Tipo, ":"))
@@ -291,7 +301,7 @@ Partial Friend Class frmEventi
             Else
                 ' If a page file cannot be opened, the export stops and leaves the report as
                 ' written so far.
-                MsgBox(GetLocaleString(IDLingua, "str1862") & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, GetLocaleString(IDLingua, "str1917"))
+                MsgBox(GetLocaleString(IDLingua, "str1862") & vbCrLf & ErroreFile.Message, MsgBoxStyle.Exclamation, GetLocaleString(IDLingua, "str1917"))
                 FileClose(NumeroFile)
                 Exit For
             End If
