@@ -33,6 +33,7 @@ Friend Class frmLogin
         ' index into the five user types added below, so it must stay within 0 to 4.
         TipoSessione = IIf(TipoSessione = 255, 0, TipoSessione)
         TipoInterfaccia = fmainform.TipoInterfacciaSessione
+        Dim IndiceInterfaccia As Short = TipoInterfaccia
 
         CloseWithValidCodes = False
         '
@@ -55,16 +56,18 @@ Friend Class frmLogin
                 cmbTipoInterfaccia.Items.Add("2 - " & GetLocaleString(IDLingua, "str" & 1882))
                 ' The list for case 3 starts at code 1, so the index is the code minus one. Code 2
                 ' selects index 1, and a stored 0 stays at index 0.
-                If TipoInterfaccia <> 0 Then
-                    TipoInterfaccia = TipoInterfaccia - 1
+                If IndiceInterfaccia <> 0 Then
+                    IndiceInterfaccia = IndiceInterfaccia - 1
                 End If
             Case 4
                 'nulla per ora
         End Select
 
-        ' TipoInterfaccia must be a valid index into the list built above. Setting it raises
-        ' SelectedIndexChanged, which writes the code back to fmainform.
-        cmbTipoInterfaccia.SelectedIndex = TipoInterfaccia
+        ' An index past the end of the list built above selects its last item, e.g. "0" while
+        ' child windows are open. Setting it raises SelectedIndexChanged, which writes the code
+        ' back to fmainform.
+        If IndiceInterfaccia >= cmbTipoInterfaccia.Items.Count Then IndiceInterfaccia = cmbTipoInterfaccia.Items.Count - 1
+        cmbTipoInterfaccia.SelectedIndex = IndiceInterfaccia
         'l'operatore sceglie il tipo di sessione tra quelli ammessi
         cmbTipoInterfaccia.Enabled = True
         '
@@ -208,6 +211,12 @@ Friend Class frmLogin
                     CodiceOperatoreAttivo = True
                     fmainform.CodiceUtenteSessione = txtLogin.Text
                     fmainform.TipoUtenteSessione = Strings.Left(cmbTipoUSer.Text, 1)
+                    Try
+                        If fmainform.standAloneMode = False Then
+                            fmainform.mIpEndPoint.AuthenticationCode = txtLogin.Text
+                        End If
+                    Catch ex As Exception
+                    End Try
                 End If
                 fmainform.TipoInterfacciaSessione = Strings.Left(cmbTipoInterfaccia.Text, 1)
                 CloseWithValidCodes = True
