@@ -132,10 +132,10 @@ Partial Friend Class frmMain
                     If Not RepositoryDatFileName.Equals(CentraleCorrente.NomeFile, StringComparison.InvariantCultureIgnoreCase) Then
                         File.Copy(CentraleCorrente.NomeFile, RepositoryDatFileName, True)
                     End If
-                    If RepositoryOnly Then
-                        File.Delete(CentraleCorrente.NomeFile)
-                        CentraleCorrente.NomeFile = PreservedNomeFile
-                    End If
+                End If
+                If RepositoryOnly Then
+                    File.Delete(CentraleCorrente.NomeFile)
+                    CentraleCorrente.NomeFile = PreservedNomeFile
                 End If
             End If
         End If
@@ -507,6 +507,8 @@ Partial Friend Class frmMain
                 ElencoCentrali.Elimina(CentraleCorrente.Numero)
                 Call fmainform.VisualizzaGaugeBar(False)
                 BkgrndActivity = False
+                Call setSemTmr(1) 'libero il semaforo
+                Call setSemAgg(1) 'libero il semaforo
                 Centra = Nothing
                 Exit Sub
             End If
