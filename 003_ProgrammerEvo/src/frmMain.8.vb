@@ -146,7 +146,7 @@ Partial Friend Class frmMain
         fmainform.VisualizzaGaugeBar(False)
         BloccaChildForm(True)
         fmainform.SetAllMenu(True)
-        If e.Cancelled Then
+        If e.Cancelled OrElse e.Error IsNot Nothing Then
         Else
             ' Result is read only in the non-cancelled branch because
             ' RunWorkerCompletedEventArgs.Result throws when Cancelled is true. It holds the
