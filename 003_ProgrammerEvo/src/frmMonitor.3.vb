@@ -223,13 +223,6 @@ Partial Friend Class frmMonitor
                         End If
                     Case 2
                         AreaSelezionataAttiva = 1
-                        If AreaSelezionataAttiva > 0 Then
-                            CentraleXMonitor.ScriviComandoArea(CByte(AreaSelezionataAttiva - 1), CByte(Index))
-                            StrA = NEW_DRV_PATH & "ComArea.dat"
-                            If System.IO.File.Exists(StrA) Then
-                                fmainform.InviaCmdArea(CByte(AreaSelezionataAttiva - 1), StrA)
-                            End If
-                        End If
                         If LineaSelezionataAttiva > 0 Then
                         End If
                         If AreaSelezionataAttiva > 0 Then
@@ -385,13 +378,13 @@ Partial Friend Class frmMonitor
                 Select Case fmainform.FamigliaCentrale
                     Case PanelFamily.DEFENDER
                         NUM_OGGETTI = Costanti.NMAX_MPE '- elementi A-H
-                        If ModuloAusiliareSelezionatoAttivo = SubPaginaGAttiva * NUM_OGGETTI + Index + 1 Then
+                        If ModuloAusiliareSelezionatoAttivo = SubPaginaBAttiva * NUM_OGGETTI + Index + 1 Then
                             ModuloAusiliareSelezionatoAttivo = 0
                             ' fraStato item 4 is the caption that shows the current selection on
                             ' every page.
                             fraStato.Item(4).Text = GetLocaleString(IDLingua, "str5100")
                         Else
-                            ModuloAusiliareSelezionatoAttivo = SubPaginaGAttiva * NUM_OGGETTI + Index + 1
+                            ModuloAusiliareSelezionatoAttivo = SubPaginaBAttiva * NUM_OGGETTI + Index + 1
                             fraStato.Item(4).Text = GetLocaleString(IDLingua, "str5101") & VB6.Format(ModuloAusiliareSelezionatoAttivo - 1, "00") & " - " & CentraleXMonitor.ModuliEsterni("W" & VB6.Format(ModuloAusiliareSelezionatoAttivo - 1, "00")).Nome
                         End If
                         SelezionaOggetto(CShort(ModuloAusiliareSelezionatoAttivo - 1)) '- gestione lampeggi
