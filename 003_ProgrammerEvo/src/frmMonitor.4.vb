@@ -557,8 +557,10 @@ Partial Friend Class frmMonitor
         ' the last frame, ObjFrame(ArrayIndex - 1), whether or not that frame is visible.
         fraStato(4).Top = CInt(VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(fraStato(5).Top) + VB6.PixelsToTwipsY(( _
                 fraStato(5).Height)) + 300))
-        fraStato(4).Height = CInt(VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(ObjFrame.Item(ArrayIndex - 1).Top) + VB6.PixelsToTwipsY( _
-                ObjFrame.Item(ArrayIndex - 1).Height) + 100))
+        If ArrayIndex > 0 Then
+            fraStato(4).Height = CInt(VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(ObjFrame.Item(ArrayIndex - 1).Top) + VB6.PixelsToTwipsY( _
+                    ObjFrame.Item(ArrayIndex - 1).Height) + 100))
+        End If
 
         fraStato(4).Visible = True
 
