@@ -44,9 +44,9 @@ Partial Friend Class frmMonitor
         '(CE20, CE23: 26 invece che 32) DI QUELLO DI PROTOCOLLO,
         'AGGIORNA LE ASTE DI CHIAVE SOLO PER LE AREE ESISTENTI
         If NMAX_AREE <> NMAX_AREE_PROTOCOLLO Then
-            ' This hides key indicators from index NMAX_AREE - 1 through NMAX_AREE_PROTOCOLLO - 1.
-            ' With 26 and 32 that is indices 25 to 31.
-            For aCt = NMAX_AREE - 1 To NMAX_AREE_PROTOCOLLO - 1
+            ' This hides key indicators from index NMAX_AREE through NMAX_AREE_PROTOCOLLO - 1.
+            ' With 26 and 32 that is indices 26 to 31.
+            For aCt = NMAX_AREE To NMAX_AREE_PROTOCOLLO - 1
                 shpAllChiave(aCt).Visible = False
                 lblAllChiavi(aCt).Visible = False
             Next aCt
