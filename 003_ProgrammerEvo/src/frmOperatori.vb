@@ -109,7 +109,7 @@ Friend Class frmOperatori
                             argKey = "str" & 1872
                             MsgBox(GetLocaleString(IDLingua, argKey), MsgBoxStyle.Exclamation, Me.Text)
                             argKey = "str" & 1871
-							COp.Nome = InputBox(GetLocaleString(IDLingua, argKey))
+							COp.Nome = UCase(InputBox(GetLocaleString(IDLingua, argKey)))
 
                             If COp.Nome = "" Then Exit Sub
 						Loop 
@@ -124,7 +124,7 @@ Friend Class frmOperatori
 						' saved operators.
 						COp.Salva()
 						
-						NumOP = treeOperatore.Nodes.Count + 1
+						NumOP = NumOP + 1
 						CurrNode = tmpNode.Nodes.Add("OP" & CStr(NumOP), COp.Nome)
 					End If 
 				Else
