@@ -58,7 +58,12 @@ Friend Class frmParOperatori
 			End If
 			If COp.Opzioni = 0 Then
 				'Poche opzioni
-				cmbOpzioni.SelectedIndex = NMAX_AREE
+				' When the reduced-option entry is not listed, nothing is selected, and saving keeps 0.
+				If cmbOpzioni.Items.Count > NMAX_AREE Then
+					cmbOpzioni.SelectedIndex = NMAX_AREE
+				Else
+					cmbOpzioni.SelectedIndex = -1
+				End If
 			Else
 				' Reverses the save mapping: a stored 3 selects index 2.
 				cmbOpzioni.SelectedIndex = COp.Opzioni - 1
