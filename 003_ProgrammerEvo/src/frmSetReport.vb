@@ -43,7 +43,9 @@ Friend Class frmSetReport
                 End If
 
         End Select
+        First = True
         InitRptOptions()
+        First = False
     End Sub
 
     Private Sub Form_Initialize_Renamed()
