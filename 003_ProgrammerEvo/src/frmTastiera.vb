@@ -623,17 +623,18 @@ Partial Friend Class frmTastiera
     ''' item 2 the keyboard number. Each item is rebuilt only when its inputs change.
     ''' </summary>
     Private Sub AggiornaTesti()
-        If CurrLingua <> IDLingua Then
+        Dim CambioLingua As Boolean = CurrLingua <> IDLingua
+        If CambioLingua Then
             stbBarKeyb.Items(0).Text = " F1, F2, F3, F4 = " & GetLocaleString(IDLingua, "str1243")
             CurrLingua = IDLingua
         End If
 
-        If CurrIndirizzo <> fmainform.IndirizzoTastiera Or CurrLingua <> IDLingua Then
+        If CurrIndirizzo <> fmainform.IndirizzoTastiera Or CambioLingua Then
             stbBarKeyb.Items(2).Text = GetLocaleString(IDLingua, "str1072") & " N. " & fmainform.IndirizzoTastiera.ToString
             CurrIndirizzo = fmainform.IndirizzoTastiera
             CurrLingua = IDLingua
         End If
-        If CurrDisplay <> fmainform.DisplayEnabled Or CurrTastiera <> fmainform.KeybEnabled Or CurrLingua <> IDLingua Then
+        If CurrDisplay <> fmainform.DisplayEnabled Or CurrTastiera <> fmainform.KeybEnabled Or CambioLingua Then
 
             stbBarKeyb.Items(1).Text = GetLocaleString(IDLingua, "str5102") & " = " & IIf(fmainform.KeybEnabled, "ON", "OFF") & "   |   " & GetLocaleString(IDLingua, "str5103") & " = " & IIf(fmainform.DisplayEnabled, "ON", "OFF")
             CurrDisplay = fmainform.DisplayEnabled
@@ -746,6 +747,7 @@ Partial Friend Class frmTastiera
                 If Not CurrPos1.Visible Then CurrPos1.Visible = True
                 Dim iw As Short = PosizioneCursore1 And &HF
                 CurrPos1.X1 = VB6.TwipsToPixelsX(1400 + STD_CH_WIDTH * (iw + 1))
+                CurrPos1.X2 = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(CurrPos1.X1) + 150)
             Else
                 If CurrPos1.Visible Then CurrPos1.Visible = False
             End If
@@ -845,6 +847,7 @@ Partial Friend Class frmTastiera
                 If Not CurrPos1.Visible Then CurrPos1.Visible = True
                 Dim iw As Short = PosizioneCursore1 And &HF
                 CurrPos1.X1 = VB6.TwipsToPixelsX(1400 + STD_CH_WIDTH * (iw + 1))
+                CurrPos1.X2 = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(CurrPos1.X1) + 150)
             Else
                 If CurrPos1.Visible Then CurrPos1.Visible = False
             End If
