@@ -141,6 +141,9 @@ Module modADOReport
         rkCanali.ClearAllData()
         rkCanali.UpdateData()
 
+        rkCanaleEventi.ClearAllData()
+        rkCanaleEventi.UpdateData()
+
         rkDialler.ClearAllData()
         rkDialler.UpdateData()
 
