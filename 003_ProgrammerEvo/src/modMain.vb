@@ -554,6 +554,8 @@ Module modMain
                     fmainform.sbStatusBar.Items.Item(3).Text = ""
                     fmainform.sbStatusBar.Items.Item(3).Image = Nothing
                 End If
+                OLDSessione = Short.MinValue
+                OLDSR = Short.MinValue
                 StringaUtente = ""
             Else
                 If OLDSessione <> Sessione Or OLDSR <> StatoRichiesta Then
