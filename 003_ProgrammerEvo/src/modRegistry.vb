@@ -32,6 +32,7 @@ Friend Module modRegistry
                 Directory.CreateDirectory(RepositoryDir)
             Catch ex As Exception
                 out = ex.Message
+                Throw New IOException(out, ex)
             End Try
         End If
 
@@ -39,7 +40,8 @@ Friend Module modRegistry
             Try
                 Directory.CreateDirectory(ParamDir)
             Catch ex As Exception
-                out &= "\r\n" & ex.Message
+                out &= vbCrLf & ex.Message
+                Throw New IOException(out, ex)
             End Try
 
             ' Defaults are copied only on the run that finds the parameter folder missing, so
@@ -55,7 +57,8 @@ Friend Module modRegistry
             Try
                 Directory.CreateDirectory(BackupDir)
             Catch ex As Exception
-                out &= "\r\n" & ex.Message
+                out &= ex.Message
+                MsgBox(out, MsgBoxStyle.Critical, My.Application.Info.Title)
             End Try
         End If
 
