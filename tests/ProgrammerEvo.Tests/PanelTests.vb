@@ -145,13 +145,19 @@ Public Class PanelTests
 
     <Fact>
     Public Sub ConfigurationSentToThePanelIsReadBackIntoAFreshInstallation()
-        ConProgramma(Sub(f)
+        ' a panel with a dialler fitted as external module 0
+        Environment.SetEnvironmentVariable("CE64T_PRESENTI_10", "1")
+        Try
+            ConProgramma(Sub(f)
                          f.CaricaImpianto(True, MODELLO)
                          Dim a As CCentrale = CentraleCorrente
                          a.Aree("A01").KeyNumTentativi = 4
                          a.Linee("L03").Nome = "Porta retro"
                          a.Uscite("U02").Durata = 123
                          a.Utenti("XU01").Codice = Codice("246810")
+                         a.ChangeMPEType(0, modCE64.MPEType.CT_BUS)
+                         a.GetMPE(0).Presente = True
+                         CType(a.GetMPE(0), CCTBUS).Canali("N02").Tipo = 2
                          Collega(f, "999999")
                          Assert.True(a.Connessa)
                          f.mnuDownLoad_Click(Nothing, EventArgs.Empty)
@@ -169,7 +175,13 @@ Public Class PanelTests
                          AttendiFineAzione(20)
                          Assert.Equal({"4", "Porta retro", "123", BytesArrayToString(Codice("246810"))},
                                       {CStr(b.Aree("A01").KeyNumTentativi), Trim(b.Linee("L03").Nome), CStr(b.Uscite("U02").Durata), BytesArrayToString(b.Utenti("XU01").Codice)})
+                         ' the dialler's channel types as set, each on its own channel
+                         Dim canali As Collection = CType(b.GetMPE(0), CCTBUS).Canali
+                         Assert.Equal({1, 2, 1}, {canali("N01").Tipo, canali("N02").Tipo, canali("N03").Tipo}.Select(Function(t) CInt(t)))
                      End Sub)
+        Finally
+            Environment.SetEnvironmentVariable("CE64T_PRESENTI_10", Nothing)
+        End Try
     End Sub
 
     <Fact>
