@@ -158,6 +158,7 @@ Public Class PanelTests
                          a.ChangeMPEType(0, modCE64.MPEType.CT_BUS)
                          a.GetMPE(0).Presente = True
                          CType(a.GetMPE(0), CCTBUS).Canali("N02").Tipo = 2
+                         CType(a.GetMPE(0), CCTBUS).Dialler.Opzioni(2) = &H2C
                          Collega(f, "999999")
                          Assert.True(a.Connessa)
                          f.mnuDownLoad_Click(Nothing, EventArgs.Empty)
@@ -175,9 +176,10 @@ Public Class PanelTests
                          AttendiFineAzione(20)
                          Assert.Equal({"4", "Porta retro", "123", BytesArrayToString(Codice("246810"))},
                                       {CStr(b.Aree("A01").KeyNumTentativi), Trim(b.Linee("L03").Nome), CStr(b.Uscite("U02").Durata), BytesArrayToString(b.Utenti("XU01").Codice)})
-                         ' the dialler's channel types as set, each on its own channel
+                         ' the dialler's channel types as set, each on its own channel, and its options bits 2, 3 and 5
                          Dim canali As Collection = CType(b.GetMPE(0), CCTBUS).Canali
                          Assert.Equal({1, 2, 1}, {canali("N01").Tipo, canali("N02").Tipo, canali("N03").Tipo}.Select(Function(t) CInt(t)))
+                         Assert.Equal(&H2C, CInt(CType(b.GetMPE(0), CCTBUS).Dialler.Opzioni(2)))
                      End Sub)
         Finally
             Environment.SetEnvironmentVariable("CE64T_PRESENTI_10", Nothing)
