@@ -110,6 +110,22 @@ Public Class ModelTests
             Assert.Equal(supportato, letta.IsEvoPlant)
             Assert.Equal(If(supportato, 65, 0), letta.Linee.Count)
         Next
+
+        'un .dat di una release precedente (243): tre moduli d'uscita, quello a bordo nel primo posto
+        Dim v = NuovoImpianto(PanelModel.DEFENDER_64T)
+        v.ModuliOutput("O00").Nome = "ON BOARD"
+        For i = 3 To NMAX_MODULI_OUTPUT
+            v.ModuliOutput.Remove("O" & i.ToString("00"))
+        Next
+        v.NomeFile = File("vecchio.dat")
+        v.Salva(pm)
+        Using s = IO.File.OpenWrite(v.NomeFile)
+            s.WriteByte(243)
+        End Using
+        Dim vecchia As New CCentrale With {.NomeFile = v.NomeFile}
+        vecchia.Carica(pm)
+        Assert.Equal(NMAX_MODULI_OUTPUT + 1, vecchia.ModuliOutput.Count)
+        Assert.Equal("ON BOARD", vecchia.ModuliOutput("O" & NMAX_MODULI_OUTPUT.ToString("00")).Nome)
     End Sub
 
     <Fact>
