@@ -131,6 +131,21 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
+    Public Sub ArrowsMoveAPartitionOfAnAreaAndTheRebuiltTreeKeepsTheOrder()
+        ConProgramma(Sub(f)
+                         Dim d = Nuova(f)
+                         Seleziona(d, "PA01")                ' the partitions of area 1: P01, P02
+                         d.lstPartArea.SelectedIndex = 1
+                         d.UpDownPartArea.ButtonUp.PerformClick()
+                         d.InitTreeCentrale()                ' as after a partition changes area, or on reopening
+                         Seleziona(d, "P02") : Seleziona(d, "PA01")
+                         Dim figli = d.trvwCentrale.Nodes.Find("PA01", True)(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Name)
+                         Assert.Equal({"P02", "P01"}, figli)
+                         Assert.Equal({1S, 2S}, {CentraleCorrente.Partizioni("P02").Ordine, CentraleCorrente.Partizioni("P01").Ordine})
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ClosePromptYesSavesAndClosesNoClosesCancelKeepsAndLaterClosesStillAsk()
         Dim dat = Path.Combine(Path.GetTempPath(), "pevo-" & Guid.NewGuid().ToString("N") & ".dat")
         Try
