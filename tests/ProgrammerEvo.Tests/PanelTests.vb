@@ -323,6 +323,7 @@ Public Class PanelTests
                          AttendiFineAzione(20)
                          Assert.False(CentraleCorrente.Tastiere("T01").Presente)
                          CentraleCorrente.Tastiere("T01").Presente = True   ' what adding it from the Organi di comando list sets
+                         CentraleCorrente.Azioni("Z125").OraAzione = 7      ' an action of the second packet of 20
                          f.mnuDownLoad_Click(Nothing, EventArgs.Empty)
                          AttendiFineAzione(20)
 
@@ -334,6 +335,7 @@ Public Class PanelTests
                          f.mnuUpload_Click(Nothing, EventArgs.Empty)
                          AttendiFineAzione(20)
                          Assert.True(CentraleCorrente.Tastiere("T01").Presente)
+                         Assert.Equal(7, CInt(CentraleCorrente.Azioni("Z125").OraAzione))
                      End Sub)
     End Sub
 End Class
