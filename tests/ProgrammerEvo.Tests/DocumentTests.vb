@@ -111,6 +111,21 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
+    Public Sub OpeningAnAreaShowsTheClockSyncSettingWithoutChangingIt()
+        ConProgramma(Sub(f)
+                         Dim d = Nuova(f)
+                         Dim programmatore = CentraleCorrente.ProgrammatoreOrario
+                         For Each sincronizza In {True, False}
+                             programmatore.SincronizzaOra = sincronizza
+                             Seleziona(d, "L0101")
+                             Seleziona(d, "A01")
+                             Assert.Equal(sincronizza, programmatore.SincronizzaOra)
+                             Assert.Equal(sincronizza, d.chkOptDialler(13).Checked)
+                         Next
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ArrowsMoveTheSelectedPartitionOfAUserEveryTime()
         ConProgramma(Sub(f)
                          Dim d = Nuova(f)
