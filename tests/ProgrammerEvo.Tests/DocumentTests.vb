@@ -74,6 +74,14 @@ Public Class DocumentTests
                          d.cmbTipoLinea.SelectedIndex = tipo
                          Assert.Equal(tipo, CInt(linea.Tipo))
 
+                         ' an output lasting one minute whose minutes are cleared lasts the 3 seconds minimum
+                         Dim uscita As CUscita = CentraleCorrente.Uscite("U01")
+                         uscita.Durata = 60
+                         Seleziona(d, "U01")
+                         d.txtRitAtt(4).Text = "0"
+                         Assert.Equal(3S, uscita.Durata)
+                         Assert.Equal({"00", "00", "03"}, {d.txtRitAtt(5).Text, d.txtRitAtt(4).Text, d.txtRitAtt(3).Text})
+
                          Dim utente As CUtente = CentraleCorrente.Utenti("XU01")
                          Seleziona(d, "XU01")
                          Assert.Equal(Trim(utente.Nome), Trim(d.txtUtenti(1).Text))
