@@ -73,6 +73,13 @@ Public Class DocumentTests
                          Dim tipo = If(linea.Tipo = 3, 4, 3)
                          d.cmbTipoLinea.SelectedIndex = tipo
                          Assert.Equal(tipo, CInt(linea.Tipo))
+                         ' an AND link holds on both lines, and taking the line out of its area drops it on both
+                         Seleziona(d, "L0103")
+                         Dim compagna As CLinea = CentraleCorrente.Linee("L03")
+                         d.cmbInAndCon.SelectedIndex = d.cmbInAndCon.FindString("L04")
+                         Assert.Equal({4, 3}, {CInt(compagna.InAndCon), CInt(CentraleCorrente.Linee("L04").InAndCon)})
+                         d.cmbLineaArea.SelectedIndex = 0
+                         Assert.Equal({0, 0}, {CInt(compagna.InAndCon), CInt(CentraleCorrente.Linee("L04").InAndCon)})
 
                          ' an output lasting one minute whose minutes are cleared lasts the 3 seconds minimum
                          Dim uscita As CUscita = CentraleCorrente.Uscite("U01")
