@@ -20,6 +20,16 @@ Public Class OperatorTests
             Assert.True(login.VerOK)
             Assert.Equal(COperatore.CE64TLivelli.CE64T_OPLVL_UTNT, OperatoreCorrente.Livello)
 
+            'le opzioni di report che il suo livello consente, scelte con "tutte" anche una seconda volta (frmSetReport)
+            AggiornaModello(fmainform.Modello) 'i limiti che Main imposta all'avvio
+            OpzioniReport = 0
+            Dim rpt As New frmSetReport
+            rpt.Show()
+            rpt.cmdRptOpt(2).PerformClick()
+            rpt.cmdRptOpt(2).PerformClick()
+            Assert.Equal(CUShort(42016), OpzioniReport)
+            rpt.Close()
+
             'la propria password, come frmPassword
             Dim pwd As New frmPassword
             pwd.Show()
