@@ -25,8 +25,7 @@ Partial Friend Class frmMonitor
                     Case PanelFamily.DEFENDER
                         MinNum = 0
                         MaxNum = NMAX_MPE - 1
-                        ' Page 1 reads the same sub-page index as page 7.
-                        SubPaginaVisible = SubPaginaHAttiva
+                        SubPaginaVisible = SubPaginaBAttiva
                 End Select
             Case 2
                 MinNum = 1
