@@ -4,7 +4,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Partial Friend Class CCentrale
 
     ''' <summary>
-    ''' Holiday states read back by CCentrale.14: a used slot and an unused one (day 255).
+    ''' Holiday states read back by CCentrale.PanelReadDialler: a used slot and an unused one (day 255).
     ''' </summary>
     Private Const Presente As Byte = 1
     Private Const FuoriRange As Byte = 0
