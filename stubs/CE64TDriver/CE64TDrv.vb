@@ -1,5 +1,5 @@
 ' Stand-in for the panel driver CE64TDriver.CE64TDrv (outside code that can't be had), written from its
-' callers in 003_ProgrammerEvo. It talks to the in-memory panel of FakePanel.vb through the file mailbox
+' callers in ProgrammerEvo. It talks to the in-memory panel of FakePanel.vb through the file mailbox
 ' the program uses (send file read from CE64TDrvNomeFile, reply written there with a UInt16 LE length in
 ' front). It opens no port and no network connection; requests complete synchronously.
 Option Strict Off
