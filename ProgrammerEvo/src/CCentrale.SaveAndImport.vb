@@ -196,7 +196,7 @@ Partial Friend Class CCentrale
             Next
         Next
         mProgrammatoreOrario.Importa(mNomeExpFile)
-        If GetFamigliaCentrale(ModelloCentrale) = 1 Then
+        If GetFamigliaCentrale(ModelloCentrale) = PanelFamily.DEFENDER Then
             mDialler.Importa(mNomeExpFile)
             For Each LclModuloEsterno In mModPro
                 m = LclModuloEsterno.Numero
