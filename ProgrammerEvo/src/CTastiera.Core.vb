@@ -42,7 +42,7 @@ Partial Friend Class CTastiera
     Private Sub SetToBeSent()
         mKeyPad.ToBeSend = True
         If mParent Is Nothing Then Exit Sub
-        If mParent.EditEnabled Then mParent.AzzeraCRC(21) : mParent.ToBeSent_Modules(0) = True
+        If mParent.EditEnabled Then mParent.AzzeraCRC(CRC_TASTIERE_DATA) : mParent.ToBeSent_Modules(0) = True
     End Sub
 
     Public Property XNode() As XmlNode

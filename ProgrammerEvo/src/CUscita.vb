@@ -243,7 +243,7 @@ Friend Class CUscita
     Private Sub SetToBeSent()
         mUscita.ToBeSend = True
         If mParent Is Nothing Then Exit Sub
-        If mParent.EditEnabled Then mParent.AzzeraCRC(11)
+        If mParent.EditEnabled Then mParent.AzzeraCRC(CRC_USCITE_DATA)
     End Sub
 
     Public Property XNode() As XmlNode
