@@ -422,9 +422,8 @@ Friend Class CModuloEsterno
 
         bEditEnabled = m.bEditEnabled
         mCRCModificato = New BitVar(27 * 4 - 2)
-        For i As Integer = 0 To 27 * 4 - 3
-            If m.mCRCModificato.IsBitSet(i) Then mCRCModificato.SetBit(i)
-        Next
+        ' The val setter copies the flags into this module's own array.
+        mCRCModificato.val = m.mCRCModificato.val
         ' The Serial array is copied, so the Serial setter of either module writes only into its
         ' own array.
         mModPro.Serial = CType(m.Serial.Clone(), Byte())
