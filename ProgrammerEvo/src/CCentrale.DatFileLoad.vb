@@ -50,7 +50,6 @@ Partial Friend Class CCentrale
                 bEvo = True
             Case Else
                 'Errore irreversibile
-                FileClose(FileNumber)
                 Exit Sub
         End Select
 
@@ -90,7 +89,6 @@ Partial Friend Class CCentrale
             Case PanelFamily.DEFENDER
                 MaxLen = NMAX_USCITE + NMAX_TASTIERE * NMAX_LED_TASTIERE
             Case Else
-                FileClose(FileNumber)
                 Exit Sub
         End Select
         Dim NVertGruppi As Short
