@@ -40,7 +40,7 @@ Friend Module modRegistry
             Try
                 Directory.CreateDirectory(ParamDir)
             Catch ex As Exception
-                out &= vbCrLf & ex.Message
+                out &= ex.Message
                 Throw New IOException(out, ex)
             End Try
 
