@@ -77,7 +77,7 @@ Partial Friend Class frmDocument
 	End Sub
 	Private Sub txtOptDialler_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOptDialler.TextChanged
 		If Not mInitialized Then Exit Sub
-    Dim Value As Byte
+    Dim Value As Short
     Select Case fmainform.FamigliaCentrale
 			' This family validates only when the box is left, so partial typing is not reverted
 			' while the user types.
@@ -85,7 +85,7 @@ Partial Friend Class frmDocument
 				'Gestito nel TxtLeave
 			Case Else
 				If IsNumeric(txtOptDialler.Text) Then
-					Value = CType(txtOptDialler.Text, Byte)
+					Value = CType(txtOptDialler.Text, Short)
 					' Only 3 to 15 is stored. A lone 1 is left in the box unstored, since 10 to 15
 					' start with that digit. 0, 2 and anything else revert to the stored value.
 					If Value >= 3 And Value <= 15 Then
@@ -106,11 +106,11 @@ Partial Friend Class frmDocument
 		End Select
 	End Sub
 	Private Sub txtOptDialler_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOptDialler.Leave
-		Dim Value As Byte
+		Dim Value As Short
     Select Case fmainform.FamigliaCentrale
 			Case Pelromex.Utils.PanelFamily.DEFENDER
 				If IsNumeric(txtOptDialler.Text) Then
-					Value = CType(txtOptDialler.Text, Byte)
+					Value = CType(txtOptDialler.Text, Short)
 					If Value >= 3 And Value <= 15 Then
             LclDialler(1) = LclDialler(1) And 15
             LclDialler(1) = LclDialler(1) Or (Value * 16)
