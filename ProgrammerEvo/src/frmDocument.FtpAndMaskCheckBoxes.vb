@@ -251,6 +251,8 @@ Partial Friend Class frmDocument
         If Not mInitialized Then Exit Sub
         Index = chkCanaliAd.GetIndex(eventSender)
         If Not First Then
+            ' Box Index stands for channel Index + 1 of the dialler module shown.
+            CLT = CentraleCorrente.Canali(CInt(Microsoft.VisualBasic.Right(NodoCorrente.Name, 1))).Item("N" & (Index + 1).ToString("00"))
             If Index = 7 Then
                 byteValue = &H80
             Else
