@@ -240,6 +240,10 @@ Partial Friend Class frmEventi
             NumBlocchi = g \ Len(mEvento)
             Deb = 1
             K1 = 4
+        Else
+            ' Without the marker the file holds no records, so none is read.
+            K1 = 1
+            g = 0
         End If
 
         Call IntestaGrigliaEventi()
