@@ -421,7 +421,7 @@ Partial Friend Class frmMain
         VFileNumber = FreeFile()
         Dim LName As String
         LName = String.Concat(OLD_DRV_PATH, "Param.dat")
-        If File.Exists(String.Concat(NEW_DRV_PATH, "Param.dat")) = False Then
+        If File.Exists(String.Concat(NEW_DRV_PATH, "Param.dat")) = False And File.Exists(LName) Then
             FileCopy(LName, String.Concat(NEW_DRV_PATH, "Param.dat"))
         End If
         ' salva su File come prima
