@@ -392,8 +392,8 @@ Partial Friend Class frmDocument
 							If (Connessione(c) And 2 ^ bitmask) = 2 ^ bitmask Then
 								' NUL characters in the phone number become spaces before
 								' trimming, so trailing padding disappears.
-								tabnumeri.Rows(Numero - 1).Cells(0).Value = Trim(Replace(Connessione.NumeroTelefonico, Chr(0), " "))
-								tabnumeri.Rows(Numero - 1).Cells(1).Value = Trim(Connessione.Nome)
+								tabnumeri.Rows(Numero - 1).Cells(1).Value = Trim(Replace(Connessione.NumeroTelefonico, Chr(0), " "))
+								tabnumeri.Rows(Numero - 1).Cells(0).Value = Trim(Connessione.Nome)
 								Numero += 1
 							End If
 						End If
