@@ -611,9 +611,7 @@ Partial Friend Class frmMonitor
                                     End If
 
                                     ' Border width marks the enabled state, 2 when enabled and
-                                    ' 1 when not. A disabled lamp has its fill cleared only
-                                    ' when its border changes from 2 to 1, not on later
-                                    ' refreshes.
+                                    ' 1 when not. A disabled lamp has its fill cleared.
                                     If ObjFrame(k + X).Enabled Then
                                         If shpStato1(k + X).BorderWidth <> 2 Then shpStato1(k + X).BorderWidth = 2
                                         If Asc(Strings.Left(Val.Value, 1)) = 1 Then
@@ -629,8 +627,8 @@ Partial Friend Class frmMonitor
                                     Else
                                         If shpStato1(k + X).BorderWidth <> 1 Then
                                             shpStato1(k + X).BorderWidth = 1
-                                            shpStato1(k + X).FillColor = System.Drawing.SystemColors.Control
                                         End If
+                                        If Not shpStato1(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato1(k + X).FillColor = System.Drawing.SystemColors.Control
                                     End If
 
                                 Case 1
@@ -654,8 +652,8 @@ Partial Friend Class frmMonitor
                                     Else
                                         If shpStato2(k + X).BorderWidth <> 1 Then
                                             shpStato2(k + X).BorderWidth = 1
-                                            shpStato2(k + X).FillColor = System.Drawing.SystemColors.Control
                                         End If
+                                        If Not shpStato2(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato2(k + X).FillColor = System.Drawing.SystemColors.Control
                                     End If
 
                                 Case 2
@@ -679,8 +677,8 @@ Partial Friend Class frmMonitor
                                     Else
                                         If shpStato3(k + X).BorderWidth <> 1 Then
                                             shpStato3(k + X).BorderWidth = 1
-                                            shpStato3(k + X).FillColor = System.Drawing.SystemColors.Control
                                         End If
+                                        If Not shpStato3(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato3(k + X).FillColor = System.Drawing.SystemColors.Control
                                     End If
 
                                 Case 3
@@ -702,9 +700,6 @@ Partial Friend Class frmMonitor
                                             If Not shpStato4(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato4(k + X).FillColor = System.Drawing.SystemColors.Control
                                         End If
                                     Else
-                                        ' Unlike the other rows on this page, row 3 clears its
-                                        ' fill on every refresh while disabled, not only when
-                                        ' the border changes.
                                         If shpStato4(k + X).BorderWidth <> 1 Then shpStato4(k + X).BorderWidth = 1
                                         If Not shpStato4(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato4(k + X).FillColor = System.Drawing.SystemColors.Control
                                     End If
@@ -732,8 +727,8 @@ Partial Friend Class frmMonitor
                                     Else
                                         If shpStato6(k + X).BorderWidth <> 1 Then
                                             shpStato6(k + X).BorderWidth = 1
-                                            shpStato6(k + X).FillColor = System.Drawing.SystemColors.Control
                                         End If
+                                        If Not shpStato6(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato6(k + X).FillColor = System.Drawing.SystemColors.Control
                                     End If
 
                                 Case 5
@@ -757,8 +752,8 @@ Partial Friend Class frmMonitor
                                     Else
                                         If shpStato7(k + X).BorderWidth <> 1 Then
                                             shpStato7(k + X).BorderWidth = 1
-                                            shpStato7(k + X).FillColor = System.Drawing.SystemColors.Control
                                         End If
+                                        If Not shpStato7(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato7(k + X).FillColor = System.Drawing.SystemColors.Control
                                     End If
 
                                 Case 6
@@ -782,8 +777,8 @@ Partial Friend Class frmMonitor
                                     Else
                                         If shpStato8(k + X).BorderWidth <> 1 Then
                                             shpStato8(k + X).BorderWidth = 1
-                                            shpStato8(k + X).FillColor = System.Drawing.SystemColors.Control
                                         End If
+                                        If Not shpStato8(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato8(k + X).FillColor = System.Drawing.SystemColors.Control
                                     End If
 
                                 Case 7
@@ -807,8 +802,8 @@ Partial Friend Class frmMonitor
                                     Else
                                         If shpStato9(k + X).BorderWidth <> 1 Then
                                             shpStato9(k + X).BorderWidth = 1
-                                            shpStato9(k + X).FillColor = System.Drawing.SystemColors.Control
                                         End If
+                                        If Not shpStato9(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato9(k + X).FillColor = System.Drawing.SystemColors.Control
                                     End If
 
                             End Select
@@ -909,8 +904,8 @@ Partial Friend Class frmMonitor
                                     Else
                                         If shpStato1(k + X).BorderWidth <> 1 Then
                                             shpStato1(k + X).BorderWidth = 1
-                                            shpStato1(k + X).FillColor = System.Drawing.SystemColors.Control
                                         End If
+                                        If Not shpStato1(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato1(k + X).FillColor = System.Drawing.SystemColors.Control
                                     End If
 
                                 Case 1
@@ -934,8 +929,8 @@ Partial Friend Class frmMonitor
                                     Else
                                         If shpStato2(k + X).BorderWidth <> 1 Then
                                             shpStato2(k + X).BorderWidth = 1
-                                            shpStato2(k + X).FillColor = System.Drawing.SystemColors.Control
                                         End If
+                                        If Not shpStato2(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato2(k + X).FillColor = System.Drawing.SystemColors.Control
                                     End If
 
                                 Case 2
@@ -959,8 +954,8 @@ Partial Friend Class frmMonitor
                                     Else
                                         If shpStato3(k + X).BorderWidth <> 1 Then
                                             shpStato3(k + X).BorderWidth = 1
-                                            shpStato3(k + X).FillColor = System.Drawing.SystemColors.Control
                                         End If
+                                        If Not shpStato3(k + X).FillColor.Equals(System.Drawing.SystemColors.Control) Then shpStato3(k + X).FillColor = System.Drawing.SystemColors.Control
                                     End If
 
                                 Case Else
