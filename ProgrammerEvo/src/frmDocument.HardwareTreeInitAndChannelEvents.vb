@@ -112,7 +112,7 @@ Partial Friend Class frmDocument
 				NoNodeClick = False
 				' Space toggles the selected node by running the click handler with no mouse
 				' button. NoNodeClick is cleared first, or the handler would ignore the call.
-				trvwEvCanale_NodeClick(trvwEvCanale, New System.Windows.Forms.TreeNodeMouseClickEventArgs(trvwEvCanale.SelectedNode, Windows.Forms.MouseButtons.None, 0, 0, 0))
+				If trvwEvCanale.SelectedNode IsNot Nothing Then trvwEvCanale_NodeClick(trvwEvCanale, New System.Windows.Forms.TreeNodeMouseClickEventArgs(trvwEvCanale.SelectedNode, Windows.Forms.MouseButtons.None, 0, 0, 0))
 			Case Else
 				NoNodeClick = True
 		End Select
@@ -146,7 +146,7 @@ Partial Friend Class frmDocument
 							' Names in this list are never stored as channel events. The four _ALL
 							' names are handled by the blocks below, and clicking any other listed
 							' name changes nothing.
-							If StrComp(Node.Name, "EV_ALLARME_LINEE_OFF") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ON") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ALL_OFF") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ALL_ON") <> 0 And StrComp(Node.Name, "EV_TAMPER_SISTEMA_OFF") <> 0 And StrComp(Node.Name, "EV_TAMPER_SISTEMA_ON") <> 0 And StrComp(Node.Name, "EV_GUASTO_SISTEMA_OFF") <> 0 And StrComp(Node.Name, "EV_GUASTO_SISTEMA_ON") <> 0 And StrComp(Node.Name, "EV_WIRELESS_OFF") <> 0 And StrComp(Node.Name, "EV_WIRELESS_ON") <> 0 And StrComp(Node.Name, "EV_TAMPER_AREA_OFF") <> 0 And StrComp(Node.Name, "EAU_TAMPER_AREA_ON") <> 0 And StrComp(Node.Name, "EV_ANOMALIE_COMBINATORE") <> 0 And StrComp(Node.Name, "EV_TIPO_ALLARME_ON") <> 0 And StrComp(Node.Name, "EV_TIPO_ALLARME_OFF") <> 0 And StrComp(Node.Name, "EV_INSERIMENTO_PARTIZIONI") <> 0 And StrComp(Node.Name, "EV_DISINSERIMENTO_PARTIZIONI") <> 0 And StrComp(Node.Name, "EV_INSERIMENTO_PARTIZIONI_ALL") <> 0 And StrComp(Node.Name, "EV_DISINSERIMENTO_PARTIZIONI_ALL") <> 0 Then
+							If StrComp(Node.Name, "EV_ALLARME_LINEE_OFF") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ON") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ALL_OFF") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ALL_ON") <> 0 And StrComp(Node.Name, "EV_TAMPER_SISTEMA_OFF") <> 0 And StrComp(Node.Name, "EV_TAMPER_SISTEMA_ON") <> 0 And StrComp(Node.Name, "EV_GUASTO_SISTEMA_OFF") <> 0 And StrComp(Node.Name, "EV_GUASTO_SISTEMA_ON") <> 0 And StrComp(Node.Name, "EV_WIRELESS_OFF") <> 0 And StrComp(Node.Name, "EV_WIRELESS_ON") <> 0 And StrComp(Node.Name, "EV_TAMPER_AREA_OFF") <> 0 And StrComp(Node.Name, "EV_TAMPER_AREA_ON") <> 0 And StrComp(Node.Name, "EV_ANOMALIE_COMBINATORE") <> 0 And StrComp(Node.Name, "EV_TIPO_ALLARME_ON") <> 0 And StrComp(Node.Name, "EV_TIPO_ALLARME_OFF") <> 0 And StrComp(Node.Name, "EV_INSERIMENTO_PARTIZIONI") <> 0 And StrComp(Node.Name, "EV_DISINSERIMENTO_PARTIZIONI") <> 0 And StrComp(Node.Name, "EV_INSERIMENTO_PARTIZIONI_ALL") <> 0 And StrComp(Node.Name, "EV_DISINSERIMENTO_PARTIZIONI_ALL") <> 0 Then
 
 								Node.ImageIndex = 1
 								If Not (Node.Parent Is Nothing) Then
@@ -369,7 +369,7 @@ Partial Friend Class frmDocument
 
 						Else
 
-							If StrComp(Node.Name, "EV_ALLARME_LINEE_OFF") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ON") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ALL_OFF") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ALL_ON") <> 0 And StrComp(Node.Name, "EV_TAMPER_SISTEMA_OFF") <> 0 And StrComp(Node.Name, "EV_TAMPER_SISTEMA_ON") <> 0 And StrComp(Node.Name, "EV_GUASTO_SISTEMA_OFF") <> 0 And StrComp(Node.Name, "EV_GUASTO_SISTEMA_ON") <> 0 And StrComp(Node.Name, "EV_WIRELESS_OFF") <> 0 And StrComp(Node.Name, "EV_WIRELESS_ON") <> 0 And StrComp(Node.Name, "EV_TAMPER_AREA_OFF") <> 0 And StrComp(Node.Name, "EAU_TAMPER_AREA_ON") <> 0 And StrComp(Node.Name, "EV_ANOMALIE_COMBINATORE") <> 0 And StrComp(Node.Name, "EV_TIPO_ALLARME_ON") <> 0 And StrComp(Node.Name, "EV_TIPO_ALLARME_OFF") <> 0 And StrComp(Node.Name, "EV_INSERIMENTO_PARTIZIONI") <> 0 And StrComp(Node.Name, "EV_DISINSERIMENTO_PARTIZIONI") <> 0 And StrComp(Node.Name, "EV_INSERIMENTO_PARTIZIONI_ALL") <> 0 And StrComp(Node.Name, "EV_DISINSERIMENTO_PARTIZIONI_ALL") <> 0 Then
+							If StrComp(Node.Name, "EV_ALLARME_LINEE_OFF") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ON") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ALL_OFF") <> 0 And StrComp(Node.Name, "EV_ALLARME_LINEE_ALL_ON") <> 0 And StrComp(Node.Name, "EV_TAMPER_SISTEMA_OFF") <> 0 And StrComp(Node.Name, "EV_TAMPER_SISTEMA_ON") <> 0 And StrComp(Node.Name, "EV_GUASTO_SISTEMA_OFF") <> 0 And StrComp(Node.Name, "EV_GUASTO_SISTEMA_ON") <> 0 And StrComp(Node.Name, "EV_WIRELESS_OFF") <> 0 And StrComp(Node.Name, "EV_WIRELESS_ON") <> 0 And StrComp(Node.Name, "EV_TAMPER_AREA_OFF") <> 0 And StrComp(Node.Name, "EV_TAMPER_AREA_ON") <> 0 And StrComp(Node.Name, "EV_ANOMALIE_COMBINATORE") <> 0 And StrComp(Node.Name, "EV_TIPO_ALLARME_ON") <> 0 And StrComp(Node.Name, "EV_TIPO_ALLARME_OFF") <> 0 And StrComp(Node.Name, "EV_INSERIMENTO_PARTIZIONI") <> 0 And StrComp(Node.Name, "EV_DISINSERIMENTO_PARTIZIONI") <> 0 And StrComp(Node.Name, "EV_INSERIMENTO_PARTIZIONI_ALL") <> 0 And StrComp(Node.Name, "EV_DISINSERIMENTO_PARTIZIONI_ALL") <> 0 Then
 
 								Node.ImageIndex = -1
 								LclCanale.LetEventiCanale(Node.Name, False, 0)

@@ -28,7 +28,7 @@ Partial Friend Class frmDocument
             ' The flag is cleared first, otherwise the handler called on the next line would skip
             ' the toggle.
             NoNodeClick = False
-            trvwEvUscita_NodeClick(trvwEvUscita(Index), New TreeNodeMouseClickEventArgs(trvwEvUscita(Index).SelectedNode, MouseButtons.None, 0, 0, 0))
+            If trvwEvUscita(Index).SelectedNode IsNot Nothing Then trvwEvUscita_NodeClick(trvwEvUscita(Index), New TreeNodeMouseClickEventArgs(trvwEvUscita(Index).SelectedNode, MouseButtons.None, 0, 0, 0))
         End If
     End Sub
 
