@@ -453,7 +453,7 @@ Module modCE64
                                     Exit Sub
                                 End If
                             Else
-                                If Not ((OperatoreCorrente.Opzioni <= COperatore.CE64TConsensi.OpConsGestioneCentrale) And (OperatoreCorrente.Livello <> COperatore.CE64TLivelli.OpLivSuperAdmin)) Then
+                                If Not ((OperatoreCorrente.Opzioni <= COperatore.CE64TConsensi.OpConsGestioneCentrale) Or (OperatoreCorrente.Livello = COperatore.CE64TLivelli.OpLivSuperAdmin)) Then
                                     fmainform.AttivaSessione(False)
                                     Exit Sub
                                 End If
@@ -585,7 +585,7 @@ Module modCE64
                                 Exit Sub
                             End If
                         Else
-                            If Not ((OperatoreCorrente.Opzioni <= COperatore.CE64TConsensi.OpConsGestioneCentrale) And (OperatoreCorrente.Livello <> COperatore.CE64TLivelli.OpLivSuperAdmin)) Then
+                            If Not ((OperatoreCorrente.Opzioni <= COperatore.CE64TConsensi.OpConsGestioneCentrale) Or (OperatoreCorrente.Livello = COperatore.CE64TLivelli.OpLivSuperAdmin)) Then
                                 fmainform.AttivaSessione(False)
                                 fmainform.ReqDaEvadereUp = CE64TDriver.CE64TDrv.OpCodeConst.Ce64TDrvNoneReq
                                 AzioneSelezionata = 0
@@ -651,7 +651,7 @@ Module modCE64
                                 Exit Sub
                             End If
                         Else
-                            If Not ((OperatoreCorrente.Opzioni <= COperatore.CE64TConsensi.OpConsGestioneCentrale) And (OperatoreCorrente.Livello <> COperatore.CE64TLivelli.OpLivSuperAdmin)) Then
+                            If Not ((OperatoreCorrente.Opzioni <= COperatore.CE64TConsensi.OpConsGestioneCentrale) Or (OperatoreCorrente.Livello = COperatore.CE64TLivelli.OpLivSuperAdmin)) Then
                                 fmainform.AttivaSessione(False) : fmainform.EndSendingConfigurationToDevice()
                                 Exit Sub
                             End If
