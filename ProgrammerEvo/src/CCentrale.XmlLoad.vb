@@ -288,6 +288,8 @@ Partial Friend Class CCentrale
                                     End If
                                     ' Output modules are keyed "O" plus the padded number.
                                     mModuliOutput.Add(LclModuloOUT, "O" & Format(LclModuloOUT.Numero, "00"))
+                                Else
+                                    Return False
                                 End If
                                 LclModuloOUT = Nothing
                                 i += 1
@@ -480,7 +482,7 @@ Partial Friend Class CCentrale
                                     i += 1
                                     progressMonitor.Value = i
                                 Else
-                                    Exit For
+                                    Return False
                                 End If
                             End If
                             Continue For
