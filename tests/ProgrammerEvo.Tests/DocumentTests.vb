@@ -18,6 +18,11 @@ Public Class DocumentTests
         Application.DoEvents()
     End Sub
 
+    ' what the control raises when the user leaves it (Leave) or presses a key on it (KeyDown)
+    Private Shared Sub Solleva(c As Control, evento As String, e As EventArgs)
+        GetType(Control).GetMethod("On" & evento, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
     ' runs the menu command while the user answers, in order, the modal windows it opens: a DialogResult is
     ' the button pressed in a message box, a String the file name typed into a file dialog and accepted
     Private Shared Sub Rispondendo(comando As ToolStripMenuItem, ParamArray risposte As Object())
@@ -88,6 +93,9 @@ Public Class DocumentTests
                          d.txtRitAtt(4).Text = "0"
                          Assert.Equal(3S, uscita.Durata)
                          Assert.Equal({"00", "00", "03"}, {d.txtRitAtt(5).Text, d.txtRitAtt(4).Text, d.txtRitAtt(3).Text})
+                         ' Space in its event tree with no event selected changes nothing
+                         d.trvwEvUscita(0).SelectedNode = Nothing
+                         Solleva(d.trvwEvUscita(0), "KeyDown", New KeyEventArgs(Keys.Space))
 
                          Dim utente As CUtente = CentraleCorrente.Utenti("XU01")
                          Seleziona(d, "XU01")
@@ -101,6 +109,47 @@ Public Class DocumentTests
                          Assert.Equal(1, CInt(utente.Abilitato))
                          d.chkUtenteAbilitato.CheckState = CheckState.Unchecked
                          Assert.Equal(0, CInt(utente.Abilitato))
+
+                         ' a renamed output module marks the output modules' names to send
+                         CentraleCorrente.SetToBeSent(False)
+                         d.TabControlTrees.SelectedTab = CType(d.trvwHardWare.Parent, TabPage)
+                         d.trvwHardWare.SelectedNode = d.trvwHardWare.Nodes.Find("O08", True)(0)    ' the on-board output module
+                         Application.DoEvents()
+                         d.txtModuloOUT.Text = "Uscite garage"
+                         Assert.True(CentraleCorrente.ToBeSent_Nomi(10))
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DiallerAndChannelPagesOfAFittedDiallerWriteIntoItAndListItsContacts()
+        ConProgramma(Sub(f)
+                         Dim d = Nuova(f)
+                         CentraleCorrente.ChangeMPEType(0, modCE64.MPEType.CT_BUS)     ' a dialler fitted as external module 0
+                         Dim m As CCTBUS = CType(CentraleCorrente.GetMPE(0), CCTBUS)
+                         m.Presente = True
+                         d.InitTreeCentrale()
+                         Dim contatto As CConnessione = m.Connessioni("R01")
+                         contatto.Nome = "Portineria" : contatto.NumeroTelefonico = "0212345" : contatto(1) = 1   ' called by channel 1
+
+                         Seleziona(d, "DY000")
+                         ' a negative number typed in the dialler option and left goes back to the stored value
+                         Dim opzione = d.txtOptDialler.Text
+                         d.txtOptDialler.Text = "-1"
+                         Solleva(d.txtOptDialler, "Leave", EventArgs.Empty)
+                         Assert.Equal(opzione, d.txtOptDialler.Text)
+                         ' an auto-dial channel box switches its channel's type
+                         d.chkCanaliAd(1).CheckState = CheckState.Checked
+                         Assert.Equal(0, CInt(m.Canali("N02").Tipo))
+                         d.chkCanaliAd(1).CheckState = CheckState.Unchecked
+                         Assert.Equal(1, CInt(m.Canali("N02").Tipo))
+
+                         ' the channel page lists the contact by name, then number
+                         Seleziona(d, "N01-0")
+                         Dim griglia = {d._tabNumeri0, d._TabNumeri1, d._TabNumeri2, d._TabNumeri3}(m.Canali("N01").Tipo)
+                         Assert.Equal({"Portineria", "0212345"}, {griglia.Rows(0).Cells(0).Value, griglia.Rows(0).Cells(1).Value})
+                         ' Space in its event tree with no event selected changes nothing
+                         d.trvwEvCanale.SelectedNode = Nothing
+                         Solleva(d.trvwEvCanale, "KeyDown", New KeyEventArgs(Keys.Space))
                      End Sub)
     End Sub
 

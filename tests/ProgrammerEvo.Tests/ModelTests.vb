@@ -185,6 +185,16 @@ Public Class ModelTests
             Assert.Equal(CByte(PanelModel.DEFENDER_64), importata.ModelloCentrale)
             Verifica(importata)
         Next
+
+        ' a dialler or an output module that can't be read fails the load
+        For Each sezione In {"DIALLERS", "MODULIOUT"}
+            Dim doc As New Xml.XmlDocument
+            doc.Load(xml)
+            For Each campo As Xml.XmlNode In doc.SelectSingleNode("/PLANT/CENTRALE/" & sezione).FirstChild.ChildNodes : campo.InnerText = "x" : Next
+            Dim guasto = File(sezione & ".xml")
+            doc.Save(guasto)
+            Assert.False(New CCentrale With {.Numero = 3}.CaricaXml(pm, guasto), sezione)
+        Next
     End Sub
 
     <Fact>

@@ -218,6 +218,13 @@ Public Class PanelTests
                          m.CmdPerPagina(2).PerformClick()   ' disarm (a single-area panel has no partial arming)
                          Assert.True(Attendi(Function() m.shpStatoA(0).FillColor = SystemColors.Control, 5), "lamp " & Hex(lampada()))
                          Assert.Equal(Chr(1) & Chr(0), Left(f.MonitorCentraleStatoAree, 2))
+                         ' from a module page whose lamps a module in alarm lit, the Lines page shows its disabled lines unlit
+                         m.SSCmdPagine(6).PerformClick()
+                         For i = 0 To 63 : m.shpStato1(i).FillColor = ColorTranslator.FromOle(&H80) : Next
+                         m.SSCmdPagine(2).PerformClick()
+                         Dim spente = Enumerable.Range(0, 64).Where(Function(i) m.shpStato1(i).Visible AndAlso Not m.ObjFrame(i).Enabled)
+                         Assert.NotEmpty(spente)
+                         Assert.All(spente, Sub(i) Assert.Equal(SystemColors.Control, m.shpStato1(i).FillColor))
                      End Sub)
         Finally
             Environment.SetEnvironmentVariable("CE64T_CODICE_INSTALLATORE", Nothing)
@@ -256,6 +263,9 @@ Public Class PanelTests
                          Assert.Equal("52", CStr(r.Cells(3).Value))
                          ' the session start (the installer's login) is the event before it
                          Assert.Equal("120", CStr(ev.fgrdEventi.Rows(1).Cells(3).Value))
+                         ' another area, whose events were never downloaded, shows none
+                         ev.optAreaEv(1).Checked = True
+                         Assert.Equal(0, ev.fgrdEventi.RowCount)
                      End Sub)
     End Sub
 
@@ -311,6 +321,29 @@ Public Class PanelTests
                          Assert.True(Attendi(Function() Not LclOptions.UploadInProgress, 2), "send still marked as running")
                          f.cmdMainConnect.PerformClick()
                          Assert.True(Attendi(Function() Not f.LclCE64DRv.CE64TDrvConnessioneAbilitata, 5), "the link does not close")
+                         ' a super-administrator with the same consents sends
+                         OperatoreCorrente.Livello = COperatore.CE64TLivelli.OpLivSuperAdmin
+                         f.CaricaImpianto(True, MODELLO)
+                         Collega(f, "999999")
+                         Assert.True(CentraleCorrente.Connessa)
+                         f.mnuDownLoad_Click(Nothing, EventArgs.Empty)
+                         AttendiFineAzione(20)
+                         Assert.False(Attendi(Function() StatoSessioneCorrente = 0, 3), "session ended")
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ConnectionSettingsAreSavedWhereNoParameterFileIsYet()
+        ConProgramma(Sub(f)
+                         Dim vecchia = OLD_DRV_PATH, parametri = NEW_DRV_PATH & "Param.dat"
+                         File.Delete(parametri)
+                         OLD_DRV_PATH = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")) & Path.DirectorySeparatorChar  ' none beside the program either
+                         Try
+                             f.SalvaParametriCom()
+                             Assert.True(File.Exists(parametri))
+                         Finally
+                             OLD_DRV_PATH = vecchia
+                         End Try
                      End Sub)
     End Sub
 
