@@ -246,7 +246,7 @@ Partial Friend Class frmMonitor
             VuotoVal = CByte(Strings.Left(fmainform.CodiceUtenteSessione, 1))
 
             If VuotoVal = 9 Then
-                Area = CentraleXMonitor.Aree.Item("A" & VB6.Format(k + 1, "00"))
+                Area = If(CentraleXMonitor.Aree.Contains("A" & VB6.Format(k + 1, "00")), CentraleXMonitor.Aree.Item("A" & VB6.Format(k + 1, "00")), Nothing)
                 If Not Area Is Nothing Then
                     If Area.Definita Then
                         ' With full visibility, only defined areas with Dipendenza 0 are
