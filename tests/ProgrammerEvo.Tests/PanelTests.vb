@@ -225,6 +225,9 @@ Public Class PanelTests
                          Dim spente = Enumerable.Range(0, 64).Where(Function(i) m.shpStato1(i).Visible AndAlso Not m.ObjFrame(i).Enabled)
                          Assert.NotEmpty(spente)
                          Assert.All(spente, Sub(i) Assert.Equal(SystemColors.Control, m.shpStato1(i).FillColor))
+                         ' a session code starting with 9 sees every area the panel has, one here
+                         f.CodiceUtenteSessione = "999999"
+                         m.SSCmdPagine(6).PerformClick()
                      End Sub)
         Finally
             Environment.SetEnvironmentVariable("CE64T_CODICE_INSTALLATORE", Nothing)
