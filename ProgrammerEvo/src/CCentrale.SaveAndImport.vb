@@ -104,7 +104,8 @@ Partial Friend Class CCentrale
         For Each LclUtente In mUtenti
             posizione += LclUtente.Salva(FileNumber, posizione, IIf(LclUtente.Numero > NMAX_UTENTI, xx, xUtenti)) : progressMonitor.Value += 1
         Next
-        mProgrammatoreOrario.XNode = ProgrammatoreOrarioXML(xmlParentNode)
+        ' SaveXml makes the PROGORARIO element itself, with the fields under it as CaricaXml reads them.
+        mProgrammatoreOrario.XNode = If(xmlParentNode Is Nothing, Nothing, xmlNode)
         posizione += mProgrammatoreOrario.Salva(FileNumber, posizione, mProgrammatoreOrario.XNode) : progressMonitor.Value += 1
         xx = FesteXML(xmlParentNode)
         For Each LclFesta In mFeste
