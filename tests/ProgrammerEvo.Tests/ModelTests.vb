@@ -69,6 +69,7 @@ Public Class ModelTests
         Tastiera(c, 2).AreeTastiera = 3
         Utente(c, "XM1").Codice = StringToBytesArray("135790" & Chr(255))
         c.ModuliInput(2).NMorsetti = 4
+        c.ProgrammatoreOrario.DataOraLegale = New Date(2027, 3, 28, 2, 0, 0)
     End Sub
 
     Private Shared Sub Verifica(c As CCentrale)
@@ -84,6 +85,7 @@ Public Class ModelTests
         Assert.True(Tastiera(c, 2).Presente)
         Assert.Equal(3, Tastiera(c, 2).AreeTastiera)
         Assert.Equal(4S, c.ModuliInput(2).NMorsetti)
+        Assert.Equal(New Date(2027, 3, 28, 2, 0, 0), c.ProgrammatoreOrario.DataOraLegale)
     End Sub
 
     <Fact>
