@@ -322,7 +322,7 @@ Friend Class CModuloInOut
                         If mMod.Type = TYPE_MODULO_INPUT Then
                             mParent.ToBeSent_Nomi(MODULO_INPUT_NOME) = True
                         Else
-                            mParent.ToBeSent_Nomi(10) = True
+                            mParent.ToBeSent_Nomi(MODULO_OUTPUT_NOME) = True
                         End If
                         Select Case GetFamigliaCentrale(mParent.ModelloCentrale)
                             Case PanelFamily.DEFENDER

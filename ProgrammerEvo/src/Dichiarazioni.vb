@@ -36,6 +36,8 @@ Module modDichiarazioni
 
     'Indice di ToBeSent_Nomi dei nomi dei moduli ingressi
     Public Const MODULO_INPUT_NOME As Integer = 9
+    'Indice di ToBeSent_Nomi dei nomi dei moduli uscite
+    Public Const MODULO_OUTPUT_NOME As Integer = 10
     Public Const TYPE_MODULO_INPUT As Byte = CModuloInOut.INPUT_MODULE_ON_MPE
 
     'CLinea.Tipo
